@@ -1,0 +1,780 @@
+Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class KihonShisetsuControl
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim NumberIntegerPartDisplayField1 As GrapeCity.Win.Editors.Fields.NumberIntegerPartDisplayField = New GrapeCity.Win.Editors.Fields.NumberIntegerPartDisplayField()
+        Dim ValueProcess1 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
+        Dim InvalidRange1 As GrapeCity.Win.Editors.GcNumberValidator.InvalidRange = New GrapeCity.Win.Editors.GcNumberValidator.InvalidRange()
+        Dim NumberIntegerPartDisplayField2 As GrapeCity.Win.Editors.Fields.NumberIntegerPartDisplayField = New GrapeCity.Win.Editors.Fields.NumberIntegerPartDisplayField()
+        Dim ValueProcess2 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
+        Dim InvalidRange2 As GrapeCity.Win.Editors.GcNumberValidator.InvalidRange = New GrapeCity.Win.Editors.GcNumberValidator.InvalidRange()
+        Dim DateLiteralDisplayField9 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateEraYearDisplayField3 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
+        Dim DateLiteralDisplayField10 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateMonthDisplayField3 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
+        Dim DateLiteralDisplayField11 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateDayDisplayField4 As GrapeCity.Win.Editors.Fields.DateDayDisplayField = New GrapeCity.Win.Editors.Fields.DateDayDisplayField()
+        Dim DateLiteralDisplayField12 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateLiteralField28 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim DateEraYearField3 As GrapeCity.Win.Editors.Fields.DateEraYearField = New GrapeCity.Win.Editors.Fields.DateEraYearField()
+        Dim DateLiteralField29 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim DateMonthField3 As GrapeCity.Win.Editors.Fields.DateMonthField = New GrapeCity.Win.Editors.Fields.DateMonthField()
+        Dim DateLiteralField30 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim DateDayField4 As GrapeCity.Win.Editors.Fields.DateDayField = New GrapeCity.Win.Editors.Fields.DateDayField()
+        Dim DateLiteralField31 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim ValueProcess3 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
+        Dim InvalidRange3 As GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange = New GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange()
+        Dim DateEraDisplayField1 As GrapeCity.Win.Editors.Fields.DateEraDisplayField = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
+        Dim DateEraYearDisplayField1 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
+        Dim DateLiteralDisplayField2 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateMonthDisplayField1 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
+        Dim DateLiteralDisplayField4 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateDayDisplayField1 As GrapeCity.Win.Editors.Fields.DateDayDisplayField = New GrapeCity.Win.Editors.Fields.DateDayDisplayField()
+        Dim DateLiteralDisplayField7 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateEraField1 As GrapeCity.Win.Editors.Fields.DateEraField = New GrapeCity.Win.Editors.Fields.DateEraField()
+        Dim DateEraYearField1 As GrapeCity.Win.Editors.Fields.DateEraYearField = New GrapeCity.Win.Editors.Fields.DateEraYearField()
+        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim DateMonthField1 As GrapeCity.Win.Editors.Fields.DateMonthField = New GrapeCity.Win.Editors.Fields.DateMonthField()
+        Dim DateLiteralField2 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim DateDayField1 As GrapeCity.Win.Editors.Fields.DateDayField = New GrapeCity.Win.Editors.Fields.DateDayField()
+        Dim DateLiteralField3 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim ValueProcess4 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
+        Dim InvalidRange4 As GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange = New GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(KihonShisetsuControl))
+        Dim ItemTemplate1 As GrapeCity.Win.Editors.ItemTemplate = New GrapeCity.Win.Editors.ItemTemplate()
+        Dim ItemTemplate2 As GrapeCity.Win.Editors.ItemTemplate = New GrapeCity.Win.Editors.ItemTemplate()
+        Me.DropDownButton4 = New GrapeCity.Win.Editors.DropDownButton()
+        Me.inm_PJituDays = New GrapeCity.Win.Editors.GcNumber(Me.components)
+        Me.lbl_PeriodHeader3 = New System.Windows.Forms.Label()
+        Me.lbl_PeriodHeader2 = New System.Windows.Forms.Label()
+        Me.lbl_PeriodHeader5 = New System.Windows.Forms.Label()
+        Me.inm_PGaiDays = New GrapeCity.Win.Editors.GcNumber(Me.components)
+        Me.DropDownButton5 = New GrapeCity.Win.Editors.DropDownButton()
+        Me.DropDownButton1 = New GrapeCity.Win.Editors.DropDownButton()
+        Me.DropDownButton2 = New GrapeCity.Win.Editors.DropDownButton()
+        Me.idt_PTo = New GrapeCity.Win.Editors.GcDateTime(Me.components)
+        Me.tab_p_KohiInfo = New GrapeCity.Win.Containers.GcTabPage()
+        Me.PublicExpenseControl = New Solratra.Zalvaria.Jigyosyo.UI.Invoice.PublicExpenseControl()
+        Me.GcShortcut1 = New GrapeCity.Win.Editors.GcShortcut(Me.components)
+        Me.idt_PFrom = New GrapeCity.Win.Editors.GcDateTime(Me.components)
+        Me.GcNumberValidator1 = New GrapeCity.Win.Editors.GcNumberValidator()
+        Me.grp_HHInfo = New System.Windows.Forms.GroupBox()
+        Me.lbl_Kigo = New System.Windows.Forms.Label()
+        Me.lbl_HHIBirthday = New System.Windows.Forms.Label()
+        Me.lbl_HHIBirth = New System.Windows.Forms.Label()
+        Me.lbl_HHIYKubun = New System.Windows.Forms.Label()
+        Me.lbl_HHIYK = New System.Windows.Forms.Label()
+        Me.lbl_HHISex = New System.Windows.Forms.Label()
+        Me.lbl_HHIMaleFemale = New System.Windows.Forms.Label()
+        Me.lbl_HHIKSNTokurei = New System.Windows.Forms.Label()
+        Me.lbl_HHIKSNT = New System.Windows.Forms.Label()
+        Me.lbl_HHIYukoKikan = New System.Windows.Forms.Label()
+        Me.lbl_HHIStartYMD = New System.Windows.Forms.Label()
+        Me.lbl_HHIEndYMD = New System.Windows.Forms.Label()
+        Me.tab_p_Guide = New GrapeCity.Win.Containers.GcTabPage()
+        Me.WebBrowser = New AxSHDocVw.AxWebBrowser()
+        Me.tab_Info = New GrapeCity.Win.Containers.GcTabControl()
+        Me.lbl_EraGuide = New System.Windows.Forms.Label()
+        Me.grp_Houmon = New System.Windows.Forms.GroupBox()
+        Me.icmb_PNyuusyo = New GrapeCity.Win.Editors.GcComboBox(Me.components)
+        Me.DropDownButton6 = New GrapeCity.Win.Editors.DropDownButton()
+        Me.lbl_PeriodHeader6 = New System.Windows.Forms.Label()
+        Me.lbl_EraTitle = New System.Windows.Forms.Label()
+        Me.icmb_PTaisyo = New GrapeCity.Win.Editors.GcComboBox(Me.components)
+        Me.DropDownButton3 = New GrapeCity.Win.Editors.DropDownButton()
+        Me.lbl_PeriodHeader1 = New System.Windows.Forms.Label()
+        Me.lbl_PeriodHeader4 = New System.Windows.Forms.Label()
+        Me.GcDateValidator1 = New GrapeCity.Win.Editors.GcDateTimeValidator()
+        Me.ctrl_ScreenSwitchControl = New Solratra.Zalvaria.Jigyosyo.UI.Invoice.ScreenSwitchControl()
+        Me.ctrl_Title = New Solratra.Zalvaria.Jigyosyo.UI.Invoice.TitleControl()
+        CType(Me.inm_PJituDays, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.inm_PGaiDays, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.idt_PTo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tab_p_KohiInfo.SuspendLayout()
+        CType(Me.idt_PFrom, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grp_HHInfo.SuspendLayout()
+        Me.tab_p_Guide.SuspendLayout()
+        CType(Me.WebBrowser, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tab_Info.SuspendLayout()
+        Me.grp_Houmon.SuspendLayout()
+        CType(Me.icmb_PNyuusyo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.icmb_PTaisyo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DropDownButton4
+        '
+        Me.DropDownButton4.Name = "DropDownButton4"
+        Me.DropDownButton4.Visible = GrapeCity.Win.Editors.ButtonVisibility.NotShown
+        '
+        'inm_PJituDays
+        '
+        Me.inm_PJituDays.ContentAlignment = System.Drawing.ContentAlignment.MiddleRight
+        Me.inm_PJituDays.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.inm_PJituDays.DisabledForeColor = System.Drawing.Color.Black
+        NumberIntegerPartDisplayField1.GroupSizes = New Integer() {0}
+        Me.inm_PJituDays.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.NumberDisplayField() {NumberIntegerPartDisplayField1})
+        Me.inm_PJituDays.DropDown.AllowDrop = False
+        Me.inm_PJituDays.DropDownCalculator.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.inm_PJituDays.Fields.DecimalPart.MaxDigits = 0
+        Me.inm_PJituDays.Fields.IntegerPart.GroupSizes = New Integer() {0}
+        Me.inm_PJituDays.Fields.IntegerPart.MaxDigits = 2
+        Me.inm_PJituDays.Fields.IntegerPart.MinDigits = 1
+        Me.inm_PJituDays.Fields.SignPrefix.NegativePattern = ""
+        Me.inm_PJituDays.FlatStyle = GrapeCity.Win.Editors.FlatStyleEx.System
+        Me.inm_PJituDays.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.inm_PJituDays.HighlightText = True
+        Me.inm_PJituDays.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.inm_PJituDays.Location = New System.Drawing.Point(114, 62)
+        Me.inm_PJituDays.Name = "inm_PJituDays"
+        Me.inm_PJituDays.NegativeColor = System.Drawing.Color.Black
+        Me.GcShortcut1.SetShortcuts(Me.inm_PJituDays, New GrapeCity.Win.Editors.ShortcutCollection(New System.Windows.Forms.Keys() {System.Windows.Forms.Keys.F2}, New Object() {Me.inm_PJituDays}, New String() {"SetZero"}))
+        Me.inm_PJituDays.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton4})
+        Me.inm_PJituDays.Size = New System.Drawing.Size(21, 20)
+        Me.inm_PJituDays.TabIndex = 7
+        ValueProcess1.ValueProcessOption = GrapeCity.Win.Editors.ValueProcessOption.Restore
+        Me.GcNumberValidator1.GetValidateActions(Me.inm_PJituDays).AddRange(New GrapeCity.Win.Editors.ValidateAction() {ValueProcess1})
+        InvalidRange1.MaxValue = New Decimal(New Integer() {99, 0, 0, 0})
+        InvalidRange1.MinValue = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.GcNumberValidator1.GetValidateItems(Me.inm_PJituDays).AddRange(New Object() {InvalidRange1})
+        Me.inm_PJituDays.Value = Nothing
+        Me.inm_PJituDays.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
+        '
+        'lbl_PeriodHeader3
+        '
+        Me.lbl_PeriodHeader3.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_PeriodHeader3.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_PeriodHeader3.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_PeriodHeader3.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_PeriodHeader3.Location = New System.Drawing.Point(8, 62)
+        Me.lbl_PeriodHeader3.Name = "lbl_PeriodHeader3"
+        Me.lbl_PeriodHeader3.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_PeriodHeader3.TabIndex = 6
+        Me.lbl_PeriodHeader3.Text = "入所実日数"
+        Me.lbl_PeriodHeader3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_PeriodHeader2
+        '
+        Me.lbl_PeriodHeader2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_PeriodHeader2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_PeriodHeader2.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_PeriodHeader2.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_PeriodHeader2.Location = New System.Drawing.Point(8, 41)
+        Me.lbl_PeriodHeader2.Name = "lbl_PeriodHeader2"
+        Me.lbl_PeriodHeader2.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_PeriodHeader2.TabIndex = 4
+        Me.lbl_PeriodHeader2.Text = "退所年月日"
+        Me.lbl_PeriodHeader2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_PeriodHeader5
+        '
+        Me.lbl_PeriodHeader5.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_PeriodHeader5.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_PeriodHeader5.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_PeriodHeader5.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_PeriodHeader5.Location = New System.Drawing.Point(8, 124)
+        Me.lbl_PeriodHeader5.Name = "lbl_PeriodHeader5"
+        Me.lbl_PeriodHeader5.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_PeriodHeader5.TabIndex = 10
+        Me.lbl_PeriodHeader5.Text = "退所後の状況"
+        Me.lbl_PeriodHeader5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'inm_PGaiDays
+        '
+        Me.inm_PGaiDays.ContentAlignment = System.Drawing.ContentAlignment.MiddleRight
+        Me.inm_PGaiDays.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.inm_PGaiDays.DisabledForeColor = System.Drawing.Color.Black
+        NumberIntegerPartDisplayField2.GroupSizes = New Integer() {0}
+        Me.inm_PGaiDays.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.NumberDisplayField() {NumberIntegerPartDisplayField2})
+        Me.inm_PGaiDays.DropDown.AllowDrop = False
+        Me.inm_PGaiDays.DropDownCalculator.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.inm_PGaiDays.Fields.DecimalPart.MaxDigits = 0
+        Me.inm_PGaiDays.Fields.IntegerPart.GroupSizes = New Integer() {0}
+        Me.inm_PGaiDays.Fields.IntegerPart.MaxDigits = 2
+        Me.inm_PGaiDays.Fields.IntegerPart.MinDigits = 1
+        Me.inm_PGaiDays.Fields.SignPrefix.NegativePattern = ""
+        Me.inm_PGaiDays.FlatStyle = GrapeCity.Win.Editors.FlatStyleEx.System
+        Me.inm_PGaiDays.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.inm_PGaiDays.HighlightText = True
+        Me.inm_PGaiDays.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.inm_PGaiDays.Location = New System.Drawing.Point(114, 83)
+        Me.inm_PGaiDays.Name = "inm_PGaiDays"
+        Me.inm_PGaiDays.NegativeColor = System.Drawing.Color.Black
+        Me.GcShortcut1.SetShortcuts(Me.inm_PGaiDays, New GrapeCity.Win.Editors.ShortcutCollection(New System.Windows.Forms.Keys() {System.Windows.Forms.Keys.F2}, New Object() {Me.inm_PGaiDays}, New String() {"SetZero"}))
+        Me.inm_PGaiDays.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton5})
+        Me.inm_PGaiDays.Size = New System.Drawing.Size(21, 20)
+        Me.inm_PGaiDays.TabIndex = 9
+        ValueProcess2.ValueProcessOption = GrapeCity.Win.Editors.ValueProcessOption.Restore
+        Me.GcNumberValidator1.GetValidateActions(Me.inm_PGaiDays).AddRange(New GrapeCity.Win.Editors.ValidateAction() {ValueProcess2})
+        InvalidRange2.MaxValue = New Decimal(New Integer() {99, 0, 0, 0})
+        InvalidRange2.MinValue = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.GcNumberValidator1.GetValidateItems(Me.inm_PGaiDays).AddRange(New Object() {InvalidRange2})
+        Me.inm_PGaiDays.Value = Nothing
+        Me.inm_PGaiDays.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
+        '
+        'DropDownButton5
+        '
+        Me.DropDownButton5.Name = "DropDownButton5"
+        Me.DropDownButton5.Visible = GrapeCity.Win.Editors.ButtonVisibility.NotShown
+        '
+        'DropDownButton1
+        '
+        Me.DropDownButton1.Name = "DropDownButton1"
+        '
+        'DropDownButton2
+        '
+        Me.DropDownButton2.Name = "DropDownButton2"
+        '
+        'idt_PTo
+        '
+        Me.idt_PTo.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
+        Me.idt_PTo.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.idt_PTo.DisabledForeColor = System.Drawing.Color.Black
+        DateLiteralDisplayField9.Text = "平成"
+        DateEraYearDisplayField3.ShowLeadingZero = True
+        DateLiteralDisplayField10.Text = "年"
+        DateMonthDisplayField3.ShowLeadingZero = True
+        DateLiteralDisplayField11.Text = "月"
+        DateDayDisplayField4.ShowLeadingZero = True
+        DateLiteralDisplayField12.Text = "日"
+        Me.idt_PTo.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField9, DateEraYearDisplayField3, DateLiteralDisplayField10, DateMonthDisplayField3, DateLiteralDisplayField11, DateDayDisplayField4, DateLiteralDisplayField12})
+        Me.idt_PTo.DropDown.ShowShadow = True
+        Me.idt_PTo.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!)
+        Me.idt_PTo.DropDownCalendar.HeaderFormat = "ggg ee年 MM月"
+        Me.idt_PTo.DropDownCalendar.UseHeaderFormat = True
+        DateLiteralField28.Text = "平成"
+        DateLiteralField29.Text = "年"
+        DateLiteralField30.Text = "月"
+        DateLiteralField31.Text = "日"
+        Me.idt_PTo.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField28, DateEraYearField3, DateLiteralField29, DateMonthField3, DateLiteralField30, DateDayField4, DateLiteralField31})
+        Me.idt_PTo.FlatStyle = GrapeCity.Win.Editors.FlatStyleEx.Office2003
+        Me.idt_PTo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.idt_PTo.HighlightText = GrapeCity.Win.Editors.HighlightText.All
+        Me.idt_PTo.Location = New System.Drawing.Point(114, 41)
+        Me.idt_PTo.Name = "idt_PTo"
+        Me.GcShortcut1.SetShortcuts(Me.idt_PTo, New GrapeCity.Win.Editors.ShortcutCollection(New System.Windows.Forms.Keys() {System.Windows.Forms.Keys.F2}, New Object() {Me.idt_PTo}, New String() {"Clear"}))
+        Me.idt_PTo.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton2})
+        Me.idt_PTo.Size = New System.Drawing.Size(120, 20)
+        Me.idt_PTo.TabIndex = 5
+        ValueProcess3.ValueProcessOption = GrapeCity.Win.Editors.ValueProcessOption.Restore
+        Me.GcDateValidator1.GetValidateActions(Me.idt_PTo).AddRange(New GrapeCity.Win.Editors.ValidateAction() {ValueProcess3})
+        Me.GcDateValidator1.GetValidateItems(Me.idt_PTo).AddRange(New Object() {InvalidRange3})
+        Me.idt_PTo.Value = Nothing
+        '
+        'tab_p_KohiInfo
+        '
+        Me.tab_p_KohiInfo.Controls.Add(Me.PublicExpenseControl)
+        Me.tab_p_KohiInfo.Location = New System.Drawing.Point(4, 21)
+        Me.tab_p_KohiInfo.Name = "tab_p_KohiInfo"
+        Me.tab_p_KohiInfo.Padding = New System.Windows.Forms.Padding(3)
+        Me.tab_p_KohiInfo.Size = New System.Drawing.Size(262, 601)
+        Me.tab_p_KohiInfo.TabIndex = 1
+        Me.tab_p_KohiInfo.Text = "公費情報"
+        '
+        'PublicExpenseControl
+        '
+        Me.PublicExpenseControl.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.PublicExpenseControl.Location = New System.Drawing.Point(2, 4)
+        Me.PublicExpenseControl.Name = "PublicExpenseControl"
+        Me.PublicExpenseControl.Size = New System.Drawing.Size(255, 592)
+        Me.PublicExpenseControl.TabIndex = 0
+        '
+        'GcShortcut1
+        '
+        '
+        'idt_PFrom
+        '
+        Me.idt_PFrom.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
+        Me.idt_PFrom.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.idt_PFrom.DisabledForeColor = System.Drawing.Color.Black
+        DateEraYearDisplayField1.ShowLeadingZero = True
+        DateLiteralDisplayField2.Text = "年"
+        DateMonthDisplayField1.ShowLeadingZero = True
+        DateLiteralDisplayField4.Text = "月"
+        DateDayDisplayField1.ShowLeadingZero = True
+        DateLiteralDisplayField7.Text = "日"
+        Me.idt_PFrom.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateEraDisplayField1, DateEraYearDisplayField1, DateLiteralDisplayField2, DateMonthDisplayField1, DateLiteralDisplayField4, DateDayDisplayField1, DateLiteralDisplayField7})
+        Me.idt_PFrom.DropDown.ShowShadow = True
+        Me.idt_PFrom.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!)
+        Me.idt_PFrom.DropDownCalendar.HeaderFormat = "ggg ee年 MM月"
+        Me.idt_PFrom.DropDownCalendar.UseHeaderFormat = True
+        DateLiteralField1.Text = "年"
+        DateLiteralField2.Text = "月"
+        DateLiteralField3.Text = "日"
+        Me.idt_PFrom.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateEraField1, DateEraYearField1, DateLiteralField1, DateMonthField1, DateLiteralField2, DateDayField1, DateLiteralField3})
+        Me.idt_PFrom.FlatStyle = GrapeCity.Win.Editors.FlatStyleEx.Office2003
+        Me.idt_PFrom.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.idt_PFrom.HighlightText = GrapeCity.Win.Editors.HighlightText.All
+        Me.idt_PFrom.Location = New System.Drawing.Point(114, 20)
+        Me.idt_PFrom.Name = "idt_PFrom"
+        Me.GcShortcut1.SetShortcuts(Me.idt_PFrom, New GrapeCity.Win.Editors.ShortcutCollection(New System.Windows.Forms.Keys() {System.Windows.Forms.Keys.F2}, New Object() {Me.idt_PFrom}, New String() {"ShortcutClear"}))
+        Me.idt_PFrom.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton1})
+        Me.idt_PFrom.Size = New System.Drawing.Size(120, 20)
+        Me.idt_PFrom.TabIndex = 1
+        ValueProcess4.ValueProcessOption = GrapeCity.Win.Editors.ValueProcessOption.Restore
+        Me.GcDateValidator1.GetValidateActions(Me.idt_PFrom).AddRange(New GrapeCity.Win.Editors.ValidateAction() {ValueProcess4})
+        Me.GcDateValidator1.GetValidateItems(Me.idt_PFrom).AddRange(New Object() {InvalidRange4})
+        Me.idt_PFrom.Value = Nothing
+        '
+        'grp_HHInfo
+        '
+        Me.grp_HHInfo.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.grp_HHInfo.Controls.Add(Me.lbl_Kigo)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIBirthday)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIBirth)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIYKubun)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIYK)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHISex)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIMaleFemale)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIKSNTokurei)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIKSNT)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIYukoKikan)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIStartYMD)
+        Me.grp_HHInfo.Controls.Add(Me.lbl_HHIEndYMD)
+        Me.grp_HHInfo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.grp_HHInfo.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.grp_HHInfo.Location = New System.Drawing.Point(277, 42)
+        Me.grp_HHInfo.Name = "grp_HHInfo"
+        Me.grp_HHInfo.Size = New System.Drawing.Size(531, 135)
+        Me.grp_HHInfo.TabIndex = 6
+        Me.grp_HHInfo.TabStop = False
+        Me.grp_HHInfo.Text = "被保険者情報"
+        '
+        'lbl_Kigo
+        '
+        Me.lbl_Kigo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_Kigo.Location = New System.Drawing.Point(223, 83)
+        Me.lbl_Kigo.Name = "lbl_Kigo"
+        Me.lbl_Kigo.Size = New System.Drawing.Size(20, 16)
+        Me.lbl_Kigo.TabIndex = 8
+        Me.lbl_Kigo.Text = "～"
+        Me.lbl_Kigo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lbl_HHIBirthday
+        '
+        Me.lbl_HHIBirthday.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_HHIBirthday.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIBirthday.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIBirthday.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_HHIBirthday.Location = New System.Drawing.Point(8, 18)
+        Me.lbl_HHIBirthday.Name = "lbl_HHIBirthday"
+        Me.lbl_HHIBirthday.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_HHIBirthday.TabIndex = 0
+        Me.lbl_HHIBirthday.Text = "生年月日"
+        Me.lbl_HHIBirthday.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIBirth
+        '
+        Me.lbl_HHIBirth.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lbl_HHIBirth.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIBirth.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIBirth.ForeColor = System.Drawing.Color.Black
+        Me.lbl_HHIBirth.Location = New System.Drawing.Point(114, 18)
+        Me.lbl_HHIBirth.Name = "lbl_HHIBirth"
+        Me.lbl_HHIBirth.Size = New System.Drawing.Size(130, 20)
+        Me.lbl_HHIBirth.TabIndex = 1
+        Me.lbl_HHIBirth.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIYKubun
+        '
+        Me.lbl_HHIYKubun.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_HHIYKubun.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIYKubun.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIYKubun.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_HHIYKubun.Location = New System.Drawing.Point(8, 39)
+        Me.lbl_HHIYKubun.Name = "lbl_HHIYKubun"
+        Me.lbl_HHIYKubun.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_HHIYKubun.TabIndex = 2
+        Me.lbl_HHIYKubun.Text = "要介護状態"
+        Me.lbl_HHIYKubun.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIYK
+        '
+        Me.lbl_HHIYK.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lbl_HHIYK.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIYK.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIYK.ForeColor = System.Drawing.Color.Black
+        Me.lbl_HHIYK.Location = New System.Drawing.Point(114, 39)
+        Me.lbl_HHIYK.Name = "lbl_HHIYK"
+        Me.lbl_HHIYK.Size = New System.Drawing.Size(81, 20)
+        Me.lbl_HHIYK.TabIndex = 3
+        Me.lbl_HHIYK.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHISex
+        '
+        Me.lbl_HHISex.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_HHISex.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHISex.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHISex.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_HHISex.Location = New System.Drawing.Point(8, 60)
+        Me.lbl_HHISex.Name = "lbl_HHISex"
+        Me.lbl_HHISex.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_HHISex.TabIndex = 4
+        Me.lbl_HHISex.Text = "性別"
+        Me.lbl_HHISex.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIMaleFemale
+        '
+        Me.lbl_HHIMaleFemale.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lbl_HHIMaleFemale.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIMaleFemale.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIMaleFemale.ForeColor = System.Drawing.Color.Black
+        Me.lbl_HHIMaleFemale.Location = New System.Drawing.Point(114, 60)
+        Me.lbl_HHIMaleFemale.Name = "lbl_HHIMaleFemale"
+        Me.lbl_HHIMaleFemale.Size = New System.Drawing.Size(40, 20)
+        Me.lbl_HHIMaleFemale.TabIndex = 5
+        Me.lbl_HHIMaleFemale.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIKSNTokurei
+        '
+        Me.lbl_HHIKSNTokurei.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_HHIKSNTokurei.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIKSNTokurei.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIKSNTokurei.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_HHIKSNTokurei.Location = New System.Drawing.Point(8, 102)
+        Me.lbl_HHIKSNTokurei.Name = "lbl_HHIKSNTokurei"
+        Me.lbl_HHIKSNTokurei.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_HHIKSNTokurei.TabIndex = 10
+        Me.lbl_HHIKSNTokurei.Text = "旧措置入所者特例"
+        Me.lbl_HHIKSNTokurei.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIKSNT
+        '
+        Me.lbl_HHIKSNT.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lbl_HHIKSNT.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIKSNT.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIKSNT.ForeColor = System.Drawing.Color.Black
+        Me.lbl_HHIKSNT.Location = New System.Drawing.Point(114, 102)
+        Me.lbl_HHIKSNT.Name = "lbl_HHIKSNT"
+        Me.lbl_HHIKSNT.Size = New System.Drawing.Size(40, 20)
+        Me.lbl_HHIKSNT.TabIndex = 11
+        Me.lbl_HHIKSNT.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIYukoKikan
+        '
+        Me.lbl_HHIYukoKikan.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_HHIYukoKikan.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIYukoKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIYukoKikan.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_HHIYukoKikan.Location = New System.Drawing.Point(8, 81)
+        Me.lbl_HHIYukoKikan.Name = "lbl_HHIYukoKikan"
+        Me.lbl_HHIYukoKikan.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_HHIYukoKikan.TabIndex = 6
+        Me.lbl_HHIYukoKikan.Text = "認定有効期間"
+        Me.lbl_HHIYukoKikan.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIStartYMD
+        '
+        Me.lbl_HHIStartYMD.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lbl_HHIStartYMD.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIStartYMD.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIStartYMD.ForeColor = System.Drawing.Color.Black
+        Me.lbl_HHIStartYMD.Location = New System.Drawing.Point(114, 81)
+        Me.lbl_HHIStartYMD.Name = "lbl_HHIStartYMD"
+        Me.lbl_HHIStartYMD.Size = New System.Drawing.Size(106, 20)
+        Me.lbl_HHIStartYMD.TabIndex = 7
+        Me.lbl_HHIStartYMD.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_HHIEndYMD
+        '
+        Me.lbl_HHIEndYMD.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lbl_HHIEndYMD.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_HHIEndYMD.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_HHIEndYMD.ForeColor = System.Drawing.Color.Black
+        Me.lbl_HHIEndYMD.Location = New System.Drawing.Point(246, 81)
+        Me.lbl_HHIEndYMD.Name = "lbl_HHIEndYMD"
+        Me.lbl_HHIEndYMD.Size = New System.Drawing.Size(106, 20)
+        Me.lbl_HHIEndYMD.TabIndex = 9
+        Me.lbl_HHIEndYMD.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'tab_p_Guide
+        '
+        Me.tab_p_Guide.Controls.Add(Me.WebBrowser)
+        Me.tab_p_Guide.Location = New System.Drawing.Point(4, 21)
+        Me.tab_p_Guide.Name = "tab_p_Guide"
+        Me.tab_p_Guide.Padding = New System.Windows.Forms.Padding(3)
+        Me.tab_p_Guide.Size = New System.Drawing.Size(262, 601)
+        Me.tab_p_Guide.TabIndex = 0
+        Me.tab_p_Guide.Text = "入力のヒント"
+        '
+        'WebBrowser
+        '
+        Me.WebBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WebBrowser.Enabled = True
+        Me.WebBrowser.Location = New System.Drawing.Point(3, 3)
+        Me.WebBrowser.OcxState = CType(resources.GetObject("WebBrowser.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.WebBrowser.Size = New System.Drawing.Size(256, 595)
+        Me.WebBrowser.TabIndex = 0
+        Me.WebBrowser.TabStop = False
+        '
+        'tab_Info
+        '
+        Me.tab_Info.Location = New System.Drawing.Point(0, 1)
+        Me.tab_Info.Name = "tab_Info"
+        Me.tab_Info.NavigatorStyle = New GrapeCity.Win.Containers.NavigatorStyle(System.Drawing.Color.Empty, System.Drawing.Color.Empty, GrapeCity.Win.Containers.VisualStyle.Office2003, CType((GrapeCity.Win.Containers.NavigatorPosition.Top Or GrapeCity.Win.Containers.NavigatorAlignment.Stretch), GrapeCity.Win.Containers.TabNavigatorType), New System.Drawing.Size(0, 0), "", "", "", "")
+        Me.tab_Info.Size = New System.Drawing.Size(270, 626)
+        Me.tab_Info.SizeMode = GrapeCity.Win.Containers.TabSizeMode.FillToRight
+        Me.tab_Info.TabIndex = 5
+        Me.tab_Info.TabPages.Add(Me.tab_p_Guide)
+        Me.tab_Info.TabPages.Add(Me.tab_p_KohiInfo)
+        Me.tab_Info.TabStyle = New GrapeCity.Win.Containers.TabStyle(System.Drawing.Color.Empty, System.Drawing.Color.Empty, Nothing, GrapeCity.Win.Common.TextEffect.None, GrapeCity.Win.Common.TextHAlign.Default, GrapeCity.Win.Common.TextVAlign.Default, GrapeCity.Win.Common.ImageAlign.Default, GrapeCity.Win.Common.TextWrapMode.None, GrapeCity.Win.Common.EllipsisMode.None, Nothing, Nothing, New GrapeCity.Win.Common.Margins(0, 0, 0, 0), New System.Drawing.Size(125, 17))
+        Me.tab_Info.TransparentBackground = True
+        '
+        'lbl_EraGuide
+        '
+        Me.lbl_EraGuide.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_EraGuide.Location = New System.Drawing.Point(352, 22)
+        Me.lbl_EraGuide.Name = "lbl_EraGuide"
+        Me.lbl_EraGuide.Size = New System.Drawing.Size(128, 16)
+        Me.lbl_EraGuide.TabIndex = 3
+        Me.lbl_EraGuide.Text = "3：昭和　4：平成"
+        '
+        'grp_Houmon
+        '
+        Me.grp_Houmon.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.grp_Houmon.Controls.Add(Me.icmb_PNyuusyo)
+        Me.grp_Houmon.Controls.Add(Me.lbl_PeriodHeader6)
+        Me.grp_Houmon.Controls.Add(Me.lbl_EraGuide)
+        Me.grp_Houmon.Controls.Add(Me.lbl_EraTitle)
+        Me.grp_Houmon.Controls.Add(Me.icmb_PTaisyo)
+        Me.grp_Houmon.Controls.Add(Me.lbl_PeriodHeader1)
+        Me.grp_Houmon.Controls.Add(Me.lbl_PeriodHeader4)
+        Me.grp_Houmon.Controls.Add(Me.idt_PFrom)
+        Me.grp_Houmon.Controls.Add(Me.inm_PGaiDays)
+        Me.grp_Houmon.Controls.Add(Me.idt_PTo)
+        Me.grp_Houmon.Controls.Add(Me.inm_PJituDays)
+        Me.grp_Houmon.Controls.Add(Me.lbl_PeriodHeader3)
+        Me.grp_Houmon.Controls.Add(Me.lbl_PeriodHeader2)
+        Me.grp_Houmon.Controls.Add(Me.lbl_PeriodHeader5)
+        Me.grp_Houmon.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.grp_Houmon.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.grp_Houmon.Location = New System.Drawing.Point(277, 197)
+        Me.grp_Houmon.Name = "grp_Houmon"
+        Me.grp_Houmon.Size = New System.Drawing.Size(531, 163)
+        Me.grp_Houmon.TabIndex = 7
+        Me.grp_Houmon.TabStop = False
+        Me.grp_Houmon.Text = "施設入所期間"
+        '
+        'icmb_PNyuusyo
+        '
+        Me.icmb_PNyuusyo.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
+        Me.icmb_PNyuusyo.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.icmb_PNyuusyo.DisabledForeColor = System.Drawing.Color.Black
+        Me.icmb_PNyuusyo.DropDown.AllowResize = False
+        Me.icmb_PNyuusyo.DropDownMaxHeight = 98
+        Me.icmb_PNyuusyo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.icmb_PNyuusyo.FlatStyle = GrapeCity.Win.Editors.FlatStyleEx.Office2003
+        Me.icmb_PNyuusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.icmb_PNyuusyo.ListDisabledItemStyle.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.icmb_PNyuusyo.ListDisabledItemStyle.ForeColor = System.Drawing.Color.Black
+        Me.icmb_PNyuusyo.ListHeaderPane.Height = 19
+        Me.icmb_PNyuusyo.ListHeaderPane.Visible = False
+        ItemTemplate1.AutoItemHeight = False
+        ItemTemplate1.Height = 12
+        Me.icmb_PNyuusyo.ListItemTemplates.Add(ItemTemplate1)
+        Me.icmb_PNyuusyo.Location = New System.Drawing.Point(114, 103)
+        Me.icmb_PNyuusyo.Name = "icmb_PNyuusyo"
+        Me.icmb_PNyuusyo.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton6})
+        Me.icmb_PNyuusyo.Size = New System.Drawing.Size(169, 20)
+        Me.icmb_PNyuusyo.TabIndex = 11
+        '
+        'DropDownButton6
+        '
+        Me.DropDownButton6.Name = "DropDownButton6"
+        '
+        'lbl_PeriodHeader6
+        '
+        Me.lbl_PeriodHeader6.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_PeriodHeader6.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_PeriodHeader6.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_PeriodHeader6.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_PeriodHeader6.Location = New System.Drawing.Point(8, 103)
+        Me.lbl_PeriodHeader6.Name = "lbl_PeriodHeader6"
+        Me.lbl_PeriodHeader6.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_PeriodHeader6.TabIndex = 10
+        Me.lbl_PeriodHeader6.Text = "入所前の状況"
+        Me.lbl_PeriodHeader6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_EraTitle
+        '
+        Me.lbl_EraTitle.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_EraTitle.Location = New System.Drawing.Point(264, 22)
+        Me.lbl_EraTitle.Name = "lbl_EraTitle"
+        Me.lbl_EraTitle.Size = New System.Drawing.Size(86, 12)
+        Me.lbl_EraTitle.TabIndex = 2
+        Me.lbl_EraTitle.Text = "＜年号入力＞"
+        '
+        'icmb_PTaisyo
+        '
+        Me.icmb_PTaisyo.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
+        Me.icmb_PTaisyo.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.icmb_PTaisyo.DisabledForeColor = System.Drawing.Color.Black
+        Me.icmb_PTaisyo.DropDown.AllowResize = False
+        Me.icmb_PTaisyo.DropDownMaxHeight = 98
+        Me.icmb_PTaisyo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.icmb_PTaisyo.FlatStyle = GrapeCity.Win.Editors.FlatStyleEx.Office2003
+        Me.icmb_PTaisyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.icmb_PTaisyo.ListDisabledItemStyle.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.icmb_PTaisyo.ListDisabledItemStyle.ForeColor = System.Drawing.Color.Black
+        Me.icmb_PTaisyo.ListHeaderPane.Height = 19
+        Me.icmb_PTaisyo.ListHeaderPane.Visible = False
+        ItemTemplate2.AutoItemHeight = False
+        ItemTemplate2.Height = 12
+        Me.icmb_PTaisyo.ListItemTemplates.Add(ItemTemplate2)
+        Me.icmb_PTaisyo.Location = New System.Drawing.Point(114, 124)
+        Me.icmb_PTaisyo.Name = "icmb_PTaisyo"
+        Me.icmb_PTaisyo.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton3})
+        Me.icmb_PTaisyo.Size = New System.Drawing.Size(169, 20)
+        Me.icmb_PTaisyo.TabIndex = 12
+        '
+        'DropDownButton3
+        '
+        Me.DropDownButton3.Name = "DropDownButton3"
+        '
+        'lbl_PeriodHeader1
+        '
+        Me.lbl_PeriodHeader1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_PeriodHeader1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_PeriodHeader1.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_PeriodHeader1.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_PeriodHeader1.Location = New System.Drawing.Point(8, 20)
+        Me.lbl_PeriodHeader1.Name = "lbl_PeriodHeader1"
+        Me.lbl_PeriodHeader1.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_PeriodHeader1.TabIndex = 0
+        Me.lbl_PeriodHeader1.Text = "入所年月日"
+        Me.lbl_PeriodHeader1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lbl_PeriodHeader4
+        '
+        Me.lbl_PeriodHeader4.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_PeriodHeader4.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbl_PeriodHeader4.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lbl_PeriodHeader4.ForeColor = System.Drawing.Color.Blue
+        Me.lbl_PeriodHeader4.Location = New System.Drawing.Point(8, 83)
+        Me.lbl_PeriodHeader4.Name = "lbl_PeriodHeader4"
+        Me.lbl_PeriodHeader4.Size = New System.Drawing.Size(105, 20)
+        Me.lbl_PeriodHeader4.TabIndex = 8
+        Me.lbl_PeriodHeader4.Text = "外泊日数"
+        Me.lbl_PeriodHeader4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'GcDateValidator1
+        '
+        '
+        'ctrl_ScreenSwitchControl
+        '
+        Me.ctrl_ScreenSwitchControl.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.ctrl_ScreenSwitchControl.btn_EndEnabled = False
+        Me.ctrl_ScreenSwitchControl.btn_NextEnabled = True
+        Me.ctrl_ScreenSwitchControl.CurrentMode = Solratra.Zalvaria.Jigyosyo.UI.PageMode.Creation
+        Me.ctrl_ScreenSwitchControl.Location = New System.Drawing.Point(447, 599)
+        Me.ctrl_ScreenSwitchControl.MaxPage = 3
+        Me.ctrl_ScreenSwitchControl.Name = "ctrl_ScreenSwitchControl"
+        Me.ctrl_ScreenSwitchControl.SelectedScreenType = Solratra.Zalvaria.Jigyosyo.UI.Invoice.ScreenSwitchControl.ScreenType.Kihon
+        Me.ctrl_ScreenSwitchControl.Size = New System.Drawing.Size(354, 21)
+        Me.ctrl_ScreenSwitchControl.TabIndex = 8
+        '
+        'ctrl_Title
+        '
+        Me.ctrl_Title.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.ctrl_Title.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ctrl_Title.Location = New System.Drawing.Point(278, 4)
+        Me.ctrl_Title.Name = "ctrl_Title"
+        Me.ctrl_Title.Size = New System.Drawing.Size(531, 34)
+        Me.ctrl_Title.TabIndex = 9
+        Me.ctrl_Title.TabStop = False
+        '
+        'KihonShisetsuControl
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.Controls.Add(Me.grp_HHInfo)
+        Me.Controls.Add(Me.ctrl_ScreenSwitchControl)
+        Me.Controls.Add(Me.ctrl_Title)
+        Me.Controls.Add(Me.tab_Info)
+        Me.Controls.Add(Me.grp_Houmon)
+        Me.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Name = "KihonShisetsuControl"
+        Me.Size = New System.Drawing.Size(814, 628)
+        CType(Me.inm_PJituDays, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.inm_PGaiDays, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.idt_PTo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tab_p_KohiInfo.ResumeLayout(False)
+        CType(Me.idt_PFrom, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grp_HHInfo.ResumeLayout(False)
+        Me.tab_p_Guide.ResumeLayout(False)
+        CType(Me.WebBrowser, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tab_Info.ResumeLayout(False)
+        Me.grp_Houmon.ResumeLayout(False)
+        CType(Me.icmb_PNyuusyo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.icmb_PTaisyo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents DropDownButton4 As GrapeCity.Win.Editors.DropDownButton
+    Friend WithEvents inm_PJituDays As GrapeCity.Win.Editors.GcNumber
+    Friend WithEvents GcShortcut1 As GrapeCity.Win.Editors.GcShortcut
+    Friend WithEvents GcNumberValidator1 As GrapeCity.Win.Editors.GcNumberValidator
+    Friend WithEvents lbl_PeriodHeader3 As System.Windows.Forms.Label
+    Friend WithEvents lbl_PeriodHeader2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_PeriodHeader5 As System.Windows.Forms.Label
+    Friend WithEvents inm_PGaiDays As GrapeCity.Win.Editors.GcNumber
+    Friend WithEvents DropDownButton5 As GrapeCity.Win.Editors.DropDownButton
+    Friend WithEvents DropDownButton1 As GrapeCity.Win.Editors.DropDownButton
+    Friend WithEvents DropDownButton2 As GrapeCity.Win.Editors.DropDownButton
+    Friend WithEvents idt_PTo As GrapeCity.Win.Editors.GcDateTime
+    Friend WithEvents tab_p_KohiInfo As GrapeCity.Win.Containers.GcTabPage
+    Friend WithEvents PublicExpenseControl As Solratra.Zalvaria.Jigyosyo.UI.Invoice.PublicExpenseControl
+    Friend WithEvents WebBrowser As AxSHDocVw.AxWebBrowser
+    Friend WithEvents idt_PFrom As GrapeCity.Win.Editors.GcDateTime
+    Friend WithEvents grp_HHInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents lbl_Kigo As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIBirthday As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIBirth As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIYKubun As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIYK As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHISex As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIMaleFemale As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIKSNTokurei As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIKSNT As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIYukoKikan As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIStartYMD As System.Windows.Forms.Label
+    Friend WithEvents lbl_HHIEndYMD As System.Windows.Forms.Label
+    Friend WithEvents ctrl_ScreenSwitchControl As Solratra.Zalvaria.Jigyosyo.UI.Invoice.ScreenSwitchControl
+    Friend WithEvents ctrl_Title As Solratra.Zalvaria.Jigyosyo.UI.Invoice.TitleControl
+    Friend WithEvents tab_p_Guide As GrapeCity.Win.Containers.GcTabPage
+    Friend WithEvents tab_Info As GrapeCity.Win.Containers.GcTabControl
+    Friend WithEvents lbl_EraGuide As System.Windows.Forms.Label
+    Friend WithEvents grp_Houmon As System.Windows.Forms.GroupBox
+    Friend WithEvents lbl_EraTitle As System.Windows.Forms.Label
+    Friend WithEvents icmb_PTaisyo As GrapeCity.Win.Editors.GcComboBox
+    Friend WithEvents DropDownButton3 As GrapeCity.Win.Editors.DropDownButton
+    Friend WithEvents lbl_PeriodHeader1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_PeriodHeader4 As System.Windows.Forms.Label
+    Friend WithEvents lbl_PeriodHeader6 As System.Windows.Forms.Label
+    Friend WithEvents icmb_PNyuusyo As GrapeCity.Win.Editors.GcComboBox
+    Friend WithEvents DropDownButton6 As GrapeCity.Win.Editors.DropDownButton
+    Friend WithEvents GcDateValidator1 As GrapeCity.Win.Editors.GcDateTimeValidator
+
+End Class
+End Namespace

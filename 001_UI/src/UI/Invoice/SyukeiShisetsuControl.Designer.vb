@@ -1,0 +1,69 @@
+Namespace UI.Invoice
+Partial Class SyukeiShisetsuControl
+    Inherits System.Windows.Forms.UserControl
+
+    Public WithEvents lbl_Kasan_1 As System.Windows.Forms.Label
+    Public WithEvents lbl_TktKasan_1 As System.Windows.Forms.Label
+    Public WithEvents lbl_KasanFrm_1 As System.Windows.Forms.Label
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents spr_List As System.Windows.Forms.DataGridView
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ctrl_Title As TitleControl
+    Friend WithEvents grp_KouhiKasan As System.Windows.Forms.GroupBox
+    Friend WithEvents btn_SyGuReviseButton As System.Windows.Forms.Button
+    Public WithEvents lbl_Hoken_Kasan As System.Windows.Forms.Label
+    Public WithEvents lbl_Kouhi3_Kasan As System.Windows.Forms.Label
+    Public WithEvents lbl_Kouhi2_Kasan As System.Windows.Forms.Label
+    Public WithEvents lbl_Kouhi1_Kasan As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents inm_Kouhi3_KasanTani_m3 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi2_KasanTani_m3 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi1_KasanTani_m3 As CustomControl.CustomNumber
+    Friend WithEvents inm_Hoken_KasanTani_m3 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi3_KasanTani_m2 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi2_KasanTani_m2 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi1_KasanTani_m2 As CustomControl.CustomNumber
+    Friend WithEvents inm_Hoken_KasanTani_m2 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi3_KasanTani_m1 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi2_KasanTani_m1 As CustomControl.CustomNumber
+    Friend WithEvents inm_Kouhi1_KasanTani_m1 As CustomControl.CustomNumber
+    Friend WithEvents inm_Hoken_KasanTani_m1 As CustomControl.CustomNumber
+    Friend WithEvents icmb_Kasan_m3 As CustomControl.CustomComboBox
+    Friend WithEvents icmb_Kasan_m2 As CustomControl.CustomComboBox
+    Friend WithEvents icmb_Kasan_m1 As CustomControl.CustomComboBox
+    Friend WithEvents Lbl_ToMakeScrollBarShow As System.Windows.Forms.Label
+    Friend WithEvents icmb_Code As CustomControl.CustomComboBox
+    Friend WithEvents grp_Gaku As System.Windows.Forms.GroupBox
+    Friend WithEvents inm_PublicExpenseUserWeightedAmount3 As CustomControl.CustomNumber
+    Friend WithEvents inm_PublicExpenseUserWeightedAmount2 As CustomControl.CustomNumber
+    Friend WithEvents inm_PublicExpenseUserWeightedAmount1 As CustomControl.CustomNumber
+    Friend WithEvents inm_InsuranceUserWeightedAmount As CustomControl.CustomNumber
+    Friend WithEvents inm_PublicExpenseAmountClaimed3 As CustomControl.CustomNumber
+    Friend WithEvents inm_PublicExpenseAmountClaimed2 As CustomControl.CustomNumber
+    Friend WithEvents inm_PublicExpenseAmountClaimed1 As CustomControl.CustomNumber
+    Friend WithEvents inm_InsuranceAmountClaimed As CustomControl.CustomNumber
+    Public WithEvents lbl_UnitPrice As System.Windows.Forms.Label
+    Public WithEvents lbl_GRituHkn As System.Windows.Forms.Label
+    Public WithEvents lbl_GRituKh1 As System.Windows.Forms.Label
+    Public WithEvents lbl_GRituKh2 As System.Windows.Forms.Label
+    Public WithEvents lbl_GRituKh3 As System.Windows.Forms.Label
+    Public WithEvents lbl_GHoken As System.Windows.Forms.Label
+    Public WithEvents lbl_GHeader2 As System.Windows.Forms.Label
+    Public WithEvents lbl_totalUnitage As System.Windows.Forms.Label
+    Public WithEvents lbl_GHeader1 As System.Windows.Forms.Label
+    Public WithEvents lbl_publicExpenseUnitPrice1 As System.Windows.Forms.Label
+    Public WithEvents lbl_TotalLawNo3 As System.Windows.Forms.Label
+    Public WithEvents lbl_TotalLawNo2 As System.Windows.Forms.Label
+    Public WithEvents lbl_TotalLawNo1 As System.Windows.Forms.Label
+    Public WithEvents lbl_publicExpenseUnitPrice2 As System.Windows.Forms.Label
+    Public WithEvents lbl_GHeader4 As System.Windows.Forms.Label
+    Public WithEvents lbl_GHeader5 As System.Windows.Forms.Label
+    Public WithEvents lbl_GHeader3 As System.Windows.Forms.Label
+    Public WithEvents lbl_publicExpenseUnitPrice3 As System.Windows.Forms.Label
+    Public WithEvents lbl_Tani As System.Windows.Forms.Label
+    Friend WithEvents grp_TradingVolume As System.Windows.Forms.GroupBox
+    Friend WithEvents inm_publicExpenseTradingVolumeUserWeightedAmount3 As CustomControl.CustomNumber
+End Class
+End Namespace

@@ -1,0 +1,60 @@
+''' <summary>
+''' Zero-based column positions for the header and detail rows of the returned-claim report.
+''' Header and detail rows share positions 0 to 3, so the first four columns can be read before
+''' the row type is known.
+''' </summary>
+Public Class ReturnEnumerationDefinition
+
+    ''' <summary>
+    ''' 帳票情報ヘッダーの列挙定義
+    ''' </summary>
+    Public Enum ReturnEnumerationHeaders
+        FileFormatRecordKind = 0 'ファイルの形式レコード種別
+        FileFormatRecordNumber = 1 'ファイル形式レコード番号
+        StyleNo = 2 '様式番号
+        ReportKind = 3 '帳票種
+        OfficeNo = 4 '保険者番号
+        OfficeName = 5 '保険者名称
+        ExaminationYM = 6 '審査年月
+        CreateYMD = 7 '作成年月日
+        Page = 8 'ページ
+        InsuranceAssociationName = 9 '保険者の連合名
+    End Enum
+
+    ''' <summary>
+    ''' 明細列挙定義
+    ''' </summary>
+    Public Enum ReturnEnumerationDetails
+
+        FileFormatRecordKind = 0 'ファイルの形式レコード種別
+        FileFormatRecordNumber = 1 'ファイル形式レコード番号
+        StyleNo = 2 '様式番号
+        ReportKind = 3 '帳票種
+        InsuranceNo = 4 '被保険者証等記号
+        InsuranceName = 5 '被保険者名
+        InsuredNo = 6 '被保険者番号
+        UserName = 7 '利用者名
+        Kind = 8 '種別
+        ServiceYM = 9 '受診年月
+        ServiceKindCode = 10 '診療報酬区分コード
+        Unitage = 11 '点数
+        Reason = 12 '査定理由
+        Substance = 13 '内容
+        Remarks = 14 '再送付の有無
+        ''' <summary>
+        ''' This is the only H24 member with a position of its own, after Remarks.
+        ''' </summary>
+        ServiceKomokuCodeH24 = 15 '診療項目コード
+
+        '開発者メモ:H24.6より、列の並びが前回と違う為、添え字としてH24をつけた定数定義を追加
+        UnitageH24 = 11 '点数
+        ''' <summary>
+        ''' UnitageH24 to RemarksH24 reuse 11 to 14, so they are aliases of Unitage to Remarks.
+        ''' Converting one of these values back to a name with ToString may give either name.
+        ''' </summary>
+        ReasonH24 = 12 '査定理由
+        SubstanceH24 = 13 '内容
+        RemarksH24 = 14 '再送付の有無
+    End Enum
+
+End Class

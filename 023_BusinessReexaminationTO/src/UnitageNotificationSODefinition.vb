@@ -1,0 +1,54 @@
+''' <summary>
+''' Column positions for the SO variant of the claim-review notice. The header and detail
+''' positions are identical to UnitageNotificationDefinition.
+''' </summary>
+Public Class UnitageNotificationSODefinition
+
+    ''' <summary>
+    ''' 帳票情報ヘッダーの列挙定義
+    ''' </summary>
+    Public Enum UnitageNotificationSOHeaders
+        FileFormatRecordKind = 0 'ファイルの形式レコード種別
+        FileFormatRecordNumber = 1 'ファイル形式レコード番号
+        StyleNo = 2 '様式番号
+        ReportKind = 3 '帳票種別
+        OfficeNo = 4 '保険者番号
+        OfficeName = 5 '保険者名称
+        ExaminationYM = 6 '審査年月
+        CreateYMD = 7 '作成年月日
+        Page = 8 'ページ
+        InsuranceAssociationName = 9 '保険者の連合名
+        CommitteeName = 10 '委員会名
+        InformativeMatter = 11 '案内文字情報
+    End Enum
+
+    ''' <summary>
+    ''' 明細列挙定義
+    ''' </summary>
+    Public Enum UnitageNotificationSODetails
+
+        FileFormatRecordKind = 0 'ファイルの形式レコード種別
+        FileFormatRecordNumber = 1 'ファイル形式レコード番号
+        StyleNo = 2 '様式番号
+        ReportKind = 3 '帳票種別
+        ''' <summary>
+        ''' Same position as the non-SO layout, so both variants can fill the same
+        ''' UnitageNotificationDetail.
+        ''' </summary>
+        InsuranceNo = 4 '被保険者証等記号   /別表番号
+        InsuredNo = 5 '被保険者番号
+        UserName = 6 '利用者名
+        ServiceYM = 7 '受診年月
+        ServiceKindCode = 8 '診療符号
+        ''' <summary>
+        ''' The item code sits at 9 here but at 15 in ReturnEnumerationSODetails, so the two
+        ''' report kinds cannot share column positions.
+        ''' </summary>
+        ServiceItemCode = 9 '診療項目
+        FluctuationUnitage = 10 '増減単位数
+        AssessmentReason = 11 '査定理由
+        Substance1 = 12 '内容1
+        Substance2 = 13 '内容2
+    End Enum
+
+End Class

@@ -1,0 +1,19 @@
+Namespace Business.Master.Loader
+
+    ''' <summary>
+    ''' 医療マスタファイルからデータを読み込み、ArrayList 返却するクラス
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Interface IMedicalCareMasterFileLoader
+
+        ''' <summary>
+        '''引数に指定されたマスタファイルからデータを読み込み、ArrayList 返却する 
+        ''' </summary>
+        ''' <param name="path">マスタファイルパス</param>
+        ''' <returns>データ</returns>
+        ''' <remarks></remarks>
+        Function Load(ByVal path As String) As IList
+
+    End Interface
+
+End Namespace
