@@ -1,0 +1,40 @@
+''' <summary>
+''' サービスコード検索区分(コードマスタ)のコードと略称を表すTOクラス.
+''' </summary>
+''' <remarks>
+''' ServiceCodeSearchTypeMasterDAOが1行ごとに生成します。
+''' </remarks>
+Public Class ServiceCodeSearchType
+
+    ''' <summary>コード</summary>
+    Private code As String
+    ''' <summary>略称</summary>
+    Private name As String
+
+#Region "コンストラクタ"
+
+    ''' <summary>
+    ''' コンストラクタ
+    ''' </summary>
+    ''' <param name="code">コード</param>
+    ''' <param name="name">略称</param>
+    Public Sub New(ByVal code As String, ByVal name As String)
+        Me.code = code
+        Me.name = name
+    End Sub
+
+#End Region
+
+#Region "取得メソッド"
+
+    Public Function GetCode() As String
+        Return Me.code
+    End Function
+
+    Public Function GetName() As String
+        Return Me.name
+    End Function
+
+#End Region
+
+End Class
