@@ -123,7 +123,7 @@ Public Class DateUtil
                 Exit For
             End If
         Next
-        If i <= erasList.Count() Then
+        If i < erasList.Count() Then
             ' The era year counts from the calendar year of the era start. Start 20190501 and year
             ' 2020 give 2020 + 1 - 2019 = 2.
             gg = dt.Year + 1 - Math.Truncate((DirectCast(erasList(i), JapaneseCalendarINI)).startDate / 10000)

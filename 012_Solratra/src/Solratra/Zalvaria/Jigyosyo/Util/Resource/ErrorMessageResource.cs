@@ -22,7 +22,7 @@ namespace Solratra.Zalvaria.Jigyosyo.Util.Resource {
     public string GetMessage(string key) {
       return GetMessage(key, null);
     }
-    public string GetMessage(string key, System.Object[] @params) {
+    public string GetMessage(string key, params System.Object[] @params) {
       string message = resourceManager.GetString(key);      
       if (message == null) {
         ResourceNotFoundException c = new ResourceNotFoundException("該当するリソースは見つかりません。[key=" + key + "]", key);
