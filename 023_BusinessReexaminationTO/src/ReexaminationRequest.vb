@@ -1,5 +1,6 @@
 Imports Business.ControlMaster
 Imports Business.ControlMaster.TO
+Namespace Global.Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 
 ''' <summary>
 ''' 再審査依頼共通転送オブジェクト
@@ -249,3 +250,4 @@ Public Class ReexaminationRequest
 #End Region
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace Global.Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 ''' <summary>
 ''' Zero-based column positions for the header and detail rows of the returned-claim report.
 ''' Header and detail rows share positions 0 to 3, so the first four columns can be read before
@@ -19,6 +20,12 @@ Public Class ReturnEnumerationDefinition
         CreateYMD = 7 '作成年月日
         Page = 8 'ページ
         InsuranceAssociationName = 9 '保険者の連合名
+        '開発者メモ:返戻内訳書一覧表の出力(ReturnEnumerationReportWrite)が読む列名
+        InsurerNumber = 4 '保険者番号
+        InsurerName = 5 '保険者名
+        ExaminationYearMonth = 6 '審査年月
+        LimitOfTreatmentYM = 7 '処理期限年月日
+        ReturnCount = 8 '返戻件数
     End Enum
 
     ''' <summary>
@@ -55,6 +62,19 @@ Public Class ReturnEnumerationDefinition
         ReasonH24 = 12 '査定理由
         SubstanceH24 = 13 '内容
         RemarksH24 = 14 '再送付の有無
+        '開発者メモ:返戻内訳書一覧表の出力が読む列名(15項目の様式は14まで、63の様式は継続区分15まで)
+        Number = 4 'No
+        ClientName = 5 '利用者名
+        BirthdayEra = 7 '生年月日元号
+        BirthDay = 8 '生年月日
+        ServiceYearMonth = 9 'サービス年月
+        FixedCount = 10 '回数
+        ReturnMaterial1 = 11 '返戻理由
+        ReturnMaterial2 = 12 '返戻資材
+        ReturnMaterial3 = 13 '返戻資材
+        Memo = 14 'メモ
+        ContinuationDivision = 15 '継続区分
     End Enum
 
 End Class
+End Namespace

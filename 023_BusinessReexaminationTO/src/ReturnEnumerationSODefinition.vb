@@ -1,3 +1,4 @@
+Namespace Global.Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 ''' <summary>
 ''' Column positions for the SO variant of the returned-claim report. The header positions match
 ''' ReturnEnumerationHeaders one for one.
@@ -18,6 +19,12 @@ Public Class ReturnEnumerationSODefinition
         CreateYMD = 7 '作成年月日
         Page = 8 'ページ
         InsuranceAssociationName = 9 '保険者の連合名
+        '開発者メモ:返戻内訳書一覧表の出力(ReturnEnumerationSOReportWrite)が読む列名
+        InsurerNumber = 4 '保険者番号
+        InsurerName = 5 '保険者名
+        ExaminationYearMonth = 6 '審査年月
+        LimitOfTreatmentYM = 7 '処理期限年月日
+        ReturnCount = 8 '返戻件数
     End Enum
 
     ''' <summary>
@@ -49,7 +56,20 @@ Public Class ReturnEnumerationSODefinition
         ''' ServiceKomokuCodeH24 takes in the other layout.
         ''' </summary>
         ServiceItemCode = 15 'サービスコード
+        '開発者メモ:返戻内訳書一覧表の出力が読む列名
+        Number = 4 'No
+        ClientName = 5 '利用者名
+        BirthdayEra = 7 '生年月日元号
+        BirthDay = 8 '生年月日
+        ServiceYearMonth = 9 'サービス年月
+        Count = 10 '回数
+        ReturnMaterial1 = 11 '返戻理由
+        ReturnMaterial2 = 12 '返戻資材
+        ReturnMaterial3 = 13 '返戻資材
+        Memo = 14 'メモ
+        ContinuationDivision = 15 '継続区分
 
     End Enum
 
 End Class
+End Namespace

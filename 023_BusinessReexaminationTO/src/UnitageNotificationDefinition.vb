@@ -1,3 +1,4 @@
+Namespace Global.Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 ''' <summary>
 ''' Column positions for the claim-review notice. The header adds CommitteeName and
 ''' InformativeMatter after the fields shared with the returned-claim header.
@@ -20,6 +21,14 @@ Public Class UnitageNotificationDefinition
         InsuranceAssociationName = 9 '保険者の連合名
         CommitteeName = 10 '委員会名
         InformativeMatter = 11 '案内文字情報
+        '開発者メモ:単位数お知らせの出力(UnitageNotificationReportWrite)が読む列名
+        HubunNo = 4 '発文番号
+        DaityoSbts = 5 '台帳種別
+        ShoriYm = 6 '処理年月
+        OofurikomiYmd = 7 'お振込年月日
+        ShiharDaihyo = 8 '支払代表
+        ShiharDaihyoTnsk = 9 '支払代表(続き)
+        ShiharGaiyou = 10 '支払概要
     End Enum
 
     ''' <summary>
@@ -49,6 +58,15 @@ Public Class UnitageNotificationDefinition
         AssessmentReason = 11 '査定理由
         Substance1 = 12 '内容1
         Substance2 = 13 '内容2
+        '開発者メモ:単位数お知らせの出力(UnitageNotificationReportWrite)が読む列名
+        StyleName = 4 '様式名称
+        KashoContentsName = 8 '箇所内容名称
+        SsSisetuContentsName = 9 '施設内容名称
+        Unitage = 10 '単位数
+        SinryoKaName = 11 '診療科名称
+        SinryoKaData = 12 '診療科データ
+        RecapitulationData = 13 '摘要データ
     End Enum
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace Global.Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 ''' <summary>
 ''' 返戻通知帳票の明細転送オブジェクト
 ''' </summary>
@@ -296,3 +297,4 @@ Public Class UnitageNotificationDetail
 #End Region
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace Global.Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 ''' <summary>
 ''' 返戻通知帳票のヘッダー転送オブジェクト
 ''' </summary>
@@ -197,3 +198,4 @@ Public Class UnitageNotificationHeader
 #End Region
 
 End Class
+End Namespace
