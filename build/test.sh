@@ -10,7 +10,7 @@ set +e
 # The program runs with its Application folder as the current directory (DateUtil reads
 # JapaneseCalendar.ini from there), so the tests do too.
 (cd testroot/Application && xvfb-run -a -s "-screen 0 1280x1024x24" \
-  mono xunit.console.exe Kaigo.Tests.dll -noshadow -xml ../results.xml) 2>&1 | tee "$out"
+  mono xunit.console.exe Kaigo.Tests.dll -noshadow -parallel none -xml ../results.xml) 2>&1 | tee "$out"
 rc=${PIPESTATUS[0]}
 set -e
 python3 - testroot/results.xml <<'PY'

@@ -93,7 +93,7 @@ Public Class MaintenanceManager
 
         ' The current database is copied to the work folder before it is deleted, so the Catch
         ' block can put it back if extraction fails.
-        FileManipulator.CopyFiles(dbFile, workDir, True)
+        FileManipulator.CopyFiles({dbFile}, workDir, True)
         FileManipulator.DeleteFile(dbFile)
 
         Try
@@ -105,7 +105,7 @@ Public Class MaintenanceManager
         Catch ex As Exception
             ' Puts the saved copy back over whatever partial file extraction may have left in the
             ' DB folder, then rethrows.
-            FileManipulator.MoveFiles(workFile, dbDir, True)
+            FileManipulator.MoveFiles({workFile}, dbDir, True)
             LogUtil.WriteLog(ex, "リストアファイル名：" & restorePath & restoreFileName)
             Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN011"), ex)
         End Try
@@ -239,7 +239,7 @@ Public Class MaintenanceManager
             ' The archive is built in the work folder and then moved, so the backup folder never
             ' holds a half-written archive.
             ArchiverFactory.GetLzhArchiver.Archive(dbDir & MDBFileName, workDir & backupFileName)
-            FileManipulator.MoveFiles(workDir & backupFileName, backupDir, True)
+            FileManipulator.MoveFiles({workDir & backupFileName}, backupDir, True)
         Catch ex As ArchiveException
             LogUtil.WriteLog(ex, Nothing)
             Throw New BusinessException(ex.Message, ex)

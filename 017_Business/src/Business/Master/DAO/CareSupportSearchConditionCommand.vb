@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Text
 
 
-Namespace Business.Master.DAO
+Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
     ''' <summary>
     ''' Builds the care-support fee lookup from a service kind, a yyyyMM service month and the

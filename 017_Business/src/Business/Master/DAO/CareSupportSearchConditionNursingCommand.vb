@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Text
 
 
-Namespace Business.Master.DAO
+Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
     ''' <summary>
     ''' Builds the nursing care-support lookup; some placeholders exist only for some condition

@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Text
 
 
-Namespace Business.Master.DAO
+Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
     ''' <summary>
     ''' Lookup for the newer care-support rules; part of its WHERE clause is a bracket of AND

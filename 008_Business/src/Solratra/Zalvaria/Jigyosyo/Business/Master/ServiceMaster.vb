@@ -2500,7 +2500,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
                     dao.UpdateServiceMasterMsttnuKbn(tran, "1")
                 End If
 
-                dao.UpdateMasterUseStatusInfo2(tran, 1)
+                dao.UpdateMasterUseStatusInfo2(tran, 1, Nothing)
                 tran.Commit()
                 ' Same result codes as MoveSeikiMasterIntoHikae: 1 after Commit, 2 from either
                 ' catch block.

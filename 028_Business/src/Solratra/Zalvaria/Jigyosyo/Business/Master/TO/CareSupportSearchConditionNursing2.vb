@@ -34,6 +34,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         Private nakayama As String
         Private zaitaku As String
         Private fukugo As String
+        Private eldabuNotadmini As String = String.Empty
+        Private smbuild As String = String.Empty
+        Private workNotPlan As String = String.Empty
 
         ''' <summary>
         ''' デフォルトコンストラクタ
@@ -182,6 +185,18 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
 
         Public Function GetFukugo() As String
             Return fukugo
+        End Function
+
+        Public Function GetEldabuNotadmini() As String
+            Return eldabuNotadmini
+        End Function
+
+        Public Function GetSmbuild() As String
+            Return smbuild
+        End Function
+
+        Public Function GetWorkNotPlan() As String
+            Return workNotPlan
         End Function
     End Class
 

@@ -686,6 +686,21 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         Complete = 3
         ' “取込みエラー”の状態
         Failer = 9
+
+        ' The names below are the ones the callers use for these states.
+        READ_FILE = Loading
+        STATE_READING = Loading
+        ReadStart = Loading
+        CONNECT_DB = Importing
+        UPDATE_DATABASE = Importing
+        STATE_WRITING = Importing
+        ReadComp = Importing
+        LOADED = Complete
+        FINISHED = Complete
+        STATE_FINISH = Complete
+        ROLLBACK = Failer
+        STATE_ERROR = Failer
+        [Error] = Failer
     End Enum
     '**********************************************************
     ' サービス取込み時結果

@@ -482,9 +482,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
 			' 性別
 			If DBUtil.ToStr(dataReader.Item("DB_SEX_COD")).Equals("1") Then
-				userInfo.SetGender(User.Gender.MALE)
+				userInfo.SetGender(User.Gender.Man)
 			Else
-				userInfo.SetGender(User.Gender.FEMALE)
+				userInfo.SetGender(User.Gender.Women)
 			End If
 
 			' 特定地域加算フラグ
@@ -689,15 +689,15 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 			End If
 			service.SetSupportOfficeNo(DBUtil.ToStr(dataReader.Item("DB_KYTCASJGS_BAN")))  '指定居宅介護支援事業所コード
 			service.SetOldMeasure(DBUtil.ToStr(dataReader.Item("DB_OLDSOTNYS_COD")).Equals("2")) '有料老人ホーム設置者 経過措置
-			service.SetTargetForm(UserService.TargetForm.A1, DBUtil.ToStr(dataReader.Item("DB_Y02TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A2, DBUtil.ToStr(dataReader.Item("DB_Y03TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A3, DBUtil.ToStr(dataReader.Item("DB_Y04TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A4, DBUtil.ToStr(dataReader.Item("DB_Y05TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A5, DBUtil.ToStr(dataReader.Item("DB_Y06TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.AM, DBUtil.ToStr(dataReader.Item("DB_Y07TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A6, DBUtil.ToStr(dataReader.Item("DB_Y08TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A7, DBUtil.ToStr(dataReader.Item("DB_Y09TSY_FLG")).Equals("1"))
-			service.SetTargetForm(UserService.TargetForm.A8, DBUtil.ToStr(dataReader.Item("DB_Y10TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No2Form, DBUtil.ToStr(dataReader.Item("DB_Y02TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No3Form, DBUtil.ToStr(dataReader.Item("DB_Y03TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No4Form, DBUtil.ToStr(dataReader.Item("DB_Y04TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No5Form, DBUtil.ToStr(dataReader.Item("DB_Y05TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No6Form, DBUtil.ToStr(dataReader.Item("DB_Y06TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.BenefitForm, DBUtil.ToStr(dataReader.Item("DB_Y07TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No8Form, DBUtil.ToStr(dataReader.Item("DB_Y08TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No9Form, DBUtil.ToStr(dataReader.Item("DB_Y09TSY_FLG")).Equals("1"))
+			service.SetTargetForm(UserService.TargetForm.No10Form, DBUtil.ToStr(dataReader.Item("DB_Y10TSY_FLG")).Equals("1"))
 
 			Return service
 

@@ -1926,49 +1926,49 @@ Public Class UserLedgerDAO
         Else
             command.Parameters.Add(New OleDbParameter("DB_OLDSOTNYS_COD", "1"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form2) Then
+        If service.IsTargetForm(UserService.TargetForm.No2Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y02TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y02TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form3) Then
+        If service.IsTargetForm(UserService.TargetForm.No3Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y03TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y03TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form4) Then
+        If service.IsTargetForm(UserService.TargetForm.No4Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y04TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y04TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form5) Then
+        If service.IsTargetForm(UserService.TargetForm.No5Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y05TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y05TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form6) Then
+        If service.IsTargetForm(UserService.TargetForm.No6Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y06TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y06TSY_FLG", "0"))
         End If
-        ' Form1 is stored in DB_Y07TSY_FLG, and Form7 to Form9 go to Y08 to Y10.
+        ' BenefitForm is stored in DB_Y07TSY_FLG, and No8Form to No10Form go to Y08 to Y10.
         ' AssembleUserService reads them back with the same mapping.
-        If service.IsTargetForm(UserService.TargetForm.Form1) Then
+        If service.IsTargetForm(UserService.TargetForm.BenefitForm) Then
             command.Parameters.Add(New OleDbParameter("DB_Y07TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y07TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form7) Then
+        If service.IsTargetForm(UserService.TargetForm.No8Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y08TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y08TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form8) Then
+        If service.IsTargetForm(UserService.TargetForm.No9Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y09TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y09TSY_FLG", "0"))
         End If
-        If service.IsTargetForm(UserService.TargetForm.Form9) Then
+        If service.IsTargetForm(UserService.TargetForm.No10Form) Then
             command.Parameters.Add(New OleDbParameter("DB_Y10TSY_FLG", "1"))
         Else
             command.Parameters.Add(New OleDbParameter("DB_Y10TSY_FLG", "0"))
@@ -2147,7 +2147,7 @@ Public Class UserLedgerDAO
         If DBUtil.ToStr(dataReader("DB_SEX_COD")).Equals("1") Then
             user.SetGender(User.Gender.Man)
         Else
-            user.SetGender(User.Gender.Woman)
+            user.SetGender(User.Gender.Women)
         End If
         ' Only "1" sets the flag. The insert and update setters write "1" or "0".
         user.SetSpecialAreaAdder(DBUtil.ToStr(dataReader("DB_TBTIKKSNX_FLG")).Equals("1"))
@@ -2216,26 +2216,26 @@ Public Class UserLedgerDAO
         service.SetCreationDate(DBUtil.ToStr(dataReader("DB_KYTSVPMAK_YMD")))
         ' Only "2" counts as old measure, mirroring the insert setter.
         service.SetOldMeasure(DBUtil.ToStr(dataReader("DB_OLDSOTNYS_COD")).Equals("2"))
-        service.SetTargetForm(UserService.TargetForm.Form2, _
+        service.SetTargetForm(UserService.TargetForm.No2Form, _
             DBUtil.ToStr(dataReader("DB_Y02TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form3, _
+        service.SetTargetForm(UserService.TargetForm.No3Form, _
             DBUtil.ToStr(dataReader("DB_Y03TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form4, _
+        service.SetTargetForm(UserService.TargetForm.No4Form, _
             DBUtil.ToStr(dataReader("DB_Y04TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form5, _
+        service.SetTargetForm(UserService.TargetForm.No5Form, _
             DBUtil.ToStr(dataReader("DB_Y05TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form6, _
+        service.SetTargetForm(UserService.TargetForm.No6Form, _
             DBUtil.ToStr(dataReader("DB_Y06TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form7, _
+        service.SetTargetForm(UserService.TargetForm.No8Form, _
             DBUtil.ToStr(dataReader("DB_Y08TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form8, _
+        service.SetTargetForm(UserService.TargetForm.No9Form, _
             DBUtil.ToStr(dataReader("DB_Y09TSY_FLG")).Equals("1"))
-        service.SetTargetForm(UserService.TargetForm.Form9, _
+        service.SetTargetForm(UserService.TargetForm.No10Form, _
             DBUtil.ToStr(dataReader("DB_Y10TSY_FLG")).Equals("1"))
-        ' Form1 is read from DB_Y07TSY_FLG, and Form7 to Form9 from Y08 to Y10, mirroring
+        ' BenefitForm is read from DB_Y07TSY_FLG, and No8Form to No10Form from Y08 to Y10, mirroring
         ' SetInsertUserServiceParameters. Moving any of these mappings on one side alone swaps
         ' flags between forms on every save and load.
-        service.SetTargetForm(UserService.TargetForm.Form1, _
+        service.SetTargetForm(UserService.TargetForm.BenefitForm, _
             DBUtil.ToStr(dataReader("DB_Y07TSY_FLG")).Equals("1"))
         service.SetContractDate(DBUtil.ToStr(dataReader("DB_RYSKYK_YMD")))
 

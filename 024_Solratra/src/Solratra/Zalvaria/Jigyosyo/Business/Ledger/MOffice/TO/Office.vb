@@ -37,6 +37,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
             Delete = 2      'さくじょ
             Down = 3        '一覧から選択
             Other = 4       '新規で入力済みのデータ
+            ' 呼び出し側で使われている名前
+            Add = Create
+            updateModule = Update
         End Enum
 
         ''' <summary>事業所番号を返す</summary>
