@@ -1243,6 +1243,45 @@ CREATE TABLE T9MST05 (
   PRIMARY KEY (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD)
 );
 
+-- T3JSH01: burden of the users of the municipal subsidy claim (市町村助成費 負担額対象者),
+-- Business.Promotion MunicipalityPromotionDAO (src/Business.Promotion/DAO).
+-- One row per office, service kind, claim month and user (insured + insurer) and service month.
+-- MunicipalityPromotion.CreateMonthlyInfo fills a claim month from the saved invoices' social-welfare
+-- reductions (T3RED01 of the invoices whose claim year T3INF01.DB_SKY_YMM is that month; name from
+-- T2RYS01); RiyousyaFutangakuForm registers / deletes rows (kept by ModifyMonthlyInfo), JoseihiControl's
+-- Clear deletes the month (RemoveMonthlyInfo). The amount columns have the names and meaning of T3RED01.
+CREATE TABLE T3JSH01 (
+  DB_JGS_BAN TEXT COLLATE NOCASE,        -- 事業所番号 (login office)
+  DB_SVSSYU_COD TEXT COLLATE NOCASE,     -- サービス種類コード
+  DB_SKY_YMM TEXT COLLATE NOCASE,        -- 請求月 (yyyymm, UserPromotion.CalcMonth)
+  DB_HHS_BAN TEXT COLLATE NOCASE,        -- 被保険者番号
+  DB_PWI_BAN TEXT COLLATE NOCASE,        -- 保険者番号 ("00" + 6 digits)
+  DB_SVSTKY_YMM TEXT COLLATE NOCASE,     -- サービス提供年月 (yyyymm)
+  DB_YSK_BAN TEXT COLLATE NOCASE,        -- 様式番号 (of the invoice; the reduction list is per style)
+  DB_NAM_KNJ TEXT COLLATE NOCASE,        -- 利用者氏名
+  DB_SKYHKN_COD TEXT COLLATE NOCASE,     -- 請求先保険者番号 ("00" + 6 digits; NULL: no reduction)
+  DB_RED_PER INTEGER,                    -- 軽減率 (per mille: 25.0% = 250)
+  DB_ALLFTN_GAK INTEGER,                 -- 利用者負担額 通常サービス
+  DB_EATFTN_GAK INTEGER,                 -- 利用者負担額 食費・居住費
+  DB_SIPFTN_GAK INTEGER,                 -- 利用者負担額 特定入所者
+  DB_RED_GAK INTEGER,                    -- 軽減額 通常サービス
+  DB_EATRED_GAK INTEGER,                 -- 軽減額 食費・居住費
+  DB_SIPRED_GAK INTEGER,                 -- 軽減額 特定入所者
+  DB_BIK_KNJ TEXT COLLATE NOCASE,        -- 備考
+  PRIMARY KEY (DB_JGS_BAN, DB_SVSSYU_COD, DB_SKY_YMM, DB_HHS_BAN, DB_PWI_BAN, DB_SVSTKY_YMM)
+);
+
+-- T3CPL01: care plans loaded for the service-end confirmation (Business.CarePlan CarePlanDAO).
+CREATE TABLE T3CPL01 (
+  DB_TSY_YMM TEXT COLLATE NOCASE,        -- 対象年月
+  DB_PWI_BAN TEXT COLLATE NOCASE,        -- 保険者番号
+  DB_HHS_BAN TEXT COLLATE NOCASE,        -- 被保険者番号
+  DB_SVSSYU_COD TEXT COLLATE NOCASE,     -- サービス種類コード
+  DB_JGS_BAN TEXT COLLATE NOCASE,        -- 事業所番号
+  DB_TKYSTA_YMM TEXT COLLATE NOCASE,     -- 適用開始年月
+  DB_TKYEND_YMM TEXT COLLATE NOCASE      -- 適用終了年月
+);
+
 -- T1MST01TEMP / T1MST04TEMP / T1MST05TEMP are created at run time by SELECT * INTO and dropped again.
 -- Other-version only tables (not used by the own code):
 --   T0SET02 (DB_SET02_KBN TEXT, DB_SET02_COD TEXT, DB_TKYEND_YMM TEXT)  SELECT DB_TKYEND_YMM ... WHERE DB_SET02_KBN='N001' AND DB_SET02_COD=?

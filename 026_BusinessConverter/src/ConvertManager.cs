@@ -4,17 +4,17 @@ using System.Data;
 using System.IO;
 using System.Runtime.InteropServices;
 using System.Text;
-using Business.Converter.DAO;
-using Business.Ledger.MInsurance.DAO;
-using Business.Ledger.MOffice.DAO;
-using Business.Ledger.MUser.DAO;
-using DAO;
-using Util.Info;
-using Util.Logger;
-using Util.Resource;
+using Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO;
+using Solratra.Zalvaria.Jigyosyo.Business.Ledger.MInsurance.DAO;
+using Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.DAO;
+using Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.DAO;
+using Solratra.Zalvaria.Jigyosyo.DAO;
+using Solratra.Zalvaria.Jigyosyo.Util.Info;
+using Solratra.Zalvaria.Jigyosyo.Util.Logger;
+using Solratra.Zalvaria.Jigyosyo.Util.Resource;
 
 
-namespace Business.Converter {
+namespace Solratra.Zalvaria.Jigyosyo.Business.Converter {
 
 	/// <summary>  
 	/// か2.1.2のデータベースを変換する機能です。
@@ -192,7 +192,7 @@ namespace Business.Converter {
 				// Only the first office whose number equals the login number becomes the billing
 				// client. If none matches, no office is marked.
 				if (office.GetOfficeNo().Equals(loginNo)) {
-					office.SetOfficeKind("1");
+					office.SetOwnOffice(true);
 					break;
 				}
 			}
