@@ -33,6 +33,8 @@ Namespace Business
                 items.Sort(StringComparer.Ordinal)
                 Assert.Equal("1111:身体介護１:163,1211:身体介護２:258", String.Join(",", items))
                 Assert.Equal("20240401", master.GetLoadedDate())
+                ' マスタ種別区分 is the number of the service type, which the searches by type compare with.
+                Assert.Equal(2L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM T1MST01 WHERE DB_MSTSBT_KBN = '1'")))
             End Using
         End Sub
 

@@ -48,13 +48,13 @@ Namespace Business
                 Next
                 Assert.Equal("中央ケアセンター本館", stored.GetOfficeName())
                 Assert.Equal("2階", stored.GetOfficeAddress().GetAddress2())
-                Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM T2JGY03 WHERE DB_JGS_BAN = '1300000001'")))
+                Assert.Equal(2L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM T2JGY03 WHERE DB_JGS_BAN = '1300000001'")))
 
                 ledger.RemoveOffice(found)
 
                 Assert.Throws(Of BusinessException)(Sub() ledger.GetOffice("1300000001"))
                 Assert.Equal(count, ledger.GetOfficeCount())
-                Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM T2JGY02 WHERE DB_JGS_BAN = '1300000001'")))
+                Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM T2JGY02 WHERE DB_JGS_BAN = '1300000001'")))
             End Using
         End Sub
 
@@ -69,7 +69,7 @@ Namespace Business
             Using New SavedDatabase()
                 Dim ledger As OfficeLedger = OfficeLedger.GetInstance()
                 Dim count As Integer = ledger.GetOfficeCount()
-                Execute("INSERT INTO T2JGY02 (DB_JGS_BAN, DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM) VALUES ('1300000002', '43', '202404', '999999')")
+                SavedDatabase.Execute("INSERT INTO T2JGY02 (DB_JGS_BAN, DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM) VALUES ('1300000002', '43', '202404', '999999')")
 
                 Dim ex As DAOException = Assert.Throws(Of DAOException)(
                     Sub() ledger.RegistOffice(NewOffice("1300000002", "北ケアセンター")))
@@ -96,28 +96,6 @@ Namespace Business
             manager.SetCareManagerName("介護 太郎")
             office.AddCareManager(manager)
             Return office
-        End Function
-
-        Private Shared Sub Execute(ByVal sql As String)
-            Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
-            Try
-                Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = sql
-                cmd.ExecuteNonQuery()
-            Finally
-                con.Close()
-            End Try
-        End Sub
-
-        Private Shared Function Scalar(ByVal sql As String) As Object
-            Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
-            Try
-                Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = sql
-                Return cmd.ExecuteScalar()
-            Finally
-                con.Close()
-            End Try
         End Function
 
     End Class
