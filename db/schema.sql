@@ -1282,8 +1282,117 @@ CREATE TABLE T3CPL01 (
   DB_TKYEND_YMM TEXT COLLATE NOCASE      -- 適用終了年月
 );
 
+-- Benefit-management forms (給付管理票) and care-support invoices style 7 / 7-2 (様式第七・七の二):
+-- the tables of src/Benefit.Data (Business.Benefit.DAO). Style 7-3 (様式第七の三, style no. 28) is kept
+-- in the invoice tables (T3KHN01, T3MEI01, T3SYU01) through the invoice DAOs; no table of its own.
+-- Every form belongs to a claim year (T3INF01) by office, service month and claim number
+-- (DB_JGS_BAN, DB_SVSTKY_YMM = T3INF01.DB_TSY_YMM, DB_SKYYMMJUN_BAN): benefit forms to code 8121,
+-- style 7 / 7-2 invoices to code 7111. The key is the invoice key (as T3KHN01): office, service month,
+-- claim number, style no., insured no., insurer no.
+
+-- T3KYU01: benefit-management form, basic info (BenefitBasicInfoDAO; style no. 13)
+CREATE TABLE T3KYU01 (
+  DB_JGS_BAN TEXT COLLATE NOCASE,          -- 事業所番号
+  DB_SVSTKY_YMM TEXT COLLATE NOCASE,       -- サービス提供年月 (yyyymm)
+  DB_SKYYMMJUN_BAN INTEGER,                -- 請求年月順番号
+  DB_YSK_BAN TEXT COLLATE NOCASE,          -- 様式番号
+  DB_HHS_BAN TEXT COLLATE NOCASE,          -- 被保険者番号
+  DB_PWI_BAN TEXT COLLATE NOCASE,          -- 保険者番号
+  DB_MAKKBN_COD TEXT COLLATE NOCASE,       -- 給付管理票作成区分コード (1 新規, 2 修正, 3 取消)
+  DB_MAK_YMD TEXT COLLATE NOCASE,          -- 給付管理票作成年月日 (yyyymmdd)
+  DB_SBTKBN_COD TEXT COLLATE NOCASE,       -- 給付管理票種別区分コード (1 居宅介護支援, 2 介護予防支援)
+  DB_KYTSVPMAK_KBN TEXT COLLATE NOCASE,    -- 居宅サービス計画作成区分
+  DB_YKGJTIKBN_COD TEXT COLLATE NOCASE,    -- 要介護状態区分コード
+  DB_ATVSTA_YMD TEXT COLLATE NOCASE,       -- 認定有効期間 開始年月日
+  DB_ATVEND_YMD TEXT COLLATE NOCASE,       -- 認定有効期間 終了年月日
+  DB_CAREMANE_BAN TEXT COLLATE NOCASE,     -- 担当介護支援専門員番号
+  DB_ITKJGS_BAN TEXT COLLATE NOCASE,       -- 委託先事業所番号
+  DB_ITKCAREMANE_BAN TEXT COLLATE NOCASE,  -- 委託先担当介護支援専門員番号
+  PRIMARY KEY (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN)
+);
+
+-- T3KYU02: benefit-management form, detail rows (BenefitDetailInfoDAO)
+CREATE TABLE T3KYU02 (
+  DB_JGS_BAN TEXT COLLATE NOCASE,
+  DB_SVSTKY_YMM TEXT COLLATE NOCASE,
+  DB_SKYYMMJUN_BAN INTEGER,
+  DB_YSK_BAN TEXT COLLATE NOCASE,
+  DB_HHS_BAN TEXT COLLATE NOCASE,
+  DB_PWI_BAN TEXT COLLATE NOCASE,
+  DB_MSIJHOJUN_BAN INTEGER,                -- 明細行番号 (1..; the totals row is 99 in T3KYU03)
+  DB_SVSJGS_BAN TEXT COLLATE NOCASE,       -- サービス事業所番号
+  DB_JGSNAM_KNJ TEXT COLLATE NOCASE,       -- サービス事業所名
+  DB_SITKJNJGS_KBN TEXT COLLATE NOCASE,    -- 指定／基準該当等事業所区分 (code list A005)
+  DB_SVSSYU_COD TEXT COLLATE NOCASE,       -- サービス種類コード
+  DB_SVSSYURYK_KNJ TEXT COLLATE NOCASE,    -- サービス種類名
+  DB_KYFKKK_TNI INTEGER,                   -- 給付計画単位数
+  PRIMARY KEY (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_MSIJHOJUN_BAN)
+);
+
+-- T3KYU03: benefit-management form, totals row (BenefitTerminalInfoDAO)
+CREATE TABLE T3KYU03 (
+  DB_JGS_BAN TEXT COLLATE NOCASE,
+  DB_SVSTKY_YMM TEXT COLLATE NOCASE,
+  DB_SKYYMMJUN_BAN INTEGER,
+  DB_YSK_BAN TEXT COLLATE NOCASE,
+  DB_HHS_BAN TEXT COLLATE NOCASE,
+  DB_PWI_BAN TEXT COLLATE NOCASE,
+  DB_KBNSKYLMT_GAK INTEGER,                -- 居宅サービス計画における支給限度額
+  DB_SITSVSSKI_TNI INTEGER,                -- 指定サービス分小計
+  DB_KJNSVSSKI_TNI INTEGER,                -- 基準該当サービス分小計
+  DB_KYFKKKGKI_TNI INTEGER,                -- 給付計画合計単位数
+  PRIMARY KEY (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN)
+);
+
+-- T3SV701: care-support invoice style 7 (InvoiceSevenInfoDAO; style no. 12 / 24), one row per invoice
+CREATE TABLE T3SV701 (
+  DB_JGS_BAN TEXT COLLATE NOCASE,
+  DB_SVSTKY_YMM TEXT COLLATE NOCASE,
+  DB_SKYYMMJUN_BAN INTEGER,
+  DB_YSK_BAN TEXT COLLATE NOCASE,
+  DB_HHS_BAN TEXT COLLATE NOCASE,
+  DB_PWI_BAN TEXT COLLATE NOCASE,
+  DB_YKGJTIKBN_COD TEXT COLLATE NOCASE,    -- 要介護状態区分コード
+  DB_ATVSTA_YMD TEXT COLLATE NOCASE,       -- 認定有効期間 開始年月日
+  DB_ATVEND_YMD TEXT COLLATE NOCASE,       -- 認定有効期間 終了年月日
+  DB_FTS_BAN TEXT COLLATE NOCASE,          -- 負担者番号
+  DB_JKS_BAN TEXT COLLATE NOCASE,          -- 受給者番号
+  DB_CAREMANE_BAN TEXT COLLATE NOCASE,     -- 担当介護支援専門員番号
+  DB_SVS_COD TEXT COLLATE NOCASE,          -- サービスコード (種類2桁+項目)
+  DB_TNI_TNI INTEGER,                      -- 単位数
+  DB_TNI_TNK INTEGER,                      -- 単位数単価 (1/100円)
+  DB_SKY_GAK INTEGER,                      -- 請求額
+  DB_SUM_MEM TEXT COLLATE NOCASE,          -- 摘要
+  PRIMARY KEY (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN)
+);
+
+-- T3SV702: care-support invoice style 7-2 (InvoiceSevenInfoDAO), one row per service number
+CREATE TABLE T3SV702 (
+  DB_JGS_BAN TEXT COLLATE NOCASE,
+  DB_SVSTKY_YMM TEXT COLLATE NOCASE,
+  DB_SKYYMMJUN_BAN INTEGER,
+  DB_YSK_BAN TEXT COLLATE NOCASE,
+  DB_HHS_BAN TEXT COLLATE NOCASE,
+  DB_PWI_BAN TEXT COLLATE NOCASE,
+  DB_YKGJTIKBN_COD TEXT COLLATE NOCASE,
+  DB_ATVSTA_YMD TEXT COLLATE NOCASE,
+  DB_ATVEND_YMD TEXT COLLATE NOCASE,
+  DB_FTS_BAN TEXT COLLATE NOCASE,
+  DB_JKS_BAN TEXT COLLATE NOCASE,
+  DB_CAREMANE_BAN TEXT COLLATE NOCASE,
+  DB_SVS_COD TEXT COLLATE NOCASE,
+  DB_TNI_TNI INTEGER,
+  DB_TNI_TNK INTEGER,
+  DB_SKY_GAK INTEGER,
+  DB_SUM_MEM TEXT COLLATE NOCASE,
+  DB_SVS_BAN TEXT COLLATE NOCASE,          -- サービス番号 ("99" = the row StyleInvoiceSeven2 starts with)
+  DB_DAYKAI_SUU INTEGER,                   -- 回数
+  DB_SVS_TNI INTEGER,                      -- サービス単位数
+  DB_SVSGKI_TNI INTEGER,                   -- サービス単位数合計
+  PRIMARY KEY (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_SVS_BAN)
+);
+
 -- T1MST01TEMP / T1MST04TEMP / T1MST05TEMP are created at run time by SELECT * INTO and dropped again.
 -- Other-version only tables (not used by the own code):
 --   T0SET02 (DB_SET02_KBN TEXT, DB_SET02_COD TEXT, DB_TKYEND_YMM TEXT)  SELECT DB_TKYEND_YMM ... WHERE DB_SET02_KBN='N001' AND DB_SET02_COD=?
 --   T1MST07 (DB_SVSSYU_COD TEXT, DB_SVSKMK_COD TEXT, ...)          SELECT COUNT(*) ... WHERE DB_SVSSYU_COD=? AND DB_SVSKMK_COD=?
--- Tables of DAOs missing from the checkout (Benefit*DAO, InvoiceSeven*DAO) are not known yet.
