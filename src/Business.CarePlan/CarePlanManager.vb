@@ -41,4 +41,25 @@ Public Class CarePlanManager
         End Try
     End Function
 
+    ''' <summary>
+    ''' 対象年月に読み込まれているケアプラン登録明細を保険者番号順に返す。
+    ''' </summary>
+    ''' <param name="targetMonth">対象年月（YYYYMM）</param>
+    ''' <returns>CarePlanRegistDetail のリスト。ない場合は空</returns>
+    Public Function GetRegistDetails(ByVal targetMonth As String) As IList
+        Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
+        Try
+            Return CarePlanDAO.GetInstance().FindRegistDetails(con, targetMonth)
+        Catch ex As DAOException
+            Throw ex
+        Catch ex1 As Exception
+            LogUtil.WriteLog(ex1, Nothing)
+            Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN001"), ex1)
+        Finally
+            If con IsNot Nothing Then
+                con.Close()
+            End If
+        End Try
+    End Function
+
 End Class

@@ -7,6 +7,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser
 Imports Solratra.Zalvaria.Jigyosyo.Business.Master
 Imports Solratra.Zalvaria.Jigyosyo.Business.CarePlan
 Imports Solratra.Zalvaria.Jigyosyo.Util.Logger
+Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 
 Namespace Solratra.Zalvaria.Jigyosyo.Controller.Menu
 ''' <summary>
@@ -39,6 +40,19 @@ Public Class MenuController
 
         'Mdbを最適化
         maintenanceManager.OptimizeMDB()
+    End Sub
+
+    ''' <summary>
+    ''' Mdbを自動バックアップする
+    ''' </summary>
+    ''' <remarks>AutoBackupFormから呼ばれ、バックアップフォルダにバックアップする（リストア画面が一覧する）</remarks>
+    Public Sub AutoBackup()
+        'メンテナンスマネージャを生成
+        Dim maintenanceManager As MaintenanceManager
+        maintenanceManager = MaintenanceManager.GetInstance()
+
+        'Mdbをバックアップ
+        maintenanceManager.BackupMDB(ApplicationInfo.GetInstance().GetBackupDirectory())
     End Sub
 
     ''' <summary>

@@ -63,7 +63,7 @@ Public Class MenuForm
     ''' <summary>
     ''' The close box and the support menu are toggled together.
     ''' </summary>
-    Public Sub UpdateControlBox(ByVal enable As Boolean)
+    Public Sub UpdateControlBox(ByVal enable As Boolean) Implements IUIObserver.UpdateControlBox
         Me.ControlBox = enable
         Me.mnu_Suport.Enabled = enable
     End Sub
@@ -71,7 +71,7 @@ Public Class MenuForm
     ''' <summary>
     ''' ログイン事業所の表示を更新する
     ''' </summary>
-    Public Sub UpdateLoginOffice()
+    Public Sub UpdateLoginOffice() Implements IUIObserver.UpdateLoginOffice
         UpdateTitle()
     End Sub
 
@@ -863,7 +863,7 @@ Public Class MenuForm
     ''' <summary>
     ''' The trailing backslash lets callers append a file name directly.
     ''' </summary>
-    Public Function GetApplicationDirectory() As String Implements IUIObserver.GetApplicationDirectory
+    Public Function GetApplicationDirectory() As String
         Return Application.StartupPath & "\"
     End Function
 

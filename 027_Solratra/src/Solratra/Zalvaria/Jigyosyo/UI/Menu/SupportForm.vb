@@ -80,9 +80,9 @@ Public Class SupportForm
         ' two, so the colons line up in a monospace font. For example, マスタの利用 is 12 columns plus 5
         ' spaces. Keep this width when editing labels.
         sb.Append("OS               :" & _
-        envInfo.GetOSName & " " & envInfo.GetOSVersion & Environment.NewLine)
+        GetOSName() & " " & GetOSVersion() & Environment.NewLine)
         sb.Append("Internet Explorer:" & _
-        envInfo.GetIEVersion & Environment.NewLine)
+        GetIEVersion() & Environment.NewLine)
         If appInfo.IsInstalledDenso Then
             ' This row uses the same condition as the HTML table, so the clipboard text and the
             ' page list the same items.
@@ -259,14 +259,14 @@ Public Class SupportForm
         ' This row spans two rows, so the following row holds only the version cell and has no
         ' label cell.
         sb.Append("                <td class='td-1' rowspan='2'>OS</td>" & Environment.NewLine)
-        sb.Append("                <td class='td-2'>" & envInfo.GetOSName & "</td>" & Environment.NewLine)
+        sb.Append("                <td class='td-2'>" & GetOSName() & "</td>" & Environment.NewLine)
         sb.Append("            </tr>" & Environment.NewLine)
         sb.Append("            <tr>" & Environment.NewLine)
-        sb.Append("                <td class='td-2'>" & envInfo.GetOSVersion & "</td>" & Environment.NewLine)
+        sb.Append("                <td class='td-2'>" & GetOSVersion() & "</td>" & Environment.NewLine)
         sb.Append("            </tr>" & Environment.NewLine)
         sb.Append("            <tr>" & Environment.NewLine)
         sb.Append("                <td class='td-1'>Internet Explorer</td>" & Environment.NewLine)
-        sb.Append("                <td class='td-2'>" & envInfo.GetIEVersion & "</td>" & Environment.NewLine)
+        sb.Append("                <td class='td-2'>" & GetIEVersion() & "</td>" & Environment.NewLine)
         sb.Append("            </tr>" & Environment.NewLine)
         '伝送ソフトがインストールされていれば表示
         If appInfo.IsInstalledDenso() Then
@@ -381,6 +381,43 @@ Public Class SupportForm
         ' This is shown when neither master is imported, in both the page and the clipboard text.
         Return "－"
 
+    End Function
+
+    ''' <summary>
+    ''' OS名を返却
+    ''' </summary>
+    Private Function GetOSName() As String
+        Return GetEnvironmentValue(AddressOf envInfo.GetOSName, Environment.OSVersion.Platform.ToString())
+    End Function
+
+    ''' <summary>
+    ''' OSのバージョンを返却
+    ''' </summary>
+    Private Function GetOSVersion() As String
+        Return GetEnvironmentValue(AddressOf envInfo.GetOSVersion, Environment.OSVersion.Version.ToString())
+    End Function
+
+    ''' <summary>
+    ''' Internet Explorerのバージョンを返却
+    ''' </summary>
+    Private Function GetIEVersion() As String
+        Return GetEnvironmentValue(AddressOf envInfo.GetIEVersion, "－")
+    End Function
+
+    ''' <summary>
+    ''' Returns what EnvironmentInfo reads (WMI, registry). Only where that throws or gives nothing,
+    ''' as where there is no WMI or no Internet Explorer key, the fallback is shown instead.
+    ''' </summary>
+    Private Function GetEnvironmentValue(ByVal query As Func(Of String), ByVal fallback As String) As String
+        Try
+            Dim value As String = query()
+            If Not String.IsNullOrEmpty(value) Then
+                Return value
+            End If
+        Catch ex As Exception
+            ' 取得できない環境では代替値を表示する
+        End Try
+        Return fallback
     End Function
 
     #End Region
