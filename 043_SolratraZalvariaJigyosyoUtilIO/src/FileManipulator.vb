@@ -91,7 +91,13 @@ Public Class FileManipulator
     Public Shared Function FindFiles(ByVal folderPath As String, _
                                      ByVal findPattern As String) As String()
 
-        Return Directory.GetFiles(folderPath, findPattern)
+        Dim files As String() = Directory.GetFiles(folderPath, findPattern)
+        ' Under Mono a folder that already ends with a separator gets one more; give the paths
+        ' back as folder & name, as Windows does.
+        If folderPath.EndsWith("\") OrElse folderPath.EndsWith("/") Then
+            files = Array.ConvertAll(files, Function(f) folderPath & Path.GetFileName(f))
+        End If
+        Return files
 
     End Function
 
