@@ -71,7 +71,7 @@ Public Class CSVUtil
         ' The check runs after trimming and matches only the exact text "0". The String overloads
         ' never pass False, so a "0" passed in as text is kept.
         If (Not zeroMode AndAlso ret.Equals("0")) Then
-            Return """"",""" ' "",
+            Return """"","    ' "",
         Else
             Return """" & ret & ""","
         End If

@@ -5,7 +5,10 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Logger
 Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 Imports Solratra.Zalvaria.Jigyosyo.Business.Sender.TO
 Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser
 Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Benefit.TO
 
 ''' <summary>
 ''' 請求年度（T3INF01）を操作するDAOクラスです。
@@ -230,55 +233,231 @@ Public Class ClaimYearDAO
 
 #End Region
 
-#Region "他の業務のデータ（このDAOでは扱えないもの）"
+#Region "請求年度に含まれる明細書"
 
-    ' The members below read the data of other jobs through their own TOs and tables: the invoice
-    ' basic info (Business.Invoice.TO.BasicInfo, 009), the care-support invoices
-    ' (Business.Benefit.TO.InvoiceSevenBasicInfo/2, their DAO is missing), the benefit-management
-    ' forms (Business.Benefit.TO.BenefitBasicInfo and its tables, missing) and the reexamination
-    ' requests (table unknown). Until those are in the build they say so instead of answering.
-
+    ''' <summary>
+    ''' 請求年度に含まれる基本情報（T3KHN01）を様式、保険者番号、被保険者番号の順に取得します。
+    ''' </summary>
+    ''' <remarks>
+    ''' 基本情報は利用者台帳の利用者、サービス提供年月、請求年月順番号、様式番号を持ちます（明細書の
+    ''' 内容は呼び出し側が StyleInvoiceFactory で読み込みます）。
+    ''' </remarks>
     Public Function FindByClaimYearInvoiceBasicInfoList(ByRef con As IDbConnection, ByVal claimYear As ClaimYear) As IList _
         Implements IClaimYearDAO.FindByClaimYearInvoiceBasicInfoList
-        Throw NotInBuild("FindByClaimYearInvoiceBasicInfoList")
+        Return FindInvoiceBasicInfos(con, claimYear, Nothing)
     End Function
 
+    ''' <summary>
+    ''' 請求年度に含まれる利用者の基本情報（T3KHN01）を様式順に取得します。
+    ''' </summary>
     Public Function FindByClaimYearInvoiceBasicInfoList(ByRef con As IDbConnection, ByVal claimYear As ClaimYear, ByVal user As User) As IList _
         Implements IClaimYearDAO.FindByClaimYearInvoiceBasicInfoList
-        Throw NotInBuild("FindByClaimYearInvoiceBasicInfoList")
+        Return FindInvoiceBasicInfos(con, claimYear, user)
     End Function
 
+    ''' <summary>
+    ''' 請求年度（事業所、サービス提供年月、請求年月順番号）の基本情報を取得する（userがNothingなら全利用者）
+    ''' </summary>
+    Private Function FindInvoiceBasicInfos(ByRef con As IDbConnection, ByVal claimYear As ClaimYear, ByVal user As User) As IList
+        Dim sql As New StringBuilder
+        sql.Append("SELECT DB_HHS_BAN, DB_PWI_BAN, DB_YSK_BAN FROM T3KHN01 ")
+        sql.Append("WHERE DB_JGS_BAN = ? AND DB_SVSTKY_YMM = ? AND DB_SKYYMMJUN_BAN = ? ")
+        Dim values As New ArrayList(New Object() {claimYear.GetOfficeNo(), claimYear.GetServiceMonth(), claimYear.GetInvoiceYmmSeqNo()})
+        If user IsNot Nothing Then
+            sql.Append("AND DB_HHS_BAN = ? AND DB_PWI_BAN = ? ")
+            values.Add(user.GetInsuredNo())
+            values.Add(user.GetInsuranceNo())
+        End If
+        sql.Append("ORDER BY DB_YSK_BAN, DB_PWI_BAN, DB_HHS_BAN")
+        Dim keys As New ArrayList()
+        Try
+            Dim command As IDbCommand = CreateCommand(con, sql.ToString(), values.ToArray())
+            Dim dataReader As IDataReader = command.ExecuteReader()
+            While dataReader.Read()
+                keys.Add(New String() {DBUtil.ToStr(dataReader("DB_HHS_BAN")), DBUtil.ToStr(dataReader("DB_PWI_BAN")), DBUtil.ToStr(dataReader("DB_YSK_BAN"))})
+            End While
+            dataReader.Close()
+            command.Dispose()
+        Catch ex As OleDbException
+            LogUtil.WriteLog(ex, sql.ToString(), claimYear)
+            Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+        End Try
+
+        ' 利用者は台帳から取得する（BasicInfoInvoiceDAOと同じ）
+        Dim resultList As IList = New ArrayList()
+        For Each key As String() In keys
+            Dim target As User = user
+            If target Is Nothing Then
+                target = UserLedger.GetInstance().GetUser(key(0), key(1))
+            End If
+            Dim basic As New BasicInfo(target, claimYear.GetServiceMonth())
+            basic.SetInvoiceYmmSeqNo(claimYear.GetInvoiceYmmSeqNo())
+            basic.SetStyleNo(key(2))
+            resultList.Add(basic)
+        Next
+        Return resultList
+    End Function
+
+#End Region
+
+#Region "請求年度に含まれる居宅介護支援の請求書・給付管理票"
+
+    ''' <summary>
+    ''' 請求年度に含まれる様式第七の請求書（T3SV701）を取得します（内容は呼び出し側が
+    ''' StyleInvoiceSevenFactory で読み込みます）。
+    ''' </summary>
     Public Function FindByClaimYearInvoiceSevenInfoList(ByRef con As IDbConnection, ByVal claimYear As ClaimYear) As IList _
         Implements IClaimYearDAO.FindByClaimYearInvoiceSevenInfoList
-        Throw NotInBuild("FindByClaimYearInvoiceSevenInfoList")
+        Dim resultList As IList = New ArrayList()
+        For Each key As Object() In FindFormKeys(con, "T3SV701", claimYear, Nothing)
+            Dim basic As New InvoiceSevenBasicInfo(CType(key(0), User), claimYear.GetServiceMonth())
+            basic.SetInvoiceYmmSeqNo(claimYear.GetInvoiceYmmSeqNo())
+            basic.SetStyleNo(CStr(key(1)))
+            resultList.Add(basic)
+        Next
+        Return resultList
     End Function
 
+    ''' <summary>
+    ''' 請求年度に含まれる様式第七の二の請求書（T3SV702）の全行を保存値とともに取得します
+    ''' （StyleInvoiceSeven2 は開いた行の値で CSV を作るため）。
+    ''' </summary>
     Public Function FindByClaimYearInvoiceSevenInfoList2(ByRef con As IDbConnection, ByVal claimYear As ClaimYear) As IList _
         Implements IClaimYearDAO.FindByClaimYearInvoiceSevenInfoList2
-        Throw NotInBuild("FindByClaimYearInvoiceSevenInfoList2")
+        Dim resultList As New ArrayList()
+        For Each key As Object() In FindFormKeys(con, "T3SV702", claimYear, Nothing)
+            Dim basic As New InvoiceSevenBasicInfo2(CType(key(0), User), claimYear.GetServiceMonth())
+            basic.SetInvoiceYmmSeqNo(claimYear.GetInvoiceYmmSeqNo())
+            basic.SetStyleNo(CStr(key(1)))
+            resultList.AddRange(Benefit.BenefitDAOFactory.GetInvoiceSevenInfoDAO().FindInvoiceSevenBasicInfo2(con, basic))
+        Next
+        Return resultList
     End Function
 
+    ''' <summary>
+    ''' 請求年度に含まれる利用者の様式第七の請求書（T3SV701）を取得します。未送信データのメッセージ
+    ''' （ClaimYearInfo）が様式第七の二と同じ InvoiceSevenBasicInfo2 として読むので、その型で返します。
+    ''' </summary>
     Public Function FindByClaimYearInvoiceSevenInfoList(ByRef con As IDbConnection, ByVal claimYear As ClaimYear, ByVal user As User) As IList _
         Implements IClaimYearDAO.FindByClaimYearInvoiceSevenInfoList
-        Throw NotInBuild("FindByClaimYearInvoiceSevenInfoList")
+        Dim resultList As IList = New ArrayList()
+        For Each key As Object() In FindFormKeys(con, "T3SV701", claimYear, user)
+            Dim basic As New InvoiceSevenBasicInfo2(user, claimYear.GetServiceMonth())
+            basic.SetInvoiceYmmSeqNo(claimYear.GetInvoiceYmmSeqNo())
+            basic.SetStyleNo(CStr(key(1)))
+            resultList.Add(basic)
+        Next
+        Return resultList
     End Function
 
+    ''' <summary>
+    ''' 請求年度に含まれる給付管理票（T3KYU01）の基本情報を取得します（内容は呼び出し側が
+    ''' StyleBenefitFactory で読み込みます）。
+    ''' </summary>
     Public Function FindByUntransmissionBenefitBasicInfoList(ByRef con As IDbConnection, ByVal claimYear As ClaimYear) As IList _
         Implements IClaimYearDAO.FindByUntransmissionBenefitBasicInfoList
-        Throw NotInBuild("FindByUntransmissionBenefitBasicInfoList")
+        Return FindBenefitBasicInfos(con, claimYear, Nothing)
     End Function
 
+    ''' <summary>
+    ''' 請求年度に含まれる利用者の給付管理票（T3KYU01）の基本情報を取得します。
+    ''' </summary>
     Public Function FindByUntransmissionBenefitBasicInfoList(ByRef con As IDbConnection, ByVal claimYear As ClaimYear, ByVal user As User) As IList _
         Implements IClaimYearDAO.FindByUntransmissionBenefitBasicInfoList
-        Throw NotInBuild("FindByUntransmissionBenefitBasicInfoList")
+        Return FindBenefitBasicInfos(con, claimYear, user)
     End Function
 
+    ''' <summary>
+    ''' 請求年度に給付管理票（T3KYU01）があるかを返します。
+    ''' False: 請求年度は不要（ClaimYearInfoが削除する）。
+    ''' </summary>
     Public Function IsUnnecessaryBenefit(ByRef con As IDbConnection, ByVal claim As ClaimYear) As Boolean Implements IClaimYearDAO.IsUnnecessaryBenefit
-        Throw NotInBuild("IsUnnecessaryBenefit")
+        Return FindFormKeys(con, "T3KYU01", claim, Nothing).Count > 0
     End Function
 
+    ''' <summary>
+    ''' 請求年度の給付管理票の基本情報（利用者、サービス提供年月、請求年月順番号、様式番号）を作る（userがNothingなら全利用者）
+    ''' </summary>
+    Private Function FindBenefitBasicInfos(ByRef con As IDbConnection, ByVal claimYear As ClaimYear, ByVal user As User) As IList
+        Dim resultList As IList = New ArrayList()
+        For Each key As Object() In FindFormKeys(con, "T3KYU01", claimYear, user)
+            Dim basic As New BenefitBasicInfo(CType(key(0), User), claimYear.GetServiceMonth())
+            basic.SetInvoiceYmmSeqNo(claimYear.GetInvoiceYmmSeqNo())
+            basic.SetStyleNo(CStr(key(1)))
+            resultList.Add(basic)
+        Next
+        Return resultList
+    End Function
+
+    ''' <summary>
+    ''' 請求年度（事業所、サービス提供年月、請求年月順番号）に含まれる様式の利用者（台帳から）と様式番号を
+    ''' 様式、保険者番号、被保険者番号の順に取得する（userがNothingなら全利用者）
+    ''' </summary>
+    ''' <param name="table">様式のテーブル（T3SV701、T3SV702、T3KYU01）</param>
+    ''' <returns>{利用者, 様式番号} のリスト</returns>
+    Private Function FindFormKeys(ByRef con As IDbConnection, ByVal table As String, ByVal claimYear As ClaimYear, ByVal user As User) As IList
+        Dim sql As New StringBuilder
+        sql.Append("SELECT DISTINCT DB_HHS_BAN, DB_PWI_BAN, DB_YSK_BAN FROM " & table & " ")
+        sql.Append("WHERE DB_JGS_BAN = ? AND DB_SVSTKY_YMM = ? AND DB_SKYYMMJUN_BAN = ? ")
+        Dim values As New ArrayList(New Object() {claimYear.GetOfficeNo(), claimYear.GetServiceMonth(), claimYear.GetInvoiceYmmSeqNo()})
+        If user IsNot Nothing Then
+            sql.Append("AND DB_HHS_BAN = ? AND DB_PWI_BAN = ? ")
+            values.Add(user.GetInsuredNo())
+            values.Add(user.GetInsuranceNo())
+        End If
+        sql.Append("ORDER BY DB_YSK_BAN, DB_PWI_BAN, DB_HHS_BAN")
+        Dim keys As New ArrayList()
+        Try
+            Dim command As IDbCommand = CreateCommand(con, sql.ToString(), values.ToArray())
+            Dim dataReader As IDataReader = command.ExecuteReader()
+            While dataReader.Read()
+                keys.Add(New String() {DBUtil.ToStr(dataReader("DB_HHS_BAN")), DBUtil.ToStr(dataReader("DB_PWI_BAN")), DBUtil.ToStr(dataReader("DB_YSK_BAN"))})
+            End While
+            dataReader.Close()
+            command.Dispose()
+        Catch ex As OleDbException
+            LogUtil.WriteLog(ex, sql.ToString(), claimYear)
+            Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+        End Try
+
+        Dim resultList As IList = New ArrayList()
+        For Each key As String() In keys
+            Dim target As User = user
+            If target Is Nothing Then
+                target = UserLedger.GetInstance().GetUser(key(0), key(1))
+            End If
+            resultList.Add(New Object() {target, key(2)})
+        Next
+        Return resultList
+    End Function
+
+#End Region
+
+#Region "他の業務のデータ（このDAOでは扱えないもの）"
+
+    ' The members below read the data of other jobs through their own TOs and tables (the
+    ' reexamination requests: table unknown). Until those are in the build they say so instead of
+    ' answering.
+
+    ''' <summary>
+    ''' 請求年度（事業所、サービス提供年月、請求年月順番号）に再審査申立（T3SAI01）がある時 True を返します。
+    ''' </summary>
     Public Function IsUnnecessaryReexamination(ByRef con As IDbConnection, ByVal claim As ClaimYear) As Boolean Implements IClaimYearDAO.IsUnnecessaryReexamination
-        Throw NotInBuild("IsUnnecessaryReexamination")
+        Dim sql As String = "SELECT COUNT(*) AS CNT FROM T3SAI01 WHERE DB_JGS_BAN = ? AND DB_SVSTKY_YMM = ? AND DB_SKYYMMJUN_BAN = ?"
+        Try
+            Dim command As IDbCommand = CreateCommand(con, sql, New Object() {claim.GetOfficeNo(), claim.GetServiceMonth(), claim.GetInvoiceYmmSeqNo()})
+            Dim count As Integer = 0
+            Dim dataReader As IDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
+            If dataReader.Read() Then
+                count = CInt(dataReader("CNT"))
+            End If
+            dataReader.Close()
+            command.Dispose()
+            Return count > 0
+        Catch ex As OleDbException
+            LogUtil.WriteLog(ex, sql, claim)
+            Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+        End Try
     End Function
 
     Public Function FindCreationResult(ByRef con As IDbConnection, ByVal claimYear As ClaimYear) As IList Implements IClaimYearDAO.FindCreationResult

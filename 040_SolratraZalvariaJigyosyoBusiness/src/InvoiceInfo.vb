@@ -33,11 +33,16 @@ Public Class InvoiceInfo
     Public Enum InvoiceInfoDivision
         '請求情報区分
         InvoicePublicExpense = 0    '公費請求書（前月分）
+        InvoicePublicExpenseClaim = InvoicePublicExpense    'SenderInvoiceInfo の名前
         Invoice = 1                 '請求書
+        InvoiceInsuranceClaimItacServiceAndFacilitiesService = Invoice    'SenderInvoiceInfo の名前
         InvoiceSeven = 2            '精算請求書
+        Invoice7 = InvoiceSeven     'SenderInvoiceInfo の名前
 
         InvoiceSO = 5               '請求書（削減後）
+        INVOICE_23_24_25 = InvoiceSO    'SenderSOInvoiceInfo の名前
         InvoiceSevenSO = 6          '精算請求書（削減後）
+        INVOICE_26 = InvoiceSevenSO 'SenderSOInvoiceInfo の名前
 
         ''' <summary>
         ''' Never written as "99"; the reduced public-expense row writes "00" for it, the same
@@ -45,6 +50,7 @@ Public Class InvoiceInfo
         ''' division.
         ''' </summary>
         InvoicePublicExpenseSO = 99 '公費請求書（前月分）（削減後）
+        INVOICE_99 = InvoicePublicExpenseSO 'SenderSOInvoiceInfo の名前
     End Enum
 
     '被保険者被扶養者区分

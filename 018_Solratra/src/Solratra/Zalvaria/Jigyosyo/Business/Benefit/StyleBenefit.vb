@@ -367,7 +367,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
             For Each detail As BenefitDetailInfo In detailList
                 Dim tempDetail As String = ""
                 'H18.3の場合別途対応
-                If user.GetOffer = InvoiceSevenOfferService.InvoiceSevenService.BeforeSeven Then
+                If user.GetOffer = InvoiceSevenOfferService.InvoiceSevenService.NursingH1803 Then
                     tempDetail = GetCSVDetailH1803(detail)
                 Else
                     tempDetail = GetCSVDetail(detail)
@@ -379,7 +379,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
             'ターミナル情報をCSVデータに変換する
 
             Dim tempTerminal As String = ""
-            If user.GetOffer = InvoiceSevenOfferService.InvoiceSevenService.BeforeSeven Then
+            If user.GetOffer = InvoiceSevenOfferService.InvoiceSevenService.NursingH1803 Then
                 'H18.3の場合別途対応
                 tempTerminal = GetCSVTerminalH1803()
             Else

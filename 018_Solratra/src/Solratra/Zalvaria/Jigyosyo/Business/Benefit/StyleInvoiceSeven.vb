@@ -171,10 +171,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
             Dim identification As String = CSVUtil.ToCSV(IdentificationNoMaster.GetInstance.GetIdentificationNoFromStyleNo(basic.GetStyleNo(), Me.GetServiceMonth()).GetNo())
             Dim csvDatas As String = ""
 
-            ' The service month decides the layout. H1803_APRIL selects CreateCSVDataH1803, and
-            ' any other result selects CreateCSVData.
+            ' The service month decides the layout. NursingH1803 (months before 200604) selects
+            ' CreateCSVDataH1803, and any other result selects CreateCSVData.
             Dim offer As InvoiceSevenOfferService = New InvoiceSevenOfferService(basic.GetServiceMonth())
-            If offer.GetOffer() = InvoiceSevenOfferService.InvoiceSevenService.H1803_APRIL Then
+            If offer.GetOffer() = InvoiceSevenOfferService.InvoiceSevenService.NursingH1803 Then
                 csvDatas = CreateCSVDataH1803()
             Else
                 csvDatas = CreateCSVData()

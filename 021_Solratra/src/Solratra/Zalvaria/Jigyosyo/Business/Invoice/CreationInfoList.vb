@@ -28,7 +28,7 @@ Public Class CreationInfoList
         Try
             ' The DAO is picked from the current login office on every call, so a change of office
             ' applies from the next call on.
-            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = DAO.InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
+            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
             Return dao.FindCreationUser(conn, serviceYmm, styleNo, sortType)
         Catch ex As DAOException
             ' Data-layer errors go to the caller unwrapped and unlogged; only other exceptions are
@@ -61,7 +61,7 @@ Public Class CreationInfoList
         '「コネクション取得」をコールし戻り値としてコネクションを取得する
         Dim conn As System.Data.IDbConnection = Jigyosyo.DAO.ConnectionFactory.GetOpenConnection()
         Try
-            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = DAO.InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
+            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
             Return dao.FindCreationInfo(conn, user, styleNo, serviceYmm)
         Catch ex As DAOException
             ' Same rule as above: DAO errors pass through unwrapped.
@@ -90,7 +90,7 @@ Public Class CreationInfoList
         Dim conn As System.Data.IDbConnection = Jigyosyo.DAO.ConnectionFactory.GetOpenConnection()
 
         Try
-            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = DAO.InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
+            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
             Return dao.FindCopySource(conn, user, identificationNo, serviceYmm)
         Catch ex As DAOException
             ' Same rule as above: DAO errors pass through unwrapped.
@@ -117,7 +117,7 @@ Public Class CreationInfoList
         Dim conn As System.Data.IDbConnection = Jigyosyo.DAO.ConnectionFactory.GetOpenConnection()
 
         Try
-            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = DAO.InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
+            Dim dao As Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO.ICreationInfoDAO = InvoiceDAOFactory.GetCreationInfoInvoiceDAO(OfficeLedger.GetInstance.GetLoginOffice)
             Return dao.FindUserAddress(conn, serviceYmm, seqNo)
         Catch ex As DAOException
             ' Same rule as above: DAO errors pass through unwrapped.

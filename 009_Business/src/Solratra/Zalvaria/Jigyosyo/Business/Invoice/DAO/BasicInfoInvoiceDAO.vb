@@ -532,9 +532,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Dim targetUser As User = ledger.GetUser(DBUtil.ToStr(dataReader("DB_HHS_BAN")), DBUtil.ToStr(dataReader("DB_PWI_BAN")))
             ' Sex code "1" maps to 男. Any other value, including an empty one, maps to 女.
             If DBUtil.ToStr(dataReader("DB_SEX_COD")) = "1" Then
-                targetUser.SetGender(User.Gender.男)
+                targetUser.SetGender(User.Gender.Man)
             Else
-                targetUser.SetGender(User.Gender.女)
+                targetUser.SetGender(User.Gender.Women)
             End If
             ''生年月日は必ず登録
             targetUser.SetBirthDay(DBUtil.ToStr(dataReader("DB_BTH_YMD")))
