@@ -26,7 +26,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI
         ''' </summary>
         ''' <param name="code">コード</param>
         ''' <param name="params">ダイアログ内に差し込む文字「{0}」「{1}」の部分</param>
-        Public Shared Function ShowDialog(ByVal code As String, ByVal params As String()) As DialogResult
+        Public Shared Function ShowDialog(ByVal code As String, ByVal ParamArray params As String()) As DialogResult
 
             Dim msg As UIMessage = UIMessageResource.GetInstance().GetUIMessage(code, params)
 
