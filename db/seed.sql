@@ -78,6 +78,9 @@ INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ)
 -- other by insured number (the index is passed on; CreationInfoDAO.vb:285-293).
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A014', '1', 'ふりがな順', 1);
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A014', '2', '被保険者番号順', 2);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A060', '90', '90', 1);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A060', '80', '80', 2);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A060', '70', '70', 3);
 -- D003 サービス種類区分 (office service screen icmb_ServiceType): codes 1-4 as
 -- OfficeServiceInfoControl.vb:360-370 maps them (Kaigo, Yobou, Community, EnterpriseLimited), names
 -- as the same screen shows them (GetServiceTypeName, OfficeServiceInfoControl.vb:839-853).
