@@ -148,6 +148,8 @@ Public Class CodeNameMaster
     Private Const newSyogukaizenType_53_3 As String = "A057"
 
     Private Const NyuuinRenkeiKasan As String = "A059"
+    '給付率
+    Private Const KyufuritsuCode As String = "A060"
 
     '単一のインスタンス
     Private Shared singleton As New CodeNameMaster()
@@ -1349,6 +1351,22 @@ Public Class CodeNameMaster
         End If
 
         Return codeNamesMap(jusyochiInfo)
+
+    End Function
+
+    ''' <summary>
+    ''' 給付率のリストを取得する
+    ''' </summary>
+    ''' <returns>給付率のリスト（コード名が給付率）</returns>
+    ''' <remarks></remarks>
+    Public Function GetFromKyufuritsu() As IList
+
+        If Not codeNamesMap.ContainsKey(KyufuritsuCode) Then
+            Dim kyufuritsus As IList = GetCode1Names(KyufuritsuCode)
+            codeNamesMap.Add(KyufuritsuCode, kyufuritsus)
+        End If
+
+        Return codeNamesMap(KyufuritsuCode)
 
     End Function
 

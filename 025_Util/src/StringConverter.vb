@@ -7,6 +7,9 @@ Public Class StringConverter
         ZeroToSpaceYen '0をスペース化+円表示編集をする
         ZeroToZero '0を0のまま編集をする
         ZeroToZeroYen '0を0まま+円表示編集をする
+        ' 013 の帳票が使う別名: 名前に空白(Space)のあるものは0をスペース化、ほかは0のままカンマ編集(\なし)
+        ZERO_TO_SPACE = ZeroToSpace : ゼロ空白 = ZeroToSpace : Spase0Ze0ToSpace = ZeroToSpace
+        Normal = ZeroToZero : DelYenMark = ZeroToZero : FourDigitComma = ZeroToZero : NO = ZeroToZero : z = ZeroToZero
     End Enum
     ''' <summary>
     ''' 実質給付を含む全てのオーバーフローエラーメッセージ用定数

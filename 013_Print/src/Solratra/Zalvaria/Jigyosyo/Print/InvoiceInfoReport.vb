@@ -66,19 +66,19 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 ' Invoices with any other division, or with an invoice-info kind not matched
                 ' below, produce no row and are left out of both totals.
                 Select Case invoice.GetInsurancePublicExpense
-                    Case CType(InvoiceInfo.InsurancePublicExpenseDivision.Insurance, InvoiceInfo.InsurancePublicExpenseDivision) '保険
+                    Case CType(invoice.InsurancePublicExpenseDivision.Insurance, InvoiceInfo.InsurancePublicExpenseDivision) '保険
                         Select Case invoice.GetInvoiceInfo
-                            Case CType(InvoiceInfo.InvoiceInfoDivision.Total, InvoiceInfo.InvoiceInfoDivision) '役務合計
+                            Case CType(invoice.InvoiceInfoDivision.Invoice, InvoiceInfo.InvoiceInfoDivision) '役務合計
                                 csvWrite.AddRecord(SetInsuranceInvoiceInfoData1(invoice, hokenSumInvoice))
 
-                            Case CType(InvoiceInfo.InvoiceInfoDivision.SpecificAddition, InvoiceInfo.InvoiceInfoDivision) '加算
+                            Case CType(invoice.InvoiceInfoDivision.InvoiceSeven, InvoiceInfo.InvoiceInfoDivision) '加算
                                 csvWrite.AddRecord(SetInsuranceInvoiceInfoData2(invoice, hokenSumInvoice))
                         End Select
-                    Case CType(InvoiceInfo.InsurancePublicExpenseDivision.PublicExpense, InvoiceInfo.InsurancePublicExpenseDivision) '公費
+                    Case CType(invoice.InsurancePublicExpenseDivision.PublicExpense, InvoiceInfo.InsurancePublicExpenseDivision) '公費
                         Select Case invoice.GetInvoiceInfo
                             ' Description and total rows are handled the same way.
-                            Case CType(InvoiceInfo.InvoiceInfoDivision.Description, InvoiceInfo.InvoiceInfoDivision), _
-                                CType(InvoiceInfo.InvoiceInfoDivision.Total, InvoiceInfo.InvoiceInfoDivision) '説明・合計
+                            Case CType(invoice.InvoiceInfoDivision.InvoicePublicExpense, InvoiceInfo.InvoiceInfoDivision), _
+                                CType(invoice.InvoiceInfoDivision.Invoice, InvoiceInfo.InvoiceInfoDivision) '説明・合計
 
                                 ' 地域生活支援（初訪数）
                                 If invoice.GetLawNo().Equals("12") Then
@@ -116,7 +116,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 
                                 End If
 
-                            Case CType(InvoiceInfo.InvoiceInfoDivision.SpecificAddition, InvoiceInfo.InvoiceInfoDivision) '加算
+                            Case CType(invoice.InvoiceInfoDivision.InvoiceSeven, InvoiceInfo.InvoiceInfoDivision) '加算
 
                                 ' T3 rows are written inline without touching the counter, so they
                                 ' appear among the D1 or T1 rows and never push a detail row into

@@ -67,19 +67,19 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 Select Case sendinvoiceinfo.GetInsurancePublicExpense
                     ' For insurance rows, service gives H2 and certification gives H3, and both
                     ' are added into insuranceInvoiceInfo. Any other division writes nothing.
-                    Case sendinvoiceinfo.InsurancePublicExpenseDivision.InsuranceEntry
+                    Case sendinvoiceinfo.InsurancePublicExpenseDivision.Insurance
                         Select Case sendinvoiceinfo.GetInvoiceInfo
-                            Case sendinvoiceinfo.InvoiceInfoDivision.Service
+                            Case sendinvoiceinfo.InvoiceInfoDivision.InvoiceSO
                                 ' 請求情報に関連するデータを設定する
                                 outcsv.AddRecord(SetInsuranceInvoiceInfoData1(sendinvoiceinfo, insuranceInvoiceInfo))
-                            Case sendinvoiceinfo.InvoiceInfoDivision.Certification
+                            Case sendinvoiceinfo.InvoiceInfoDivision.InvoiceSevenSO
                                 ' 請求情報に関連するデータを設定する
                                 outcsv.AddRecord(SetInsuranceInvoiceInfoData2(sendinvoiceinfo, insuranceInvoiceInfo))
                         End Select
-                    Case sendinvoiceinfo.InsurancePublicExpenseDivision.PublicExpenseEntry
+                    Case sendinvoiceinfo.InsurancePublicExpenseDivision.PublicExpense
                         Select Case sendinvoiceinfo.GetInvoiceInfo
                             ' The unknown division is handled the same as service here.
-                            Case sendinvoiceinfo.InvoiceInfoDivision.Service, sendinvoiceinfo.InvoiceInfoDivision.Unknown
+                            Case sendinvoiceinfo.InvoiceInfoDivision.InvoiceSO, sendinvoiceinfo.InvoiceInfoDivision.InvoicePublicExpenseSO
                                 ' 12法みたいな逸脱している項目を弾く
                                 If sendinvoiceinfo.GetLawNo.Equals("12") = True Then
                                     kohiInvoiceInfo1 = SetPublicExpensePublicAssistanceInvoiceInfoData1(sendinvoiceinfo, _
@@ -107,7 +107,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                                 End If
                             ' Certification rows give T3 and are added into the public total
                             ' without taking a detail row slot.
-                            Case sendinvoiceinfo.InvoiceInfoDivision.Certification
+                            Case sendinvoiceinfo.InvoiceInfoDivision.InvoiceSevenSO
                                 outcsv.AddRecord(SetPublicExpensePublicAssistanceInvoiceInfoData2(sendinvoiceinfo, publicExpenseInvoiceInfo))
                         End Select
                 End Select

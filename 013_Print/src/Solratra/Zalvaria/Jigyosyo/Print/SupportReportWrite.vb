@@ -85,9 +85,10 @@ Public Class SupportReportWrite
         '印刷年月日
         printData.Add(Util.DateUtil.ToJapaneseDate(DateTime.Now))
         '(2)OS情報
-        printData.Add((envInfo.GetOSName() & " " & envInfo.GetOSVersion()).Replace("®", "").Replace("™", ""))
+        printData.Add((GetEnvironmentValue(AddressOf envInfo.GetOSName, Environment.OSVersion.Platform.ToString()) & " " & _
+                       GetEnvironmentValue(AddressOf envInfo.GetOSVersion, Environment.OSVersion.Version.ToString())).Replace("®", "").Replace("™", ""))
         '(3)IE情報
-        printData.Add(envInfo.GetIEVersion())
+        printData.Add(GetEnvironmentValue(AddressOf envInfo.GetIEVersion, "－"))
         '(4)Kani情報
         printData.Add(appliInfo.GetZalvariaVersion())
         '(5)Denso情報
@@ -108,6 +109,23 @@ Public Class SupportReportWrite
             End If
         End If
         Return printData
+    End Function
+
+    ''' <summary>
+    ''' Returns what EnvironmentInfo reads (WMI, registry). Only where that throws or gives nothing,
+    ''' as where there is no WMI or no Internet Explorer key, the fallback is printed instead (the
+    ''' same values SupportForm shows).
+    ''' </summary>
+    Private Shared Function GetEnvironmentValue(ByVal query As Func(Of String), ByVal fallback As String) As String
+        Try
+            Dim value As String = query()
+            If Not String.IsNullOrEmpty(value) Then
+                Return value
+            End If
+        Catch ex As Exception
+            ' 取得できない環境では代替値を印字する
+        End Try
+        Return fallback
     End Function
 #End Region
 #End Region

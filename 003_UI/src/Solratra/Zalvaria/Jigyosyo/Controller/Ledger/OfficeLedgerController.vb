@@ -194,5 +194,31 @@ Namespace Solratra.Zalvaria.Jigyosyo.Controller.Ledger
             Return ServiceKindMaster.GetInstance().GetServiceKinds(serviceKindCode, serviceType)
         End Function
 
+        ''' <summary>
+        ''' 食費・居住費の基準費用額を取得
+        ''' </summary>
+        ''' <param name="serviceKindCode">サービス種類コード</param>
+        ''' <param name="startDate">適用年月日(yyyymmdd)</param>
+        ''' <returns>食費・居住費の基準費用額</returns>
+        ''' <remarks>サービスマスタの特定入所者介護サービス費(種類59)の単位数を居室区分ごとに設定する</remarks>
+        Public Function GetFoodResidentBaseCost(ByVal serviceKindCode As String, ByVal startDate As String) As OfficeServiceFoodResidentBaseCost
+            Dim baseCost As New OfficeServiceFoodResidentBaseCost()
+            For Each service As CareService In ServiceMaster.GetInstance().GetFoodResidentCosts(serviceKindCode, startDate)
+                Select Case service.GetControlConfiguration().GetServiceRoomType()
+                    Case ""
+                        baseCost.SetFoodCost(CShort(service.GetUnitage()))
+                    Case "1"
+                        baseCost.SetUnitPrivateRoomCost(CShort(service.GetUnitage()))
+                    Case "2"
+                        baseCost.SetUnitSemiPrivateRoomCost(CShort(service.GetUnitage()))
+                    Case "3"
+                        baseCost.SetPrivateRoomCost(CShort(service.GetUnitage()))
+                    Case "4"
+                        baseCost.SetLargeRoomCost(CShort(service.GetUnitage()))
+                End Select
+            Next
+            Return baseCost
+        End Function
+
     End Class
 End Namespace

@@ -676,27 +676,27 @@ Public Class OfficeLedgerControl
             Select Case businessOfficeType.GetCode()
                 Case "1"
                     If Not kind.CanSetBusinessOfficeTypeSpecification() Then
-                        Throw New InvalidDataException("W051", businessOfficeType.GetName())
+                        Throw New InvalidDataException("W051", New String() {businessOfficeType.GetName()})
                     End If
                 Case "2"
                     If Not kind.CanSetBusinessOfficeTypeStandardCorrespondence() Then
-                        Throw New InvalidDataException("W051", businessOfficeType.GetName())
+                        Throw New InvalidDataException("W051", New String() {businessOfficeType.GetName()})
                     End If
                 Case "3"
                     If Not kind.CanSetBusinessOfficeTypeEquivalentService() Then
-                        Throw New InvalidDataException("W051", businessOfficeType.GetName())
+                        Throw New InvalidDataException("W051", New String() {businessOfficeType.GetName()})
                     End If
                 Case "4"
                     If Not kind.CanSetBusinessOfficeTypeOthers() Then
-                        Throw New InvalidDataException("W051", businessOfficeType.GetName())
+                        Throw New InvalidDataException("W051", New String() {businessOfficeType.GetName()})
                     End If
                 Case "5"
                     If Not kind.CanSetBusinessOfficeTypeRegionalSticking() Then
-                        Throw New InvalidDataException("W051", businessOfficeType.GetName())
+                        Throw New InvalidDataException("W051", New String() {businessOfficeType.GetName()})
                     End If
                 Case "6"
                     If Not kind.CanSetEnterpriseOfficeTypeRegionalSticking() Then
-                        Throw New InvalidDataException("W051", businessOfficeType.GetName())
+                        Throw New InvalidDataException("W051", New String() {businessOfficeType.GetName()})
                     End If
             End Select
 

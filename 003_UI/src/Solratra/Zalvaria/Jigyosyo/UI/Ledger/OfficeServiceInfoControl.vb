@@ -526,8 +526,9 @@ Partial Public Class OfficeServiceInfoControl
             Case Else
                 serviceKinds = controller.GetServiceKinds(serviceType)
                 ' Only the first kind of type Other is appended. It is added to the list returned
-                ' by the controller.
-                Dim otherServiceKinds As IList = controller.GetServiceKinds(ServiceType.Other)
+                ' by the controller. Type Other is 0, which ServiceKindMasterDAO gives a kind whose
+                ' division code is none of 1-4.
+                Dim otherServiceKinds As IList = controller.GetServiceKinds(CType(0, ServiceType))
                 For Each otherServiceKind As ServiceKind In otherServiceKinds
                     serviceKinds.Add(otherServiceKind)
                     Exit For
@@ -871,7 +872,7 @@ Partial Public Class OfficeServiceInfoControl
         End If
         ' Services of type Other are shown under type Kaigo, because SetServiceKinds appends an
         ' Other kind to the list built for a non-special office.
-        If serviceType = ServiceType.Other Then
+        If serviceType = CType(0, ServiceType) Then
             serviceType = ServiceType.Kaigo
         End If
         For i As Integer = 0 To icmb_ServiceType.Items.Count - 1

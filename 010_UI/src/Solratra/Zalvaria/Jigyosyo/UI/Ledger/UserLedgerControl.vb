@@ -236,7 +236,7 @@ Public Class UserLedgerControl
 
             Dim editType As UserEditType = GetUserEditting()
 
-            If editType <> Info.UserEditType.UserUnmodified Then
+            If editType <> UserEditType.UserUnmodified Then
                 Dim msg As String = "C024"
                 Dim args(0) As String
                 args(0) = GetUserEdittingName(editType)
@@ -933,8 +933,8 @@ Public Class UserLedgerControl
 
                     '公費が存在する場合
                     '利用者サービス情報の指定区分がI-5,I-6であるかを確認する
-                    If currentUser.GetUserService.IsTargetForm(UserService.TargetForm.FoodResidenceCostHenkou_I5) = False AndAlso _
-                        currentUser.GetUserService.IsTargetForm(UserService.TargetForm.FoodResidenceCostHenkou_I6) = False Then
+                    If currentUser.GetUserService.IsTargetForm(UserService.TargetForm.No5Form) = False AndAlso _
+                        currentUser.GetUserService.IsTargetForm(UserService.TargetForm.No6Form) = False Then
 
                         'I-5,I-6が存在しない場合警告
                         MessageBoxViewer.ShowWarningDialog(New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN067")))
@@ -1137,25 +1137,25 @@ Public Class UserLedgerControl
     ''' </summary>
     ''' <remarks></remarks>
     Private Function GetUserEdittingName(ByVal editType As UserEditType) As String
-        If editType = Info.UserEditType.UserInsurance Then
+        If editType = UserEditType.UserInsurance Then
             Return "保険情報"
         End If
-        If editType = Info.UserEditType.UserPublicExpense Then
+        If editType = UserEditType.UserPublicExpense Then
             Return "公費情報"
         End If
-        If editType = Info.UserEditType.UserCareState Then
+        If editType = UserEditType.UserCareState Then
             Return "要介護情報"
         End If
-        If editType = Info.UserEditType.UserFoodResidenceCost Then
+        If editType = UserEditType.UserFoodResidenceCost Then
             Return "サービス情報"
         End If
-        If editType = Info.UserEditType.UserSocialWelfareReduction Then
+        If editType = UserEditType.UserSocialWelfareReduction Then
             Return "社福軽減情報"
         End If
-        If editType = Info.UserEditType.UserJusyochiInfo Then
+        If editType = UserEditType.UserJusyochiInfo Then
             Return "住所地特例情報"
         End If
-        If editType = Info.UserEditType.UserUnmodified Then
+        If editType = UserEditType.UserUnmodified Then
             Return String.Empty
         End If
         Return String.Empty
@@ -1178,7 +1178,7 @@ Public Class UserLedgerControl
         currentUser.SetBirthDay(DateUtil.ToDominicalDate(Me.idt_Birthday.Value.Value))
 
         If Me.rdo_Male.Checked Then
-            currentUser.SetGender(User.Gender.Men)
+            currentUser.SetGender(User.Gender.Man)
         Else
             currentUser.SetGender(User.Gender.Women)
         End If

@@ -445,22 +445,22 @@ Partial Public Class UserServiceInfoControl
 
         Dim service As UserService = currentUser.GetUserService()
 
-        Me.chk_KyufuKanrihyo.Checked = service.IsTargetForm(UserService.TargetForm.Kongetsu)
-        Me.chk_Yoshiki2.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki2)
+        Me.chk_KyufuKanrihyo.Checked = service.IsTargetForm(UserService.TargetForm.BenefitForm)
+        Me.chk_Yoshiki2.Checked = service.IsTargetForm(UserService.TargetForm.No2Form)
 
-        Me.chk_Yoshiki3.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki3)
+        Me.chk_Yoshiki3.Checked = service.IsTargetForm(UserService.TargetForm.No3Form)
 
-        Me.chk_Yoshiki4.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki4)
+        Me.chk_Yoshiki4.Checked = service.IsTargetForm(UserService.TargetForm.No4Form)
 
-        Me.chk_Yoshiki5.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki5)
+        Me.chk_Yoshiki5.Checked = service.IsTargetForm(UserService.TargetForm.No5Form)
 
-        Me.chk_Yoshiki6.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki6)
+        Me.chk_Yoshiki6.Checked = service.IsTargetForm(UserService.TargetForm.No6Form)
 
-        Me.chk_Yoshiki8.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki8)
+        Me.chk_Yoshiki8.Checked = service.IsTargetForm(UserService.TargetForm.No8Form)
 
-        Me.chk_Yoshiki9.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki9)
+        Me.chk_Yoshiki9.Checked = service.IsTargetForm(UserService.TargetForm.No9Form)
 
-        Me.chk_Yoshiki10.Checked = service.IsTargetForm(UserService.TargetForm.Yoshiki10)
+        Me.chk_Yoshiki10.Checked = service.IsTargetForm(UserService.TargetForm.No10Form)
         ' This is applied after the form 8 box because that box's handler resets the radios to
         ' rdo_Nothin whenever it toggles.
         Me.rdo_Tokurei.Checked = service.IsOldMeasure
@@ -472,15 +472,15 @@ Partial Public Class UserServiceInfoControl
     Friend Function AssembleUserService() As UserService
 
         Dim service As New UserService
-        service.SetTargetForm((UserService.TargetForm.Kongetsu), chk_KyufuKanrihyo.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki2), chk_Yoshiki2.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki3), chk_Yoshiki3.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki4), chk_Yoshiki4.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki5), chk_Yoshiki5.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki6), chk_Yoshiki6.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki8), chk_Yoshiki8.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki9), chk_Yoshiki9.Checked)
-        service.SetTargetForm((UserService.TargetForm.Yoshiki10), chk_Yoshiki10.Checked)
+        service.SetTargetForm((UserService.TargetForm.BenefitForm), chk_KyufuKanrihyo.Checked)
+        service.SetTargetForm((UserService.TargetForm.No2Form), chk_Yoshiki2.Checked)
+        service.SetTargetForm((UserService.TargetForm.No3Form), chk_Yoshiki3.Checked)
+        service.SetTargetForm((UserService.TargetForm.No4Form), chk_Yoshiki4.Checked)
+        service.SetTargetForm((UserService.TargetForm.No5Form), chk_Yoshiki5.Checked)
+        service.SetTargetForm((UserService.TargetForm.No6Form), chk_Yoshiki6.Checked)
+        service.SetTargetForm((UserService.TargetForm.No8Form), chk_Yoshiki8.Checked)
+        service.SetTargetForm((UserService.TargetForm.No9Form), chk_Yoshiki9.Checked)
+        service.SetTargetForm((UserService.TargetForm.No10Form), chk_Yoshiki10.Checked)
         ' These four fields are not edited on this control, so they are carried over from the
         ' user's current service. A field is copied only when non-empty, and it may already have
         ' been emptied by SetKyotakuServiceEnabled.

@@ -28,20 +28,20 @@ Partial Public Class UserServiceInfoControl
         If currentUser.GetInsuredNo.StartsWith("H") Then
             ' Insured numbers starting with "H" never target this form, whatever the checkbox
             ' shows.
-            currentUser.GetUserService.SetTargetForm(UserService.TargetForm.KyotakuKyufuKanriTeishufu, False)
+            currentUser.GetUserService.SetTargetForm(UserService.TargetForm.BenefitForm, False)
         Else
-            currentUser.GetUserService.SetTargetForm(UserService.TargetForm.KyotakuKyufuKanriTeishufu, chk_KyufuKanrihyo.Checked)
+            currentUser.GetUserService.SetTargetForm(UserService.TargetForm.BenefitForm, chk_KyufuKanrihyo.Checked)
         End If
         ' Every target flag is written before the dialog opens, because the dialog is given this
         ' same user service object.
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.AgataShudo1, chk_Yoshiki2.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.Koudoueigyou, chk_Yoshiki3.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.Kaigosyuro, chk_Yoshiki4.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.ShisetsunyushoMospitalhituyou, chk_Yoshiki5.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.Home_Visit_Care, chk_Yoshiki6.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.Week_End_Care, chk_Yoshiki8.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.Introduction_of_Home_Nurse, chk_Yoshiki9.Checked)
-        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.Therapy_Plan, chk_Yoshiki10.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No2Form, chk_Yoshiki2.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No3Form, chk_Yoshiki3.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No4Form, chk_Yoshiki4.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No5Form, chk_Yoshiki5.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No6Form, chk_Yoshiki6.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No8Form, chk_Yoshiki8.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No9Form, chk_Yoshiki9.Checked)
+        currentUser.GetUserService.SetTargetForm(UserService.TargetForm.No10Form, chk_Yoshiki10.Checked)
 
         'ダイアログ呼出し
         serviceSupportForm.ShowDialog(Me, currentUser.GetUserService, chk_KyufuKanrihyo.Checked)

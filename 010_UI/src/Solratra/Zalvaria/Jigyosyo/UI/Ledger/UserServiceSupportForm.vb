@@ -60,7 +60,7 @@ Public Class UserServiceSupportForm
         idt_KeiyakuBi.Text = DateUtil.ToJapaneseDate(userService.GetContractDate())
 
         ' Runs after the dates are loaded because it clears the creation date when the form is not
-        ' KUBU3 and the contract date when isBenifit is off, so a stored date is not shown in a
+        ' No3Form and the contract date when isBenifit is off, so a stored date is not shown in a
         ' disabled field.
         SetKyotakuServiceEnabled()
 
@@ -171,10 +171,10 @@ Public Class UserServiceSupportForm
         'UIのカラーを初期化
         SetAllControlBackColor(Color.White)
 
-        ' The creation date is editable only for the KUBU3 form. The creation type code below can
+        ' The creation date is editable only for the No3Form (様式第三). The creation type code below can
         ' still disable it.
         If userService.IsTargetForm( _
-            UserService.TargetForm.KUBU3_FORM _
+            UserService.TargetForm.No3Form _
         ) Then
             icmb_KubunNo.Enabled = True
             icmb_Jigyosyo.Enabled = True
@@ -236,13 +236,13 @@ Public Class UserServiceSupportForm
 
         '作成区分$
         If userService.IsTargetForm( _
-            UserService.TargetForm.KUBU3_FORM) OrElse _
+            UserService.TargetForm.No3Form) OrElse _
             userService.IsTargetForm( _
-              UserService.TargetForm.KUBU2_FORM) OrElse _
+              UserService.TargetForm.No2Form) OrElse _
             userService.IsTargetForm( _
-              UserService.TargetForm.KUBU4_FORM) OrElse _
+              UserService.TargetForm.No4Form) OrElse _
             userService.IsTargetForm( _
-              UserService.TargetForm.KYOTAKU_FORM) Then
+              UserService.TargetForm.BenefitForm) Then
 
             ' The creation type is required only for these four forms. For the others it may stay
             ' empty.

@@ -1,0 +1,156 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports Kaigo.Tests.Business
+Imports Solratra.Zalvaria.Jigyosyo.Business.ControlMaster.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MInsurance.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.TO
+Imports Solratra.Zalvaria.Jigyosyo.Controller.Ledger
+Imports Solratra.Zalvaria.Jigyosyo.UI.Ledger
+
+Namespace LedgerUI
+
+    ''' <summary>
+    ''' The user and insurer ledger screens (010): UserLedgerControl with its insurance and care-state
+    ''' tabs (J32) through UserLedgerController / UserLedgerDataController as they call them, the print
+    ''' dialog UserPrintForm (J33), InsuranceLedgerControl (J31) through InsuranceLedgerController. The
+    ''' rules of UserLedger, InsuranceLedger and their DAOs are in tests/Kaigo.Tests/Ledger.
+    ''' </summary>
+    <Collection("Database")>
+    Public Class UserLedgerScreenTests
+
+        Private Const Month As String = "202404"
+
+        ''' <summary>
+        ''' J32: two users, each with an insurance row (保険情報 tab) and a care-state row (要介護情報 tab),
+        ''' are registered, found, modified (a second care-state row) and deleted.
+        ''' </summary>
+        <Fact>
+        Public Sub RegistersFindsModifiesAndDeletesTwoUsers()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim controller As New UserLedgerController()
+                controller.RegistUser(NewUser("0000030101", "00131001", "台帳 一郎", "要介護１"))
+                controller.RegistUser(NewUser("0000030102", "00131001", "台帳 花子", "要支援２"))
+
+                Dim first As User = controller.GetUser("0000030101", "00131001")
+                Dim second As User = controller.GetUser("0000030102", "00131001")
+                Assert.Equal("台帳 一郎", first.GetName())
+                Assert.Equal(90S, CType(Assert.Single(first.GetUserInsurances()), UserInsurance).GetBenefitRate())
+                Assert.Equal("要支援２", CType(Assert.Single(second.GetUserCareStates(Month)), UserCareState).GetCareStateName())
+
+                first.AddUserCareState(New UserCareState("20250401", "20260331", CareStateCode("要介護２")))
+                controller.ModifyUser(first)
+                Dim modified As User = controller.GetUser("0000030101", "00131001")
+                Assert.Equal(2, modified.GetUserCareStates().Count)
+                Assert.Equal("要介護２", CType(modified.GetUserCareStateByEndOfMonth("202504"), UserCareState).GetCareStateName())
+
+                Dim message As String = String.Empty
+                Assert.False(controller.HasUntransmission(modified, message))
+                controller.RemoveUser(modified)
+                controller.RemoveUser(second)
+                Assert.Equal(0, controller.GetUser("0000030101", "00131001").GetSeqNo())
+                Assert.Equal(0, controller.GetUser("0000030102", "00131001").GetSeqNo())
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' J33: UserPrintForm (tlb_Menu 印刷 on the selected user) prints the list of the month's users
+        ''' (Users) and the selected user's sheet (User).
+        ''' </summary>
+        <Fact>
+        Public Sub UserPrintFormPrintsTheListAndTheSheet()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim controller As New UserLedgerController()
+                controller.RegistUser(NewUser("0000030201", "00131001", "印刷 一郎", "要介護１"))
+                controller.RegistUser(NewUser("0000030202", "00131001", "印刷 花子", "要支援２"))
+                ClearSpool()
+
+                Using owner As New Form(), form As New UserPrintForm()
+                    owner.Show()
+                    Dim shown As List(Of String) = Answering(
+                        Sub() form.ShowDialog(owner, "0000030202", "00131001"), form,
+                        Sub()
+                            FindControl(Of GrapeCity.Win.Editors.GcDateTime)(form, "idt_TaisyoNengetu").Value = New Date(2024, 4, 1)
+                            FindControl(Of Button)(form, "btn_Print").PerformClick()
+                            FindControl(Of RadioButton)(form, "rdo_KojinHyoInsatu").Checked = True
+                            FindControl(Of Button)(form, "btn_Print").PerformClick()
+                            FindControl(Of Button)(form, "btn_Return").PerformClick()
+                        End Sub)
+                    Assert.Empty(shown)
+                End Using
+
+                Dim list As String = Spooled("Users")
+                Assert.Contains("""0000030201"",""00131001"",""印刷 一郎""", list)
+                Assert.Contains("""0000030202"",""00131001"",""印刷 花子""", list)
+                Dim sheet As String = Spooled("User")
+                Assert.Contains("""0000030202"",""00131001""", sheet)
+                Assert.DoesNotContain("""0000030201""", sheet)
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' J31: an insurer registered through InsuranceLedgerController (InsuranceLedgerControl) is
+        ''' listed there and in the insurer choice of the user screen (UserLedgerDataController), and a
+        ''' user who chose it ("00" and the number, as UserLedgerControl keys it) is insured by it.
+        ''' </summary>
+        <Fact>
+        Public Sub AnInsurerRegisteredIsChosenForAUser()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim insurers As New InsuranceLedgerController()
+                Dim insurer As New Insurance()
+                insurer.SetInsuranceNo("139301")
+                insurer.SetStartMonth(Month)
+                insurer.SetEndMonth("999999")
+                insurer.SetInsuranceName("台帳市")
+                insurer.SetInsuranceType(CType(insurers.GetInsuranceTypes()(0), CodeName).GetCode())
+
+                insurers.RegistInsurance(insurer)
+
+                Assert.Contains("139301:台帳市", Numbers(insurers.GetInsurances()))
+                Assert.Contains("139301:台帳市", Numbers(New UserLedgerDataController().GetSingleInsurances()))
+                Dim users As New UserLedgerController()
+                users.RegistUser(NewUser("0000030301", "00" & "139301", "保険 一郎", "要介護１"))
+                Assert.Equal("台帳市", users.GetUser("0000030301", "00139301").GetInsurance(Month).GetInsuranceName())
+            End Using
+        End Sub
+
+#Region "Steps of the screens"
+
+        ''' <summary>
+        ''' A user as UserLedgerControl assembles one, with an insurance row from 2024/04 (給付率 90) and
+        ''' a care-state row of the named state (UserLedgerDataController.GetCareStates) for one year.
+        ''' </summary>
+        Private Shared Function NewUser(ByVal insuredNo As String, ByVal insuranceNo As String, ByVal name As String,
+                                        ByVal careState As String) As User
+            Dim user As New User()
+            user.SetInsuredNo(insuredNo)
+            user.SetInsuranceNo(insuranceNo)
+            user.SetName(name)
+            user.SetHurigana("ﾀﾞｲﾁｮｳ")
+            user.SetBirthDay("19450101")
+            user.SetGender(User.Gender.Man)
+            Dim insurance As New UserInsurance()
+            insurance.SetStartMonth(Month)
+            insurance.SetEndMonth("999999")
+            insurance.SetBenefitRate(90)
+            insurance.SetBaseDailyAmount(0)
+            user.AddUserInsurance(insurance)
+            user.AddUserCareState(New UserCareState("20240401", "20250331", CareStateCode(careState)))
+            Return user
+        End Function
+
+        Private Shared Function CareStateCode(ByVal name As String) As String
+            Return New UserLedgerDataController().GetCareStates().Cast(Of CodeName)().First(Function(c) c.GetName() = name).GetCode()
+        End Function
+
+        Private Shared Function Numbers(ByVal insurances As IList) As String()
+            Return insurances.Cast(Of Insurance)().Select(Function(i) i.GetInsuranceNo() & ":" & i.GetInsuranceName()).ToArray()
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace
