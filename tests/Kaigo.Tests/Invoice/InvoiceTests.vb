@@ -32,7 +32,9 @@ Namespace Invoice
         <Fact>
         Public Sub CreateOpenModifyAndDeleteAHomeVisitInvoice()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
-                UserLedger.GetInstance().RegistUser(NewUser("0000030001"))
+                Dim registered As User = NewUser("0000030001")
+                registered.GetUserService().SetTargetForm(UserService.TargetForm.No2Form, True)
+                UserLedger.GetInstance().RegistUser(registered)
                 Dim user As User = UserLedger.GetInstance().GetUser("0000030001", "00131001")
                 Dim claim As ClaimYear = GetPossibleRegisterClaimNo("7111")
 
@@ -45,6 +47,10 @@ Namespace Invoice
                 style.ComparePublicExpenseWeightedAmount()
                 Assert.Empty(style.CreateReductionInfo())
                 style.SaveStyle()
+                ' RiyousyaControl's user list (InvoiceController.GetCreationUserList) marks the user as created
+                Dim listed As CreationUser = CType(Assert.Single(New CreationInfoList().GetCreationUserList(Month, "03", 0)), CreationUser)
+                Assert.Equal("0000030001", listed.GetInsuredNo())
+                Assert.True(listed.GetUntransmissionData())
 
                 ' J9 (PrintForm lists the claims, InvoiceController.GetStyle)
                 Dim info As CreationInfo = CType(Assert.Single(New CreationInfoList().GetCreationInfoList(user, "03", Month)), CreationInfo)
@@ -234,21 +240,16 @@ Namespace Invoice
 #Region "Office, user, master and claim year"
 
         ''' <summary>
-        ''' The login office (an own office with 訪問介護 from 2024/04, social-welfare reduction), the
-        ''' unit-count master of 2024/04 (KM file) and the style of service kind 11 (様式 03, which the
-        ''' seeded control master leaves empty); undone on Dispose.
+        ''' The login office (an own office with 訪問介護 from 2024/04, social-welfare reduction) and the
+        ''' unit-count master of 2024/04 (KM file); the login is undone on Dispose.
         ''' </summary>
         Private NotInheritable Class LoginOffice
             Implements IDisposable
-
-            Private ReadOnly kind As ServiceKind
 
             Public Sub New()
                 Foundation.UseApplicationDirectory()
                 ServiceMaster.GetInstance().LoadCareServiceMaster(Path.GetFullPath(Path.Combine(System.Windows.Forms.Application.StartupPath, _
                     "..", "..", "tests", "Kaigo.Tests", "Business", "Data", "KM240401.csv")))
-                kind = ServiceKindMaster.GetInstance().GetServiceKind(ServiceType.CareService, "11", Month)
-                kind.SetIdentificationNo("03")
 
                 Dim office As New Office()
                 office.SetOfficeNo(OfficeNo)
@@ -263,7 +264,6 @@ Namespace Invoice
 
             Public Sub Dispose() Implements IDisposable.Dispose
                 OfficeLedger.GetInstance().SetLoginOffice(Nothing)
-                kind.SetIdentificationNo(String.Empty)
             End Sub
         End Class
 
