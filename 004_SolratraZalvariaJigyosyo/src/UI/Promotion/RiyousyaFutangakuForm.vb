@@ -246,9 +246,10 @@ Namespace UI.Promotion
       Dim index As Integer
       For i = 0 To insurances.Count - 1
         insurance = insurances(i)
-        ' Only long-term care insurers go into the insurer combo, while every insurer goes into
-        ' the claim-insurer combo. Sub-item 1 holds the Insurance object read back elsewhere.
-        If insurance.GetInsuranceType.Equals(Business.Ledger.MInsurance.TO.Insurance.InsuranceTypes.KaigoHokensya) Then
+        ' Only single insurers (a user's insurer, as the user ledger lists them) go into the insurer
+        ' combo, while every insurer goes into the claim-insurer combo. Sub-item 1 holds the
+        ' Insurance object read back elsewhere.
+        If insurance.GetInsuranceType.Equals(Business.Ledger.MInsurance.TO.Insurance.InsuranceTypes.SingleInsurance) Then
           index = icmb_Insurance.Items.Add(insurance.GetInsuranceNo)
           icmb_Insurance.Items(index).SubItems.Add(insurance)
         End If
@@ -403,7 +404,7 @@ Namespace UI.Promotion
 
       For i = 0 To 9 ' 被保険者番号の１０桁数字のチェック
         ' Indexing 0 to 9 relies on the length check above.
-        oneChar = ied_HihokensyaNumber.Text.ToCharArray(i)
+        oneChar = ied_HihokensyaNumber.Text.ToCharArray()(i)
         ' The first character may be a digit or "H". The other nine must be digits, and each case
         ' has its own message code.
         If i = 0 AndAlso Not Char.IsDigit(oneChar) AndAlso Not oneChar.Equals("H"c) Then
