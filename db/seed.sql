@@ -19,7 +19,7 @@ INSERT INTO T0VER01 (DB_OBJ_IDX, DB_OBJ_KBN, DB_VER_BAN, DB_VER_YMD, DB_DAT_YMD)
 
 -- T0COD01 / T0COD02: code-name lists (CodeNameMaster). Seeded: the lists whose codes are the
 -- national standard ones (sex, plan creation type, insurer type, care levels) and the lists whose
--- codes the program's code names (A001, A005, A009, A014, D003, at the end of this block); the
+-- codes the program's code names (A001, A005, A009, A014, D003, B002, B003, at the end of this block); the
 -- other lists are empty.
 
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A003', '1', '男', 1);
@@ -88,6 +88,27 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('D003', '2', '予防', 2);
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('D003', '3', '地域', 3);
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('D003', '4', '総合', 4);
+-- B002 申立対象項目 (再審査申立, SaishinsaControl icmb_RequestTargetItem; CodeNameMaster.GetMotionTargets
+-- reads the Code2 list B002 and filters it by service kind and month): the codes the filter names,
+-- CodeNameMaster.vb:1977-2042 (005): 10 for every kind, 10-16 for 22/25/52, 20 for 22/25/52 from
+-- 200805 and for 23/26/53, 17 for 52 from 201204. The code gives no names for them (its comments name
+-- only the additions the kind cases stand for): the name is the code itself.
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '10', '10', 1);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '11', '11', 2);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '12', '12', 3);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '13', '13', 4);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '14', '14', 5);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '15', '15', 6);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '16', '16', 7);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '17', '17', 8);
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '20', '20', 9);
+-- B003 申立理由 (SaishinsaControl icmb_RequestReason, a required entry: SaishinsaControl.3.vb:480;
+-- CodeNameMaster.GetMotionResons reads the Code2 list B003 unfiltered, CodeNameMaster.vb:568-576).
+-- No code names a reason code (it is only written after the target code into the request record,
+-- ReexaminationRequest.vb:153, and its name printed on the report, ReexaminationReportWrite.vb:135-141):
+-- one plain two-digit code, named by its code, so that a request can be registered; the real
+-- list is national master data the code does not state.
+INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B003', '01', '01', 1);
 
 -- T0CTR01: service kinds (national service kind codes), read whole by ServiceKindMasterDAO
 -- (017 ServiceKindMasterDAO.vb:147-201). DB_SVSSYUKBN_COD 1 = 介護, 2 = 予防, 3 = 地域, 4 = 総合
@@ -208,6 +229,15 @@ UPDATE T0CTR01 SET DB_JGSKBNSDC_FLG = '1' WHERE DB_SVSSYU_COD IN ('43', '46');
 -- (InsuranceService.vb:250-256); the rate is used for 43 and 46 (CalculationInvoiceSeven.vb:21-44,
 -- CalculationInvoiceSeven2.vb).
 UPDATE T0CTR01 SET DB_KJNSVSTNI_FLG = '1' WHERE DB_SVSSYU_COD IN ('43', '46');
+-- DB_RED_FLG 社会福祉法人軽減対象: ServiceKindMaster.GetReductionServiceKinds (008 ServiceKindMaster.vb:128-137)
+-- lists the kinds with it set for the subsidy claim (004 PromotionController.vb:35, 013 Promotion.vb:50),
+-- and only for such a kind may an office service be marked 社福軽減あり (003 OfficeServiceInfoControl.vb:
+-- 739-747), which the invoice screens then read per office service. Set for the kinds the code names as
+-- reduction kinds: 11, 15, 21, 51 (JoseihiControl.vb:317, the kinds of 2005); 15, 65, 72, 73, 74, 75,
+-- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.3.vb:457, which also name 68, 69 and 79:
+-- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.6.vb:389-390) and 51, 54 (SyukeiShisetsuControl.4.vb:
+-- 460-461, RiyousyaControl.vb:257-263, styles 04/15/08).
+UPDATE T0CTR01 SET DB_RED_FLG = '1' WHERE DB_SVSSYU_COD IN ('11', '15', '21', '24', '51', '54', '65', '72', '73', '74', '75', '77');
 
 -- T0SKB01: one row per style the program offers (the style numbers of IdentificationNoMaster.vb:
 -- 158-216), valid 200004-999999, so that its start month is the one of the T0CTR01 rows above.
