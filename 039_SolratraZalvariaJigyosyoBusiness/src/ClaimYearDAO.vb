@@ -206,14 +206,21 @@ Public Class ClaimYearDAO
 
     ''' <summary>
     ''' 請求年度に基本情報（T3KHN01）があるか（styleNoの指定があればその様式の基本情報）を返します。
+    ''' styleNoの指定がない時は、様式第七・七の二（T3SV701、T3SV702）の明細書も数えます。
     ''' False: 請求年度は不要（ClaimYearInfoが削除する）。
     ''' </summary>
     Public Function IsUnnecessaryInvoice(ByRef con As IDbConnection, ByVal claim As ClaimYear, ByVal styleNo As String) As Boolean Implements IClaimYearDAO.IsUnnecessaryInvoice
-        Dim sql As String = "SELECT COUNT(*) AS CNT FROM T3KHN01 WHERE DB_JGS_BAN = ? AND DB_SVSTKY_YMM = ? AND DB_SKYYMMJUN_BAN = ?"
-        Dim values As New ArrayList(New Object() {claim.GetOfficeNo(), claim.GetServiceMonth(), claim.GetInvoiceYmmSeqNo()})
+        Const condition As String = " WHERE DB_JGS_BAN = ? AND DB_SVSTKY_YMM = ? AND DB_SKYYMMJUN_BAN = ?"
+        Dim sql As String = "SELECT COUNT(*) AS CNT FROM T3KHN01" & condition
+        Dim key As Object() = New Object() {claim.GetOfficeNo(), claim.GetServiceMonth(), claim.GetInvoiceYmmSeqNo()}
+        Dim values As New ArrayList(key)
         If Not String.IsNullOrEmpty(styleNo) Then
             sql &= " AND DB_YSK_BAN = ?"
             values.Add(styleNo)
+        Else
+            sql = "SELECT (" & sql & ") + (SELECT COUNT(*) FROM T3SV701" & condition & ") + (SELECT COUNT(*) FROM T3SV702" & condition & ") AS CNT"
+            values.AddRange(key)
+            values.AddRange(key)
         End If
         Try
             Dim command As IDbCommand = CreateCommand(con, sql, values.ToArray())
