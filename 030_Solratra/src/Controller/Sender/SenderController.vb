@@ -10,7 +10,7 @@ Imports Business.Sender.TO
 Imports DAO
 
 
-Namespace Controller.Sender
+Namespace Solratra.Zalvaria.Jigyosyo.Controller.Sender
 
     ''' <summary>
     ''' 送信用コントローラクラス
@@ -64,7 +64,7 @@ Namespace Controller.Sender
         ''' <param name="styleNo">様式番号</param>
         ''' <returns>送信用請求情報</returns>
         Public Function GetSenderInvoiceInfo(ByVal claimYear As ClaimYear, styleNo As String) As ISenderInvoiceInfo
-            Return Business.Sender.SenderFactory.GetSenderInvoiceInfo(claimYear, styleNo)
+            Return Business.Sender.SenderFactory.GetSenderInvoiceInfo(claimYear)
         End Function
 
         ''' <summary>
@@ -83,7 +83,7 @@ Namespace Controller.Sender
         ''' <param name="styleNo">様式番号</param>
         ''' <returns>送信用SO請求情報</returns>
         Public Function GetSenderSOInvoiceInfo(ByVal claimYear As ClaimYear, ByVal styleNo As String) As ISenderInvoiceInfo
-            Return Business.Sender.SenderFactory.GetSenderSOInvoiceInfo(claimYear, styleNo)
+            Return Business.Sender.SenderFactory.GetSenderSOInvoiceInfo(claimYear)
         End Function
 
         ''' <summary>
@@ -116,7 +116,7 @@ Namespace Controller.Sender
         ''' <param name="claimYear">請求年度TO</param>
         ''' <returns>Delete対象者情報</returns>
         Public Function FindeDeletedUsers(ByVal claimYear As ClaimYear) As IList
-            Return Business.Sender.ClaimYearInfo.GetInstance().FindDeletedUsers(claimYear)
+            Return Business.Sender.ClaimYearInfo.GetInstance().FindDeletedUsers()
         End Function
 
         ''' <summary>
@@ -125,7 +125,7 @@ Namespace Controller.Sender
         ''' <param name="deletedUsers">Delete対象者情報</param>
         ''' <param name="claimYear">請求年度情報</param>
         Public Sub DeleteBusinessDataByUserid(ByVal deletedUsers As IList, ByVal claimYear As ClaimYear)
-            Business.Sender.ClaimYearInfo.GetInstance().DeleteBusinessDataByUserid(deletedUsers, claimYear)
+            Business.Sender.ClaimYearInfo.GetInstance().DeleteBusinessDataByUserid(deletedUsers)
         End Sub
 
         ''' <summary>

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 
-Namespace Controller.Sender
+Namespace Solratra.Zalvaria.Jigyosyo.Controller.Sender
 
     ''' <summary>
     ''' 送信用データコントローラクラス

@@ -423,6 +423,34 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 
             Return Nothing
         End Function
+        ''' <summary>
+        ''' 処遇改善加算のあるサービス(サンプルサービスマスタ T1MST06 で処遇改善加算区分があるもの)の
+        ''' サービスコード(サービス種類コード＋サービス項目コード)一覧を取得する.
+        ''' </summary>
+        ''' <returns>サービスコード(String)の一覧。同じコードは一度だけ</returns>
+        Public Function FindSyoguksnServiceAll() As IList
+            Dim codes As IList = New ArrayList()
+            Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
+
+            Try
+                For Each sample As EnterpriseService In MasterDAOFactory.GetEnterpriseServiceDAO().FindAllSampleService(con)
+                    Dim code As String = sample.GetServiceKindCode() & sample.GetServiceItemCode()
+                    If sample.GetSearchConfiguration().GetSyoguksn() <> String.Empty AndAlso Not codes.Contains(code) Then
+                        codes.Add(code)
+                    End If
+                Next
+                Return codes
+            Catch e As DAOException
+                Throw e
+            Catch e As Exception
+                LogUtil.WriteLog(e, "FindSyoguksnServiceAll")
+                Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage(Constants.BSN001), e)
+            Finally
+                If con IsNot Nothing Then
+                    con.Close()
+                End If
+            End Try
+        End Function
 		''' <summary>
 		''' アプリクション機能ID="CommunityServiceMaster"<br/>
 		''' 指定されたマスタファイル（CSV）を読込み、マスタテーブルを再構築する.<br/>

@@ -27,7 +27,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
     ''' <remarks></remarks>
     Partial Public Class SenderPrepareControl
         Inherits System.Windows.Forms.UserControl
-        Implements Common.IMenuClosingHandler
+        Implements IMenuClosingHandler
 
         ''' <summary>
         ''' 戻る処理
@@ -62,7 +62,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
         ''' </summary>
         ''' <param name="e"></param>
         ''' <remarks></remarks>
-        Public Sub DoHandle(ByVal e As System.Windows.Forms.FormClosingEventArgs) Implements Common.IMenuClosingHandler.DoHandle
+        Public Sub DoHandle(ByVal e As System.Windows.Forms.FormClosingEventArgs) Implements IMenuClosingHandler.DoHandle
             ' A close from Application.Exit shows no warning. The close is not cancelled here; the
             ' message only informs the user.
             If editting AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then

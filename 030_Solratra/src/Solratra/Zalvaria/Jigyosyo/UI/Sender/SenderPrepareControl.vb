@@ -96,6 +96,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
 
         Private reexaminationClaimYear As ClaimYear
 
+        '作成媒体の選択肢（icmb_Transmission の SelectedValue と比べる）
+        Private Const TRANSMISSION_ITEM1 As String = "伝送（ＩＳＤＮ）"
+        Private Const TRANSMISSION_ITEM2 As String = "伝送（インターネット）"
+        Private Const SPECIFY_FOLDER_ITEM As String = "指定フォルダ"
+
         'プレビュー画面
         Private iInfoPrintForm As InvoiceInfoPrintForm
         'プレビュー画面

@@ -160,6 +160,22 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Sender
         End Function
 
         ''' <summary>
+        ''' CSVファイル作成用データリスト(明細・様式第七号のレコード)を取得する.
+        ''' </summary>
+        ''' <returns>CSVファイル作成用データリスト</returns>
+        Public Function GetInvoiceCsvData() As ArrayList
+            Return CType(invoiceAndInvoiceSevenCSVList, ArrayList)
+        End Function
+
+        ''' <summary>
+        ''' CSVファイル作成用データリストを設定する(CreateCSVFileが書き出す).
+        ''' </summary>
+        ''' <param name="csvData">CSVファイル作成用データリスト</param>
+        Public Sub SetInvoiceCsvData(ByVal csvData As ArrayList)
+            invoiceAndInvoiceSevenCSVList = csvData
+        End Sub
+
+        ''' <summary>
         ''' CSVファイルを作成する.
         ''' </summary>
         ''' <param name="medium">媒体</param>

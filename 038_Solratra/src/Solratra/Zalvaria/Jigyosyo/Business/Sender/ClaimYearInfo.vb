@@ -971,6 +971,46 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Sender
             End Try
         End Sub
 
+#Region "このバージョンに無いデータ"
+
+        ' SenderController (030) passes these four on, as the other version's ClaimYearInfo does to its
+        ' DAO (返戻件数, 事業所サービスMAP, NGフラグ DB_NG_FLG). This version's database keeps no such
+        ' data and no screen calls them: they say so instead of answering.
+
+        ''' <summary>
+        ''' 送信後の返戻件数を取得する。
+        ''' </summary>
+        Public Function GetSendAfterCount(ByVal claimYear As ClaimYear) As Integer
+            Throw NotKept("GetSendAfterCount")
+        End Function
+
+        ''' <summary>
+        ''' 送信用事業所サービスMAPリストを取得する。
+        ''' </summary>
+        Public Function GetOfficeServiceList(ByVal claimYear As ClaimYear) As IList
+            Throw NotKept("GetOfficeServiceList")
+        End Function
+
+        ''' <summary>
+        ''' 送信用事業所サービスMAPをチェックする。
+        ''' </summary>
+        Public Function CheckOfficeServiceList(ByVal serviceKind As Master.TO.ServiceKind, ByVal claimYear As ClaimYear) As Integer
+            Throw NotKept("CheckOfficeServiceList")
+        End Function
+
+        ''' <summary>
+        ''' 請求情報のエラー(NG)件数を取得する。
+        ''' </summary>
+        Public Function GetNgSenderDataCount(ByVal claimYear As ClaimYear) As Integer
+            Throw NotKept("GetNgSenderDataCount")
+        End Function
+
+        Private Function NotKept(ByVal member As String) As NotSupportedException
+            Return New NotSupportedException("ClaimYearInfo." & member & ": this version's database keeps no such data.")
+        End Function
+
+#End Region
+
     End Class
 
 End Namespace
