@@ -36,7 +36,7 @@ Public Class TrialMasterDataLimitCautionForm
             Dim triaArgs(0) As String
             ' IKI018 takes one argument, the trial expiry date in Japanese format.
             triaArgs(0) = Util.DateUtil.ToJapaneseDate(menuControllerTrial.GetTsdYmd)
-            Dim message = Util.Resource.UIMessageResource.GetInstance.GetUIMessageOnly("IKI018", triaArgs)
+            Dim message = Solratra.Zalvaria.Jigyosyo.Util.Resource.UIMessageResource.GetInstance.GetUIMessageOnly("IKI018", triaArgs)
             txt_TriLmtMsg.Text = message
 
             '---Main End 2018.05.24 

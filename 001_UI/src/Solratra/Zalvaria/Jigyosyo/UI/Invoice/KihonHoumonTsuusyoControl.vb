@@ -108,7 +108,7 @@ Public Class KihonHoumonTsuusyoControl
                     ' continue with an empty creation type unless the answer is No.
                     If info.GetStyleNo.Equals("27") Then    '都度請求の場合「N001」を発出、前に戻る
                         Me.icmb_KSKSakuseiKubun.BackColor = Color.Pink
-                        Throw New Business.InvalidDataException("N001")
+                        Throw New InvalidDataException("N001")
                     ElseIf MessageBoxViewer.ShowDialog("C048") = Windows.Forms.DialogResult.No Then
                         '他の様式の場合、「C048」を発出
                         ActiveControl = icmb_KSKSakuseiKubun
@@ -150,7 +150,7 @@ Public Class KihonHoumonTsuusyoControl
                                     ' W050 takes the required services and the chosen creation
                                     ' type name. The control is passed so the catch block can
                                     ' focus it.
-                                    Throw New Business.InvalidDataException("W050", New String() {y1, y2}, Me.icmb_KSKSienJgs)
+                                    Throw New InvalidDataException("W050", New String() {y1, y2}, Me.icmb_KSKSienJgs)
                                 End If
 
 
@@ -161,7 +161,7 @@ Public Class KihonHoumonTsuusyoControl
                                 Me.icmb_KSKSienJgs.BackColor = Color.Pink
                                 type1 = "「46:予防支援」または「75:予防小規模」または「AF:予防ケアマネ」"
                                 type2 = "「" + cd.GetName + "」"
-                                Throw New Business.InvalidDataException("W050", New String() {type1, type2}, Me.icmb_KSKSienJgs)
+                                Throw New InvalidDataException("W050", New String() {type1, type2}, Me.icmb_KSKSienJgs)
                             End If
                         End If
 
@@ -257,7 +257,7 @@ Public Class KihonHoumonTsuusyoControl
                 'サービス選択が未選択の場合
                 '[訪問介護は必須入力(訪A、訪B、訪C)]、[通所介護は必須入力(通A、通B)]を行ってください。
                 If info.GetCreationType.Equals(String.Empty) AndAlso (info.GetStyleNo.Equals("03") Or info.GetStyleNo.Equals("14")) AndAlso checkServices(info.GetStyleNo, officeServiceList) = False Then
-                    Throw New Business.InvalidDataException("N150", Me.icmb_KSKSakuseiKubun)
+                    Throw New InvalidDataException("N150", Me.icmb_KSKSakuseiKubun)
                 End If
 
             End If
@@ -268,7 +268,7 @@ Public Class KihonHoumonTsuusyoControl
             End If
 
             Me.observable.NotifyNextPage(PageTransition.NextPage)
-        Catch ex As Business.InvalidDataException
+        Catch ex As InvalidDataException
             MessageBoxViewer.ShowDialog(ex.GetCode(), ex.GetParams())
             ' Focus moves to the control carried by the exception, when there is one.
             If ex.GetControl IsNot Nothing Then

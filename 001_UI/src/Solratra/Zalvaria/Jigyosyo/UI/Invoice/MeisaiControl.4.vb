@@ -281,7 +281,7 @@ Partial Public Class MeisaiControl
                 ' The units are split in proportion to the public-expense days, and Math.Round
                 ' rounds half to even. For example 1200 / 30 * 10 = 400, and 5 / 2 * 1 = 2.5
                 ' rounds to 2.
-                Me.inm_PublicExpenseServiceUnitage1.Value = Math.Round(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount1.Value)
+                Me.inm_PublicExpenseServiceUnitage1.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount1.Value))
             End If
         End If
     End Sub
@@ -336,7 +336,7 @@ Partial Public Class MeisaiControl
                 AndAlso Me.inm_PublicExpenseServiceUnitage2.Enabled Then
                 ' The units are split in proportion to the days, for example 1200 / 30 * 10 = 400.
                 ' Math.Round rounds half to even.
-                Me.inm_PublicExpenseServiceUnitage2.Value = Math.Round(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount2.Value)
+                Me.inm_PublicExpenseServiceUnitage2.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount2.Value))
             End If
         End If
     End Sub
@@ -391,7 +391,7 @@ Partial Public Class MeisaiControl
                 AndAlso Me.inm_PublicExpenseServiceUnitage3.Enabled Then
                 ' The units are split in proportion to the days, for example 1200 / 30 * 10 = 400.
                 ' Math.Round rounds half to even.
-                Me.inm_PublicExpenseServiceUnitage3.Value = Math.Round(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount3.Value)
+                Me.inm_PublicExpenseServiceUnitage3.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount3.Value))
             End If
         End If
     End Sub

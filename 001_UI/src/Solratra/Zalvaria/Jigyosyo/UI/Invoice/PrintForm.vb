@@ -449,16 +449,16 @@ Public Class PrintForm
 
                 ' The printers above write these csv files, and only the ones that exist are
                 ' joined. reportcsv starts as Nothing, and VB's += treats it as an empty string.
-                If IO.File.Exists(Application.StartupPath & "\Report\Basic2.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Basic2.csv") Then
                     reportcsv += Application.StartupPath & "\Report\Basic2.csv"
                 End If
-                If IO.File.Exists(Application.StartupPath & "\Report\Detail.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Detail.csv") Then
                     reportcsv += "|" & Application.StartupPath & "\Report\Detail.csv"
                 End If
-                If IO.File.Exists(Application.StartupPath & "\Report\Specific.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Specific.csv") Then
                     reportcsv += "|" & Application.StartupPath & "\Report\Specific.csv"
                 End If
-                If IO.File.Exists(Application.StartupPath & "\Report\RecuperationSyotei.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\RecuperationSyotei.csv") Then
                     reportcsv += "|" & Application.StartupPath & "\Report\RecuperationSyotei.csv"
                 End If
                 PrintFileUnite.ReportCapsule(reportcsv, _
@@ -487,16 +487,16 @@ Public Class PrintForm
                 Dim printer_recuperation As New RecuperationReportPrint(Me)
                 printer_recuperation.Print(printpage, styles)
 
-                If IO.File.Exists(Application.StartupPath & "\Report\Basic2.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Basic2.csv") Then
                     reportcsv += Application.StartupPath & "\Report\Basic2.csv"
                 End If
-                If IO.File.Exists(Application.StartupPath & "\Report\Detail.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Detail.csv") Then
                     reportcsv += "|" & Application.StartupPath & "\Report\Detail.csv"
                 End If
-                If IO.File.Exists(Application.StartupPath & "\Report\Specific.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Specific.csv") Then
                     reportcsv += "|" & Application.StartupPath & "\Report\Specific.csv"
                 End If
-                If IO.File.Exists(Application.StartupPath & "\Report\Recuperation.csv") Then
+                If System.IO.File.Exists(Application.StartupPath & "\Report\Recuperation.csv") Then
                     reportcsv += "|" & Application.StartupPath & "\Report\Recuperation.csv"
                 End If
                 PrintFileUnite.ReportCapsule(reportcsv, _

@@ -181,7 +181,7 @@ Public Class RiyousyaControl
 
             'CreationInfoに作成情報をセット
             Dim creationInfoTo As New CreationInfo
-            creationInfoTo.SetServiceYmd(DateUtil.ToDominicalMonth(idt_Date.Value))               '提供年月
+            creationInfoTo.SetServiceYmd(DateUtil.ToDominicalMonth(CDate(idt_Date.Value)))               '提供年月
             creationInfoTo.SetStyleNo(icmb_Youshiki.SelectedItem.SubItems(1).Value)               '帳票様式番号
 
             Dim dcontroller As New Solratra.Zalvaria.Jigyosyo.Controller.Invoice.DataController
@@ -388,7 +388,7 @@ Public Class RiyousyaControl
         End If
 
         Dim icontroller As New Solratra.Zalvaria.Jigyosyo.Controller.Invoice.InvoiceController
-        Dim serviceYmm As String = DateUtil.ToDominicalMonth(idt_Date.Value)
+        Dim serviceYmm As String = DateUtil.ToDominicalMonth(CDate(idt_Date.Value))
         Dim styleNo As String = icmb_Youshiki.SelectedItem.SubItems(1).Value
         Dim creationUser As CreationUser = Me.spr_List_Sheet1.Cells(spr_List_Sheet1.ActiveRowIndex, 4).Value       '現在選択されている行内の作成利用者を利用者オブジェクトにキャストする
         Dim user As User = icontroller.GetUser(creationUser.GetInsuredNo, creationUser.GetInsuranceNo)
@@ -436,7 +436,7 @@ Public Class RiyousyaControl
         Dim controller As New Solratra.Zalvaria.Jigyosyo.Controller.Invoice.InvoiceController
         Dim selectindex As Integer = icmb_Youshiki.SelectedIndex                    '様式選択コンボボックスの選択されている記号番号
         Dim styleNo As String = icmb_Youshiki.Items(selectindex).SubItems(1).Value  '選択されている様式番号を設定する
-        Dim servceYmm As String = DateUtil.ToDominicalMonth(idt_Date.Value)
+        Dim servceYmm As String = DateUtil.ToDominicalMonth(CDate(idt_Date.Value))
 
         ' An empty or Nothing list shows N089 and prints nothing.
         Dim list As System.Collections.IList = controller.GetInvoiceUntransmissionStyles(servceYmm, styleNo)   '一括印刷対象者の帳票を取得する
@@ -730,7 +730,7 @@ Public Class RiyousyaControl
 
             icmb_Youshiki.Items.Clear()                                             '様式選択コンボボックスの項目をクリアする
             Dim controller As New Solratra.Zalvaria.Jigyosyo.Controller.Invoice.DataController
-            styles = controller.GetAvailableStyleInfo(DateUtil.ToDominicalMonth(idt_Date.Value)) '事業所台帳　サービス　作成日が条件
+            styles = controller.GetAvailableStyleInfo(DateUtil.ToDominicalMonth(CDate(idt_Date.Value))) '事業所台帳　サービス　作成日が条件
             '一覧を作る
             For Each idNo As IdentificationNo In styles
                 i = icmb_Youshiki.Items.Add(idNo.GetStyleName)
@@ -1368,7 +1368,7 @@ Public Class RiyousyaControl
     Private Sub officeServiceAreaCheck()
         Dim controller As New Solratra.Zalvaria.Jigyosyo.Controller.Invoice.DataController
 
-        Dim nendo As String = DateUtil.ToDominicalMonth(idt_Date.Value)    '提供年月
+        Dim nendo As String = DateUtil.ToDominicalMonth(CDate(idt_Date.Value))    '提供年月
         Dim officeServices As System.Collections.IList
 
         officeServices = controller.GetLoginOffice.GetOfficeServices(nendo)

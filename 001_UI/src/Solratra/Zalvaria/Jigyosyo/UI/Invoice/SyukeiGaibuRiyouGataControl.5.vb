@@ -19,6 +19,24 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             Dim process As Short
             Dim flgTerminate As Boolean
         End Structure
+
+        ''' <summary>
+        ''' Proccess処理の段階（SetControlsEnableValue の process。番号は他の集計画面と同じ）
+        ''' </summary>
+        Private Enum ProcessSyukeiSienGaibuRiyouGata
+            ''' <summary>自動計算前</summary>
+            AUTO = 0
+            ''' <summary>保険請求額の算定後</summary>
+            FIXED = 1
+            ''' <summary>公費請求額の補正中</summary>
+            REVISES = 2
+            ''' <summary>保険利用者負担額の算定後</summary>
+            FIXES = 3
+            ''' <summary>単位数 補正中</summary>
+            SYOGUEVAL = 11
+            ''' <summary>単位数 確定後</summary>
+            CANCEL = 12
+        End Enum
 #End Region
 
 #Region "変数"

@@ -102,9 +102,9 @@ Partial Public Class SyukeiHoumonTsuusyoControl
                         Case "03", "14", "27"
                             Dim list = creatTotallist(totalInfoList, wTotalInfo.GetServiceKindCode)
                             Dim maxUnitPrice As Integer = CType(list, System.Collections.IEnumerable).
-                                Cast(Of Object)().Max(Function(Str As Object) CInt(Str.ToString().Substring(26, 6))).ToString()
+                                Cast(Of Object)().Max(Function(Str As Object) CType(Str, TotalInfo).GetUnitPrice()).ToString()
                             Dim maxUnitsLimitAmountManagement As Long = CType(list, System.Collections.IEnumerable).
-                                Cast(Of Object)().Max(Function(Str As Object) CLng(Str.ToString().Substring(36, 8))).ToString()
+                                Cast(Of Object)().Max(Function(Str As Object) CType(Str, TotalInfo).GetUnitsLimitAmountManagement()).ToString()
                             wTotalInfo.SetUnitPrice(maxUnitPrice)
                             wTotalInfo.SetUnitsLimitAmountManagement(maxUnitsLimitAmountManagement)
                             styleInvoice.UpdateNewTotalInfo(wTotalInfo, totalInfoList)
@@ -189,9 +189,9 @@ Partial Public Class SyukeiHoumonTsuusyoControl
                         Case "03", "14", "27"
                             Dim list = creatTotallist(totalInfoList, wTotalInfo.GetServiceKindCode)
                             Dim maxUnitPrice As Integer = CType(list, System.Collections.IEnumerable).
-                                Cast(Of Object)().Max(Function(Str As Object) CInt(Str.ToString().Substring(26, 6))).ToString()
+                                Cast(Of Object)().Max(Function(Str As Object) CType(Str, TotalInfo).GetUnitPrice()).ToString()
                             Dim maxUnitsLimitAmountManagement As Long = CType(list, System.Collections.IEnumerable).
-                                Cast(Of Object)().Max(Function(Str As Object) CLng(Str.ToString().Substring(36, 8))).ToString()
+                                Cast(Of Object)().Max(Function(Str As Object) CType(Str, TotalInfo).GetUnitsLimitAmountManagement()).ToString()
                             wTotalInfo.SetUnitPrice(maxUnitPrice)
                             wTotalInfo.SetUnitsLimitAmountManagement(maxUnitsLimitAmountManagement)
                             styleInvoice.UpdateNewTotalInfo(wTotalInfo, totalInfoList)

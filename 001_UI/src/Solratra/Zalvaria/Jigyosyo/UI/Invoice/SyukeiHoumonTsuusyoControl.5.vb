@@ -506,6 +506,114 @@ Partial Public Class SyukeiHoumonTsuusyoControl
     End Function
 
     ''' <summary>
+    ''' 画面上の情報を更新（サービス実日数、計画単位数、限度額管理対象／対象外単位数、単位数単価、食費）
+    ''' </summary>
+    ''' <param name="i">サービス種類コンボのインデックス</param>
+    ''' <param name="serviceKindTotalData">表示する集計情報（Nothingの場合、コンボのサービス種類の集計情報）</param>
+    Private Sub SetDataToControl1(ByVal i As Integer, ByVal serviceKindTotalData As TotalInfo)
+        Dim totalInfo As TotalInfo = serviceKindTotalData
+        If IsNothing(totalInfo) Then
+            totalInfo = GetServiceKindTotalInfo(i)
+        End If
+        Dim detailInfo As DetailInfo = GetServiceKindDetailInfo(i)
+
+        'サービス実日数・計画単位数（未入力は空欄）
+        inm_ServiceDays.Value = IIf(totalInfo.GetServiceDays() = 0, Nothing, totalInfo.GetServiceDays())
+        inm_IKeikakuTani.Value = IIf(totalInfo.GetPlanUnits() = 0, Nothing, totalInfo.GetPlanUnits())
+
+        '限度額管理対象／対象外（明細情報追加分は照会以外で対象外に加える）
+        lbl_ILmtIn.Text = Format(totalInfo.GetUnitsLimitAmountManagement(), "#,0")
+        Dim unitsOff As Long = totalInfo.GetUnitsLimitAmountManagementOff()
+        If Not IsNothing(detailInfo) AndAlso currentMode <> PageMode.Reference Then
+            unitsOff += detailInfo.GetServiceUnitage()
+        End If
+        lbl_ILmtOut.Text = Format(unitsOff, "#,0")
+
+        '単位数単価（住所地特例の保険者・単価ごとの集計に別の単価があれば、それも選べる）
+        Dim prices As New ArrayList
+        prices.Add(totalInfo.GetUnitPrice())
+        For Each priceTotal As TotalInfo In New JutokuInfoProcessor().GetAllSecondGroupTotalInfoList(totalInfo)
+            If Not prices.Contains(priceTotal.GetUnitPrice()) Then
+                prices.Add(priceTotal.GetUnitPrice())
+            End If
+        Next
+        icmb_GTanka.Items.Clear()
+        For Each price As Integer In prices
+            icmb_GTanka.Items.Add(Format(price / 100, "#0.00"))
+        Next
+        icmb_GTanka.SelectedIndex = 0
+
+        '特定事業所サービス（81）は単価を入力する
+        inm_Tanka.Value = totalInfo.GetUnitPrice() / 100
+        inm_Tanka.Visible = totalInfo.GetServiceKindCode().Equals("81")
+
+        '食費・居住費
+        inm_foodCostUserWeightedTotal.Value = totalInfo.GetFoodCostUserWeightedTotal()
+    End Sub
+
+    ''' <summary>
+    ''' 画面上の集計結果（単位数合計、給付率、保険・公費の請求額と負担額）を更新
+    ''' </summary>
+    ''' <param name="i">サービス種類コンボのインデックス</param>
+    Private Sub SetDataToControl2(ByVal i As Integer)
+        Dim totalInfo As TotalInfo = GetServiceKindTotalInfo(i)
+        Dim detailInfo As DetailInfo = GetServiceKindDetailInfo(i)
+        Dim basicInfo As BasicInfo = styleInvoice.GetBasicInfo()
+        ' 明細情報追加分の単位数は、照会以外で合計に加えて表示する（保存時に集計情報に加わる）
+        Dim addDetail As Boolean = Not IsNothing(detailInfo) AndAlso currentMode <> PageMode.Reference
+
+        '単位数合計・給付率（保険）
+        lbl_TotalUnitage.Text = Format(totalInfo.GetTotalUnitage() + IIf(addDetail, detailInfo.GetServiceUnitage(), 0), "#,0")
+        lbl_GRituHkn.Text = basicInfo.GetInsureBenefitRate().ToString()
+        '保険請求額・利用者負担額
+        inm_InsuranceAmountClaimed.Value = totalInfo.GetInsuranceAmountClaimed()
+        inm_InsuranceUserWeightedAmount.Value = totalInfo.GetInsuranceUserWeightedAmount()
+
+        '公費１～３（単位数のある公費のみ）
+        Dim unitLabels() As Label = {lbl_GTniKh1, lbl_GTniKh2, lbl_GTniKh3}
+        Dim rateLabels() As Label = {lbl_GRituKh1, lbl_GRituKh2, lbl_GRituKh3}
+        Dim claimed() As GrapeCity.Win.Editors.GcNumber = {inm_PublicExpenseAmountClaimed1, inm_PublicExpenseAmountClaimed2, inm_PublicExpenseAmountClaimed3}
+        Dim weighted() As GrapeCity.Win.Editors.GcNumber = {inm_PublicExpenseUserWeightedAmount1, inm_PublicExpenseUserWeightedAmount2, inm_PublicExpenseUserWeightedAmount3}
+        For no As Short = 1 To 3
+            If totalInfo.GetPublicExpenseUnitPrice(no) <> 0 Then
+                unitLabels(no - 1).Text = Format(totalInfo.GetPublicExpenseUnitPrice(no) + IIf(addDetail, detailInfo.GetPublicExpenseServiceUnitage(no), 0), "#,0")
+                If Not IsNothing(basicInfo.GetBasicPublicExpense(no)) AndAlso basicInfo.GetBasicPublicExpense(no).GetLawNo() <> String.Empty Then
+                    rateLabels(no - 1).Text = basicInfo.GetBasicPublicExpense(no).GetBenefitRate().ToString()
+                End If
+                claimed(no - 1).Value = totalInfo.GetPublicExpenseAmountClaimed(no)
+                weighted(no - 1).Value = totalInfo.GetPublicExpenseUserWeightedAmount(no)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' コンボのサービス種類の集計情報（最初に一致したもの）を返す
+    ''' </summary>
+    Private Function GetServiceKindTotalInfo(ByVal i As Integer) As TotalInfo
+        Dim serviceCode As String = CStr(icmb_Code.Items(i).SubItems(ENUM_ICMB_Code.ServiceKindCode).Value)
+        For index As Integer = 0 To totalInfoList.Count - 1
+            If serviceCode = CType(totalInfoList(index), TotalInfo).GetServiceKindCode Then
+                Return CType(totalInfoList(index), TotalInfo)
+            End If
+        Next
+        Return New TotalInfo
+    End Function
+
+    ''' <summary>
+    ''' コンボのサービス種類の明細情報追加分（ない場合Nothing）を返す
+    ''' </summary>
+    Private Function GetServiceKindDetailInfo(ByVal i As Integer) As DetailInfo
+        Dim serviceCode As String = CStr(icmb_Code.Items(i).SubItems(ENUM_ICMB_Code.ServiceKindCode).Value)
+        Dim detailInfo As DetailInfo = Nothing
+        For index As Integer = 0 To detailInfoList.Count - 1
+            If Not IsNothing(detailInfoList(index)) AndAlso serviceCode = CType(detailInfoList(index), DetailInfo).GetServiceKindCode Then
+                detailInfo = CType(detailInfoList(index), DetailInfo)
+            End If
+        Next
+        Return detailInfo
+    End Function
+
+    ''' <summary>
     ''' 画面レイアウトをデータに応じて設定
     ''' </summary>
     ''' <remarks></remarks>

@@ -5,7 +5,7 @@ Imports System.Collections.Generic
 Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice
 Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice.TO
 Imports Solratra.Zalvaria.Jigyosyo.Business.Master.TO
-Imports Solratra.Zalvaria.Jigyosyo.Commons.Parts.MessageBoxViewer
+Imports Solratra.Zalvaria.Jigyosyo.UI.MessageBoxViewer
 Imports Solratra.Zalvaria.Jigyosyo.UI.Invoice.FUK00090_SyukeiHoumonTsuusyo.ClassSyukeiHoumonTsuusyou
 Imports ServiceKindInfo
 Imports UserInfo
@@ -454,6 +454,21 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             ''' </summary>
             Public flgTerminate As Boolean
         End Structure
+
+        ''' <summary>
+        ''' ProcessTotal.process の段階（SetControlsEnableValue の 1:自動計算で保険請求額を算定した後、3:負担額を補正した後）
+        ''' </summary>
+        Private Enum DataProcess As Short
+            Auto = 1
+            Manual = 3
+        End Enum
+
+        ''' <summary>
+        ''' サービス種類コンボ（icmb_Code）の項目の列（0:コード:名称、1:サービス種類コード）
+        ''' </summary>
+        Private Enum ENUM_ICMB_Code
+            ServiceKindCode = 1
+        End Enum
     End Class
 
 End Namespace

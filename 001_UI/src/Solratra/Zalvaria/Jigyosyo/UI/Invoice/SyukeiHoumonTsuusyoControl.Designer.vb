@@ -988,7 +988,7 @@ Partial Class SyukeiHoumonTsuusyoControl
         Me.ctrl_ScreenSwitchControl.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
         Me.ctrl_ScreenSwitchControl.btn_EndEnabled = False
         Me.ctrl_ScreenSwitchControl.btn_NextEnabled = True
-        Me.ctrl_ScreenSwitchControl.CurrentMode = Solratra.Zalvaria.Jigyosyo.UI.PageMode.Creation
+        Me.ctrl_ScreenSwitchControl.CurrentMode = Solratra.Zalvaria.Jigyosyo.UI.Invoice.PageMode.Creation
         Me.ctrl_ScreenSwitchControl.Location = New System.Drawing.Point(447, 599)
         Me.ctrl_ScreenSwitchControl.MaxPage = 4
         Me.ctrl_ScreenSwitchControl.Name = "ctrl_ScreenSwitchControl"

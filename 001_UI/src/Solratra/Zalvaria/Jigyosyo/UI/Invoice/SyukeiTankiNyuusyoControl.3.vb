@@ -41,6 +41,10 @@ Partial Public Class SyukeiTankiNyuusyoControl
     Private observable As InvoiceObservable = New InvoiceObservable
     '一時的に保存する情報一覧
     Private detailInfoList(3) As System.Collections.IList
+    '明細情報一覧の位置（施設区分 1:通常、2:加算１、3:加算２）
+    Private Const INDEX_NORMAL As Integer = 1
+    Private Const INDEX_FIRST_ADD As Integer = 2
+    Private Const INDEX_SECOND_ADD As Integer = 3
 
     '一時的に保存するマスタ情報一覧
     Private masterInfoList(3) As System.Collections.IList

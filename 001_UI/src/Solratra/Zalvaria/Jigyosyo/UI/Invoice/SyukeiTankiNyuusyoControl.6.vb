@@ -34,9 +34,9 @@ Partial Public Class SyukeiTankiNyuusyoControl
         Dim detail1 As DetailInfo = Nothing
         Dim detail2 As DetailInfo = Nothing
         Dim detail3 As DetailInfo = Nothing
-        detail1 = detailInfoList.Item(1).Item(i)
-        detail2 = detailInfoList.Item(2).Item(i)
-        detail3 = detailInfoList.Item(3).Item(i)
+        detail1 = detailInfoList(1)(i)
+        detail2 = detailInfoList(2)(i)
+        detail3 = detailInfoList(3)(i)
         Dim DisableColor1 As Color = Color.FromArgb(192, 255, 192)
         Dim DisableColor2 As Color = Color.Silver
 

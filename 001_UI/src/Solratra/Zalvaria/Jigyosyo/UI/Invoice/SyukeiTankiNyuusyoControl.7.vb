@@ -39,9 +39,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             Dim ty_detailInfo1 As New DetailInfo()
             ' These are the normal, first-add and second-add rows for the same index i. The
             ' summing further down checks each one for Nothing, so a missing row adds 0 units.
-            Dim ty_detailInfo As DetailInfo = StyleInvoice.GetDetailInfoList(INDEX_NORMAL)(i)
-            Dim ty_detailInfo2 As DetailInfo = StyleInvoice.GetDetailInfoList(INDEX_FIRST_ADD)(i)
-            Dim ty_detailInfo3 As DetailInfo = StyleInvoice.GetDetailInfoList(INDEX_SECOND_ADD)(i)
+            Dim ty_detailInfo As DetailInfo = StyleInvoice.GetDetailInfoListForSyoguksn(INDEX_NORMAL)(i)
+            Dim ty_detailInfo2 As DetailInfo = StyleInvoice.GetDetailInfoListForSyoguksn(INDEX_FIRST_ADD)(i)
+            Dim ty_detailInfo3 As DetailInfo = StyleInvoice.GetDetailInfoListForSyoguksn(INDEX_SECOND_ADD)(i)
 
             '再計算する場合、計算を行う
             If IsReCalcSyoguksn() = True Then
@@ -135,13 +135,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                 ' Only these two statuses raise an alert. Any other status finishes silently. The
                 ' alert comes after the "○" mark and the enable settings, so the screen is already
                 ' updated when it appears.
-                Case [Structure].CalcStatus.Province
+                Case CalcStatus.Fusion
 
                     Call MessageBoxViewer.ShowDialog("N078")
 
-                ' This has the same timing as the Province alert, but it shows a different
+                ' This has the same timing as the Fusion alert, but it shows a different
                 ' message.
-                Case [Structure].CalcStatus.Public1
+                Case CalcStatus.CalcFusion
 
                     Call MessageBoxViewer.ShowDialog("N079")
 

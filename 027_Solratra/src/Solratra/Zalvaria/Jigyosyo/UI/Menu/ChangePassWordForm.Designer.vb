@@ -60,7 +60,6 @@ Partial Class ChangePassWordForm
         '
         Me.btn_Action.BackColor = System.Drawing.Color.FromArgb(CType(CType(208, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(240, Byte), Integer))
         Me.btn_Action.Cursor = System.Windows.Forms.Cursors.Default
-        Me.btn_Action.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btn_Action.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btn_Action.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btn_Action.ForeColor = System.Drawing.Color.Blue

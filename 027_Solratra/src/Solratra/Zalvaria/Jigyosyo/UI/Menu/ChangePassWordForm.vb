@@ -46,8 +46,9 @@ Public Class ChangePassWordForm
             Me.CheckInputData()
             'パスワードを変更します。'
             If MessageBoxViewer.ShowDialog("C006") = DialogResult.No Then
-                ' The Action button carries DialogResult.OK, so the form would close when this
-                ' handler returns; setting None keeps the dialog open when the user declines.
+                ' The dialog ends only through Close below, so it stays open when the user
+                ' declines. (The Action button carries no DialogResult: Mono closes a modal form as
+                ' soon as a button sets one, before this handler could set None again.)
                 Me.DialogResult = Windows.Forms.DialogResult.None
                 Exit Sub
             End If
@@ -57,7 +58,7 @@ Public Class ChangePassWordForm
             Dim controller As New LoginController()
             '入力されたパスワードをセットする' 
             controller.SetPassword(ied_Password2.Text)
-            ' DialogResult is still OK here, so the caller sees success.
+            ' The menu does not read the dialog's result.
             Me.Close()
         Catch ex As InvalidDataException
             MessageBoxViewer.ShowDialog(ex.GetCode())

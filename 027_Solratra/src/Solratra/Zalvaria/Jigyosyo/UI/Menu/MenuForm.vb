@@ -19,7 +19,7 @@ Public Class MenuForm
     ''' <summary>
     ''' Written by Convert on the worker thread and read only after that thread is joined.
     ''' </summary>
-    Private lastConvertResult As ConvertResult = ConvertResult.Normal
+    Private lastConvertResult As ConvertResult = ConvertResult.Sucess
     ''' <summary>
     ''' Written by Optimize on the worker thread and read only after Join.
     ''' </summary>
@@ -111,14 +111,14 @@ Public Class MenuForm
 
         ' Only a successful conversion ends the application, after I005 is shown.
         Select Case lastConvertResult
-            Case ConvertResult.Normal
+            Case ConvertResult.Sucess
                 MessageBoxViewer.ShowDialog("I005")
                 Application.Exit()
-            Case ConvertResult.NotInstalled
+            Case ConvertResult.NonFile
                 MessageBoxViewer.ShowDialog("I010")
-            Case ConvertResult.NoTarget
+            Case ConvertResult.NonData
                 MessageBoxViewer.ShowDialog("I011")
-            Case ConvertResult.Failure
+            Case ConvertResult.Failer
                 MessageBoxViewer.ShowDialog("E003")
         End Select
         SetUsableButton()
@@ -781,7 +781,9 @@ Public Class MenuForm
 
     ''' <summary>
     ''' Every hosted control that implements IMenuClosingHandler is asked, even after one has set
-    ''' e.Cancel. If none cancels, the whole application exits, closing any other open forms.
+    ''' e.Cancel. If none cancels, the whole application exits, closing any other open forms. A
+    ''' closing that Application.Exit itself raises does not call it again (Mono's Exit, unlike
+    ''' .NET's, is not guarded against that and would recurse).
     ''' </summary>
     Private Sub MenuForm_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         Dim ctl As Control
@@ -791,7 +793,7 @@ Public Class MenuForm
                 mch.DoHandle(e)
             End If
         Next
-        If Not e.Cancel Then
+        If Not e.Cancel AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub

@@ -134,5 +134,15 @@ Public Class SelectJigyosyoForm
 
 #End Region
 
+#Region "列挙型"
+    ''' <summary>
+    ''' 事業所一覧（spr_Jigyosyo）の表示列
+    ''' </summary>
+    Private Enum DispColIndex
+        OfficeNo = 0        '事業所番号
+        OfficeName = 1      '事業所名称
+    End Enum
+#End Region
+
 End Class
 End Namespace
