@@ -1,0 +1,379 @@
+Imports System.IO
+Imports System.Text
+Imports Xunit
+Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice
+Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.TO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Master
+Imports Solratra.Zalvaria.Jigyosyo.Business.Master.TO
+Imports Solratra.Zalvaria.Jigyosyo.Controller.Invoice
+Imports Solratra.Zalvaria.Jigyosyo.UI.Invoice
+Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
+
+Namespace InvoiceUI
+
+    ''' <summary>
+    ''' The invoice jobs J8-J12 of 請求明細書 (001) through InvoiceController and DataController as the
+    ''' screens call them (RiyousyaControl, ScreenControl and its pages, PrintForm), for a registered
+    ''' user of the login office: a home-visit (様式 03, 訪問介護), a short-stay (04, 短期入所生活介護)
+    ''' and a facility (07, 介護福祉施設) invoice. The business rules under them are in
+    ''' tests/Kaigo.Tests/Invoice. Printed sheets are read from the ReportPrinter stand-in's spool.
+    ''' </summary>
+    <Collection("Database")>
+    Public Class InvoiceScreenTests
+
+        Private Const OfficeNo As String = "1300000210"
+        Private Const Month As String = "202404"
+
+        ''' <summary>
+        ''' J8: RiyousyaControl lists the users of the month and style (DataController checks the unit
+        ''' master), InvoiceController.CreateStyle takes a claim number, the pages fill the style
+        ''' (one detail line, the totals) and SaveStyle stores it; the user is then listed as created.
+        ''' </summary>
+        <Fact>
+        Public Sub CreatesAHomeVisitAShortStayAndAFacilityInvoice()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                For Each styleKind As String() In {New String() {"03", "11"}, New String() {"04", "21"}, New String() {"07", "51"}}
+                    Assert.True(New DataController().IsExistServiceMaster(styleKind(0), Month))
+                    Dim user As User = RegisteredUser("00002100" & styleKind(0))
+
+                    Dim style As IStyleInvoice = NewInvoice(controller, user, styleKind(0), styleKind(1), 3)
+
+                    Dim listed As CreationUser = ListedUser(controller, styleKind(0), user)
+                    Assert.True(listed.GetUntransmissionData())
+                    Dim info As CreationInfo = CType(Assert.Single(controller.GetCreationInfoList(user, styleKind(0), Month)), CreationInfo)
+                    Assert.Equal(style.GetBasicInfo().GetInvoiceYmmSeqNo(), info.GetClaimYmmSeqNo())
+                Next
+                Assert.Equal(3L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3MEI01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+            End Using
+        End Sub
+
+        ''' <summary>J9: PrintForm lists the user's invoice, GetStyle opens it, the pages change it and save it again.</summary>
+        <Fact>
+        Public Sub OpensAShortStayInvoiceAndSavesAChange()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                Dim user As User = RegisteredUser("0000210101")
+                NewInvoice(controller, user, "04", "21", 3)
+
+                Dim opened As IStyleInvoice = Open(controller, user, "04")
+                Dim detail As DetailInfo = CType(Assert.Single(opened.GetDetailInfoList()), DetailInfo)
+                Assert.Equal(3 * 603, detail.GetServiceUnitage())
+                detail.SetServiceCount(5)
+                detail.SetServiceUnitage(detail.GetUnitage() * 5)
+                opened.UpdateDetailInfo(detail)
+                CalcTotals(opened)
+                controller.SaveStyle(opened)
+
+                Dim total As TotalInfo = CType(Assert.Single(Open(controller, user, "04").GetTotalInfoList()), TotalInfo)
+                Assert.Equal(5L * 603, total.GetTotalUnitage())
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' J10: RiyousyaControl deletes the invoice (DeleteStyle); leaving the screen drops the claim
+        ''' year that no invoice needs any more (DeleteUnnecessaryClaimYears).
+        ''' </summary>
+        <Fact>
+        Public Sub DeletesAFacilityInvoiceAndItsClaimYear()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                Dim user As User = RegisteredUser("0000210201")
+                NewInvoice(controller, user, "07", "51", 30)
+
+                controller.DeleteStyle(Month, "07", user)
+                controller.DeleteUnnecessaryClaimYears(New ArrayList())
+
+                Assert.Empty(controller.GetCreationInfoList(user, "07", Month))
+                Assert.False(ListedUser(controller, "07", user).GetUntransmissionData())
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3INF01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+            End Using
+        End Sub
+
+        ''' <summary>J11: PrintForm (print mode) prints the user's invoice; the basic sheet holds the user and the line entered.</summary>
+        <Fact>
+        Public Sub PrintFormPrintsTheInvoice()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                Dim user As User = RegisteredUser("0000210301")
+                NewInvoice(controller, user, "03", "11", 4)
+                ClearSpool()
+
+                Using form As New PrintForm()
+                    form.SetMode(False)
+                    form.SetCreationUser(ListedUser(controller, "03", user))
+                    form.SetStyleNo("03")
+                    form.SetServiceYmm(Month)
+                    form.Show()
+                    FindControl(Of Button)(form, "btn_Print_Select").PerformClick()
+                End Using
+
+                Dim basic As String = Spooled("Basic2")
+                Assert.Contains("""0000210301""", basic)
+                Assert.Contains("""11-1111"",""身体介護１""", basic)
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' J12: RiyousyaControl (in ScreenControl) with the month and style set, 一括印刷: the invoices
+        ''' of the untransmitted claim (InvoiceController.GetInvoiceUntransmissionStyles) are printed
+        ''' as one capsule, then I009 tells the printing is done.
+        ''' </summary>
+        <Fact>
+        Public Sub BatchPrintPrintsTheUntransmittedInvoices()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                NewInvoice(controller, RegisteredUser("0000210401"), "03", "11", 2)
+                NewInvoice(controller, RegisteredUser("0000210402"), "03", "11", 3)
+                Assert.Equal(2, controller.GetInvoiceUntransmissionStyles(Month, "03").Count)
+                ClearSpool()
+
+                Dim messages As List(Of String) = OnScreen(
+                    Sub(screen)
+                        FindControl(Of GrapeCity.Win.Editors.GcDateTime)(screen, "idt_Date").Value = New Date(2024, 4, 1)
+                        FindControl(Of Button)(screen, "btn_Settei").PerformClick()
+                        Dim styles As GrapeCity.Win.Editors.GcComboBox = FindControl(Of GrapeCity.Win.Editors.GcComboBox)(screen, "icmb_Youshiki")
+                        styles.SelectedIndex = Enumerable.Range(0, styles.Items.Count).First(Function(i) CStr(styles.Items(i).SubItems(1).Value) = "03")
+                        FindControl(Of Button)(screen, "btn_Kakutei").PerformClick()
+                        Dim toolBar As ToolBar = FindControl(Of ToolBar)(screen, "tlb_Menu")
+                        Dim batchPrint As ToolBarButton = toolBar.Buttons.Cast(Of ToolBarButton)().First(Function(b) b.Name = "tlb_btn_BatchPrint")
+                        Assert.True(batchPrint.Enabled)
+                        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+                            .Invoke(toolBar, New Object() {New ToolBarButtonClickEventArgs(batchPrint)})
+                    End Sub,
+                    Function(shown) shown.Contains(Message("I009")))
+
+                Dim basic As String = String.Concat(Directory.GetFiles(SpoolFolder(), "*-Basic2.csv").Select(Function(f) File.ReadAllText(f, Encoding.GetEncoding(932))))
+                Assert.Contains("""0000210401""", basic)
+                Assert.Contains("""0000210402""", basic)
+                Assert.Contains(Message("I009"), messages)
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' A facility invoice (07) whose basic page lacks the admission date (入所年月日) is refused
+        ''' by the page's check with N001, and the page stays.
+        ''' </summary>
+        <Fact>
+        Public Sub AFacilityInvoiceWithoutTheAdmissionDateIsRefused()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim user As User = RegisteredUser("0000210501")
+                Dim info As New CreationInfo()
+                info.SetServiceYmd(Month)
+                info.SetStyleNo("07")
+                Dim page As Control = Nothing
+
+                Dim messages As List(Of String) = OnScreen(
+                    Sub(screen)
+                        ' RiyousyaControl.DoCreation: 新規作成 of the user's style-07 invoice
+                        screen.SetMode(PageMode.Creation, info, user)
+                        page = screen.Controls.OfType(Of KihonShisetsuControl)().Single()
+                        FindControl(Of Button)(page, "btn_Next").PerformClick()
+                    End Sub,
+                    Function(shown) True)
+
+                Assert.Equal(New String() {Message("N001")}, messages.ToArray())
+                Assert.True(page.Visible)
+            End Using
+        End Sub
+
+#Region "Steps of the screens"
+
+        ''' <summary>
+        ''' InvoiceController.CreateStyle, then the pages: the basic page's dates, MeisaiControl's line
+        ''' of the kind's 1111 service (count times), the total page's days, plan units and unit
+        ''' price, calculated; SaveStyle.
+        ''' </summary>
+        Private Shared Function NewInvoice(ByVal controller As InvoiceController, ByVal user As User, ByVal styleNo As String, _
+                                           ByVal kind As String, ByVal count As Short) As IStyleInvoice
+            Dim style As IStyleInvoice = controller.CreateStyle(Month, styleNo, user)
+            Dim basic As BasicInfo = style.GetBasicInfo()
+            If styleNo = "03" Then
+                basic.SetStartYmd(Month & "01")
+            Else
+                basic.SetHospitalizationYmd(Month & "01")
+                basic.SetServiceDays(count)
+            End If
+            style.SetBasicInfo(basic)
+            style.UpdatePublicExpenseDetailInfo()
+
+            Dim service As CareService = ServiceMaster.GetInstance().GetInvoiceCareService(kind, "1111", Month)
+            style.CheckBeforeAdd(service)
+            Dim detail As New DetailInfo()
+            detail.SetCareService(service)
+            detail.SetServiceKindCode(kind)
+            detail.SetServiceItemCode("1111")
+            detail.SetUnitage(style.GetSyntheticUnit(service))
+            detail.SetServiceCount(count)
+            detail.SetServiceUnitage(detail.GetUnitage() * count)
+            style.AddDetailInfo(detail)
+            style.CheckDetailList()
+
+            CalcTotals(style)
+            style.CheckUsePublicExpense()
+            style.ComparePublicExpenseWeightedAmount()
+            controller.SaveStyle(style)
+            Return style
+        End Function
+
+        ''' <summary>The total page: days, plan units and unit price (10 yen) of the one kind, calculated and kept.</summary>
+        Private Shared Sub CalcTotals(ByVal style As IStyleInvoice)
+            Dim total As TotalInfo = CType(Assert.Single(style.CreateTotalInfo()), TotalInfo)
+            total.SetServiceDays(4)
+            total.SetPlanUnits(5000)
+            total.SetUnitPrice(1000)
+            style.UpdateTotalInfo(style.CalcTotalInfo(total, Nothing))
+        End Sub
+
+        ''' <summary>PrintForm (選択 mode): the claim being made ("999999"), opened with GetStyle.</summary>
+        Private Shared Function Open(ByVal controller As InvoiceController, ByVal user As User, ByVal styleNo As String) As IStyleInvoice
+            Dim info As CreationInfo = CType(Assert.Single(controller.GetCreationInfoList(user, styleNo, Month)), CreationInfo)
+            Assert.Equal("999999", info.GetClaimYmm())
+            Return controller.GetStyle(info, controller.GetUser(user.GetInsuredNo(), user.GetInsuranceNo()))
+        End Function
+
+        ''' <summary>RiyousyaControl's list of the month and style (all users): the row of the user.</summary>
+        Private Shared Function ListedUser(ByVal controller As InvoiceController, ByVal styleNo As String, ByVal user As User) As CreationUser
+            For Each listed As CreationUser In controller.GetCreationUserList(Month, styleNo, 0)
+                If listed.GetInsuredNo() = user.GetInsuredNo() Then Return listed
+            Next
+            Throw New Xunit.Sdk.XunitException("The user " & user.GetInsuredNo() & " is not listed for style " & styleNo)
+        End Function
+
+        ''' <summary>
+        ''' The invoice screen (ScreenControl, as the menu hosts it) on a form: runs the person's
+        ''' steps, then waits until done(the messages so far) (at most a minute). Every message box that comes up is
+        ''' answered with its first button (はい / OK); their texts are returned.
+        ''' </summary>
+        Private Shared Function OnScreen(ByVal steps As Action(Of ScreenControl), ByVal done As Func(Of List(Of String), Boolean)) As List(Of String)
+            Dim messages As New List(Of String)
+            Using form As New Form(), screen As New ScreenControl(), answerer As New Timer()
+                form.Size = New Size(1024, 768)
+                form.Controls.Add(screen)
+                answerer.Interval = 100
+                AddHandler answerer.Tick,
+                    Sub()
+                        For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToArray()
+                            Dim text As Reflection.FieldInfo = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                            messages.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))))
+                            box.Controls.OfType(Of Button)().OrderBy(Function(b) b.Left).First().PerformClick()
+                        Next
+                    End Sub
+                answerer.Start()
+                form.Show()
+                Application.DoEvents()
+                steps(screen)
+                Dim clock As Stopwatch = Stopwatch.StartNew()
+                While Not done(messages) AndAlso clock.Elapsed < TimeSpan.FromMinutes(1)
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                answerer.Stop()
+            End Using
+            Return messages
+        End Function
+
+        ''' <summary>The text of a message (UIMessages.xml).</summary>
+        Private Shared Function Message(ByVal code As String) As String
+            Return UIMessageResource.GetInstance().GetUIMessage(code).GetMessage()
+        End Function
+
+        Private Shared Function FindControl(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+            Return DirectCast(parent.Controls.Find(name, True)(0), T)
+        End Function
+
+#End Region
+
+#Region "Spool"
+
+        Private Shared Function SpoolFolder() As String
+            Return Path.Combine(Path.GetDirectoryName(Application.StartupPath), "Spool")
+        End Function
+
+        Private Shared Sub ClearSpool()
+            If Directory.Exists(SpoolFolder()) Then
+                For Each file As String In Directory.GetFiles(SpoolFolder())
+                    System.IO.File.Delete(file)
+                Next
+            End If
+        End Sub
+
+        ''' <summary>The one CSV spooled for the layout (Shift-JIS).</summary>
+        Private Shared Function Spooled(ByVal layout As String) As String
+            Dim file As String = Assert.Single(Directory.GetFiles(SpoolFolder(), "*-" & layout & ".csv"))
+            Return System.IO.File.ReadAllText(file, Encoding.GetEncoding(932))
+        End Function
+
+#End Region
+
+#Region "Office, user and master"
+
+        ''' <summary>
+        ''' The login office (own office with 訪問介護, 短期入所生活介護 and 介護福祉施設サービス from
+        ''' 2024/04), a unit-count master of 2024/04 with one service of each kind (KM file) and the
+        ''' styles of the kinds (03, 04, 07, which the seeded control master leaves empty); undone on
+        ''' Dispose.
+        ''' </summary>
+        Private NotInheritable Class LoginOffice
+            Implements IDisposable
+
+            Private ReadOnly kinds As New List(Of ServiceKind)
+
+            Public Sub New()
+                Foundation.UseApplicationDirectory()
+                ServiceMaster.GetInstance().LoadCareServiceMaster(Path.GetFullPath(Path.Combine(Application.StartupPath, _
+                    "..", "..", "tests", "Kaigo.Tests", "InvoiceUI", "Data", "KM240401.csv")))
+                Dim office As New Office()
+                office.SetOfficeNo(OfficeNo)
+                office.SetOfficeName("請求画面テスト事業所")
+                office.SetOwnOffice(True)
+                For Each styleKind As String() In {New String() {"03", "11"}, New String() {"04", "21"}, New String() {"07", "51"}}
+                    Dim kind As ServiceKind = ServiceKindMaster.GetInstance().GetServiceKind(ServiceType.CareService, styleKind(1), Month)
+                    kind.SetIdentificationNo(styleKind(0))
+                    kinds.Add(kind)
+                    office.AddOfficeService(New OfficeService(ServiceType.CareService, styleKind(1), Month), Office.buttonModule.Create)
+                Next
+                OfficeLedger.GetInstance().RegistOffice(office)
+                OfficeLedger.GetInstance().SetLoginOffice(OfficeNo)
+            End Sub
+
+            Public Sub Dispose() Implements IDisposable.Dispose
+                OfficeLedger.GetInstance().SetLoginOffice(Nothing)
+                For Each kind As ServiceKind In kinds
+                    kind.SetIdentificationNo(String.Empty)
+                Next
+            End Sub
+        End Class
+
+        ''' <summary>A user registered in the user ledger for styles 03, 04 and 07: insured by 131001 at 90 % from 2024/04, care level 1.</summary>
+        Private Shared Function RegisteredUser(ByVal insuredNo As String) As User
+            Dim user As New User()
+            user.SetInsuredNo(insuredNo)
+            user.SetInsuranceNo("00131001")
+            user.SetName("画面 太郎")
+            user.SetHurigana("ｶﾞﾒﾝ ﾀﾛｳ")
+            user.SetBirthDay("3200101")
+            user.SetGender(User.Gender.Man)
+            Dim insurance As New UserInsurance()
+            insurance.SetStartMonth(Month)
+            insurance.SetEndMonth("999999")
+            insurance.SetBenefitRate(90)
+            user.AddUserInsurance(insurance)
+            user.AddUserCareState(New UserCareState("20240401", "20250331", "21"))
+            ' 対象様式: 様式第二 (03), 第三 (04), 第六 (07)
+            For Each form As UserService.TargetForm In {UserService.TargetForm.No2Form, UserService.TargetForm.No3Form, UserService.TargetForm.No6Form}
+                user.GetUserService().SetTargetForm(form, True)
+            Next
+            UserLedger.GetInstance().RegistUser(user)
+            Return UserLedger.GetInstance().GetUser(insuredNo, "00131001")
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace
