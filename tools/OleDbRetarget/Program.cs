@@ -6,9 +6,10 @@
 // compile step build/OleDb.targets runs this tool on the project's intermediate assembly, so that
 // every part binds to the one stand-in at run time.
 //
-// usage: OleDbRetarget <assembly.dll> <stand-in.dll> <stamp file>
+// usage: OleDbRetarget <assembly.dll> <stand-in.dll> <stamp file> [<namespace or type> <framework assembly>]
 // The stamp file gets "retargeted" when the assembly refers to the stand-in afterwards, "none"
-// when it uses no System.Data.OleDb type.
+// when it uses no System.Data.OleDb type. The optional pair retargets another namespace or one
+// type instead (build/Mutex.targets: System.Threading.Mutex from mscorlib to stubs/Threading).
 using System;
 using System.IO;
 using System.Linq;
@@ -16,15 +17,20 @@ using Mono.Cecil;
 
 internal static class Program
 {
-    private const string OleDbNamespace = "System.Data.OleDb";
-    private const string FrameworkAssembly = "System.Data";
+    private static string OleDbNamespace = "System.Data.OleDb";
+    private static string FrameworkAssembly = "System.Data";
 
     private static int Main(string[] args)
     {
-        if (args.Length != 3)
+        if (args.Length != 3 && args.Length != 5)
         {
-            Console.Error.WriteLine("usage: OleDbRetarget <assembly.dll> <stand-in.dll> <stamp file>");
+            Console.Error.WriteLine("usage: OleDbRetarget <assembly.dll> <stand-in.dll> <stamp file> [<namespace or type> <framework assembly>]");
             return 2;
+        }
+        if (args.Length == 5)
+        {
+            OleDbNamespace = args[3];
+            FrameworkAssembly = args[4];
         }
         string target = Path.GetFullPath(args[0]);
         string standInPath = Path.GetFullPath(args[1]);
@@ -62,7 +68,7 @@ internal static class Program
             foreach (TypeReference typeRef in module.GetTypeReferences())
             {
                 // Nested types take their scope from the enclosing type.
-                if (typeRef.DeclaringType != null || typeRef.Namespace != OleDbNamespace)
+                if (typeRef.DeclaringType != null || (typeRef.Namespace != OleDbNamespace && typeRef.FullName != OleDbNamespace))
                 {
                     continue;
                 }
