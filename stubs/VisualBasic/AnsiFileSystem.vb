@@ -1,3 +1,5 @@
+' Stand-in for the Visual Basic run-time's sequential-file members (FileOpen, LineInput, PrintLine ...)
+' as the print capsules use them: Shift-JIS as on a Japanese Windows; compiled into part 013.
 Imports System.IO
 Imports System.Text
 
