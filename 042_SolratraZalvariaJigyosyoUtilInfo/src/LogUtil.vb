@@ -51,7 +51,7 @@ Namespace Global.Solratra.Zalvaria.Jigyosyo.Util.Logger
         '----------------------------------------------------------------
         ' ログファイルのパスを取得する
         '----------------------------------------------------------------
-        Public Shared Function GetLogFilePath() As String
+        Private Shared Function GetLogFilePath() As String
             Dim info As ApplicationInfo = Nothing
             Try
                 info = ApplicationInfo.GetInstance()

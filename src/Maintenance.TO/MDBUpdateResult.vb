@@ -54,10 +54,6 @@ Public Class MDBUpdateResult
         Return Me.completeSqlCount
     End Function
 
-    Public Function GetException() As Exception
-        Return Me.updateException
-    End Function
-
 #End Region
 
 #Region "設定メソッド"

@@ -176,7 +176,7 @@ Public Class DetailEditForm
     ''' </summary>
     ''' <param name="save">保存もする場合True</param>
     ''' <returns>エラーがなければTrue</returns>
-    Public Function DoCalculation(ByVal save As Boolean) As Boolean
+    Private Function DoCalculation(ByVal save As Boolean) As Boolean
         Try
             RaiseEvent Calculating(Me, EventArgs.Empty)
             If save Then
