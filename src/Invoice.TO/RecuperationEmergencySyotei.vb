@@ -59,6 +59,13 @@ Public Class RecuperationEmergencySyotei
     End Function
 
     ''' <summary>
+    ''' 所定疾患施設療養費の単位数を返す
+    ''' </summary>
+    Public Function GetTreatmentEmergencySyoteiUnits() As Short
+        Return treatmentEmergencySyoteiUnits
+    End Function
+
+    ''' <summary>
     ''' 所定疾患施設療養費の日数を返す
     ''' </summary>
     Public Function GetTreatmentEmergencySyoteiDays() As Short
