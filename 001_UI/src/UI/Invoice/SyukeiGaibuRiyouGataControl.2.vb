@@ -234,6 +234,46 @@ Partial Public Class SyukeiGaibuRiyouGataControl
             MessageBoxViewer.ShowErrorDialog(ex)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' リセットボタンクリック時の処理
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks>選択行の集計情報を請求書の集計情報に戻し、自動計算前から入力し直す</remarks>
+    Private Sub btn_ReSetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ReSetButton.Click
+        Try
+            Dim i As Integer = icmb_Code.SelectedIndex
+            Dim oldCode As String = CType(totalInfoList(i), TotalInfo).GetServiceKindCode
+            If MessageBoxViewer.ShowDialog("QK0006", lbl_IHeader3.Text) = DialogResult.No Then
+                Exit Sub
+            End If
+
+            ' 同じサービス種類の請求書の集計情報に戻す（限度額管理対象外単位数は画面のものを残す）
+            Dim managementOff As Long = CType(totalInfoList(i), TotalInfo).GetUnitsLimitAmountManagementOff
+            For Each total As TotalInfo In styleInvoice.GetTotalInfoList()
+                If oldCode = total.GetServiceKindCode Then
+                    totalInfoList(i) = total
+                    Exit For
+                End If
+            Next
+            CType(totalInfoList(i), TotalInfo).SetUnitsLimitAmountManagementOff(managementOff)
+
+            ' 自動計算前の状態に戻す
+            tableProcessTotal(i).process = 0
+            tableProcessTotal(i).flgTerminate = False
+            spr_List.Rows(i).Cells(2).Value = String.Empty
+            gaibuKyufuLimit = String.Empty
+            SetDataToControl1(i)
+            SetDataToControl2(i)
+            SetControlsEnableValue(0, i)
+            ctrl_ScreenSwitchControl.btn_EndEnabled = EndedAutoCalc()
+            SetFocasInputArea()
+            SetLabelColor()
+        Catch ex As Exception
+            MessageBoxViewer.ShowErrorDialog(ex)
+        End Try
+    End Sub
 #End Region
 
 #Region "共通関数"

@@ -551,5 +551,54 @@ Partial Public Class SyukeiHoumonTsuusyoControl
 #End Region
 
 
+#Region "イベント"
+
+    ''' <summary>
+    ''' 画面ロード時の処理
+    ''' </summary>
+    ''' <remarks>一覧のダブルクリックで表示するサービス種類を切り替える</remarks>
+    Private Sub SyukeiHoumonTsuusyoControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        AddHandler Me.spr_List.CellDoubleClick, AddressOf spr_List_CellDoubleClick
+    End Sub
+
+    ''' <summary>
+    ''' リセットボタンクリック時の処理
+    ''' </summary>
+    ''' <remarks>選択中のサービス種類の集計情報を請求書の集計情報に戻し、自動計算前から入力し直す</remarks>
+    Private Sub btn_ReSetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ReSetButton.Click
+        Try
+            Dim i As Integer = Me.icmb_Code.SelectedIndex
+            Dim ServiceKindCodeNow As String = CStr(Me.icmb_Code.SubItems(i))
+            If MessageBoxViewer.ShowDialog("QK0006", "計画単位数") = DialogResult.No Then
+                Exit Sub
+            End If
+
+            ' 同じサービス種類の請求書の集計情報に戻す（限度額管理対象外単位数は画面のものを残す）
+            Dim managementOff As Long = DirectCast(totalInfoList(i), TotalInfo).GetUnitsLimitAmountManagementOff
+            For Each total As TotalInfo In styleInvoice.GetTotalInfoList()
+                If ServiceKindCodeNow = total.GetServiceKindCode Then
+                    totalInfoList(i) = total
+                    Exit For
+                End If
+            Next
+            DirectCast(totalInfoList(i), TotalInfo).SetUnitsLimitAmountManagementOff(managementOff)
+
+            ' 自動計算前の状態に戻す
+            tableProcessTotal(i).process = 0
+            tableProcessTotal(i).flgTerminate = False
+            Me.spr_List.Rows(i).Cells(2).Value = String.Empty
+            SetDataToControl1(i)
+            SetDataToControl2(i)
+            SetControlsEnableValue(0, i)
+            '画面推移スイッチの切替
+            SetScreenSwitchControl()
+            SetLabelColor()
+        Catch ex As Exception
+            MessageBoxViewer.ShowErrorDialog(ex)
+        End Try
+    End Sub
+
+#End Region
+
 End Class
 End Namespace

@@ -628,6 +628,33 @@ Partial Public Class TokuteiNyusyosyaForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' 一覧の行移動時、入力中の明細を↓登録と同じ項目でチェックする
+    ''' </summary>
+    ''' <param name="sender">イベント発生オブジェクト</param>
+    ''' <param name="e">イベント引数（エラーの場合、行移動を取り消す）</param>
+    Private Sub spr_RowValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles spr_ServiceList.RowValidating, spr_TNIchiran.RowValidating
+        ' 入力欄が使用可能（明細の入力中）の場合のみチェックする
+        If currentMode = PageMode.Reference OrElse Not inm_HiyoTnk.Enabled Then
+            Exit Sub
+        End If
+        Try
+            UIDataValidator.CheckRequire(inm_HiyoTnk) '未入力チェック
+            '生保でない場合
+            If Not StyleInvoice.GetBasicInfo().GetUser().IsLifeInsurance Then
+                UIDataValidator.CheckRequire(inm_FtnGendoGaku) '未入力チェック
+            End If
+            UIDataValidator.CheckRequire(inm_TeikyoDaysuu) '未入力チェック
+            InvoiceDataValidator.CheckOverLimit(inm_TeikyoDaysuu, inm_Kohi1, inm_Kohi2, inm_Kohi3)
+        Catch ex As InvalidDataException
+            MessageBoxViewer.ShowDialog(ex.GetCode())
+            If (ex.GetControl() IsNot Nothing) Then
+                ex.GetControl().Focus()
+            End If
+            e.Cancel = True
+        End Try
+    End Sub
+
 #End Region
 
 #Region "Help"

@@ -984,6 +984,7 @@ Partial Class MeisaiControl
         '
         Me.ctrl_ScreenSwitchControl.Location = New System.Drawing.Point(447, 599)
         Me.ctrl_ScreenSwitchControl.Name = "ctrl_ScreenSwitchControl"
+        Me.ctrl_ScreenSwitchControl.SelectedScreenType = Solratra.Zalvaria.Jigyosyo.UI.Invoice.ScreenSwitchControl.ScreenType.Meisai
         Me.ctrl_ScreenSwitchControl.Size = New System.Drawing.Size(354, 21)
         Me.ctrl_ScreenSwitchControl.TabIndex = 15
         '

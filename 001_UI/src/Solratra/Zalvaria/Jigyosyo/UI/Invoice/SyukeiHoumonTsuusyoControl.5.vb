@@ -563,7 +563,7 @@ Partial Public Class SyukeiHoumonTsuusyoControl
         Dim addDetail As Boolean = Not IsNothing(detailInfo) AndAlso currentMode <> PageMode.Reference
 
         '単位数合計・給付率（保険）
-        lbl_TotalUnitage.Text = Format(totalInfo.GetTotalUnitage() + IIf(addDetail, detailInfo.GetServiceUnitage(), 0), "#,0")
+        lbl_TotalUnitage.Text = Format(totalInfo.GetTotalUnitage() + If(addDetail, detailInfo.GetServiceUnitage(), 0), "#,0")
         lbl_GRituHkn.Text = basicInfo.GetInsureBenefitRate().ToString()
         '保険請求額・利用者負担額
         inm_InsuranceAmountClaimed.Value = totalInfo.GetInsuranceAmountClaimed()
@@ -576,7 +576,7 @@ Partial Public Class SyukeiHoumonTsuusyoControl
         Dim weighted() As GrapeCity.Win.Editors.GcNumber = {inm_PublicExpenseUserWeightedAmount1, inm_PublicExpenseUserWeightedAmount2, inm_PublicExpenseUserWeightedAmount3}
         For no As Short = 1 To 3
             If totalInfo.GetPublicExpenseUnitPrice(no) <> 0 Then
-                unitLabels(no - 1).Text = Format(totalInfo.GetPublicExpenseUnitPrice(no) + IIf(addDetail, detailInfo.GetPublicExpenseServiceUnitage(no), 0), "#,0")
+                unitLabels(no - 1).Text = Format(totalInfo.GetPublicExpenseUnitPrice(no) + If(addDetail, detailInfo.GetPublicExpenseServiceUnitage(no), 0), "#,0")
                 If Not IsNothing(basicInfo.GetBasicPublicExpense(no)) AndAlso basicInfo.GetBasicPublicExpense(no).GetLawNo() <> String.Empty Then
                     rateLabels(no - 1).Text = basicInfo.GetBasicPublicExpense(no).GetBenefitRate().ToString()
                 End If

@@ -13,9 +13,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             ' The three detail lists are numbered 1 to 3 and indexed by the same row i as the
             ' total. Any of them may be Nothing for this row, and every use below checks for that.
             Dim totalInfo As [TO].TotalInfo = StyleInvoice.GetTotalInfoList(i)
-            Dim detail0 As [TO].DetailInfo = StyleInvoice.GetDetailInfoList(1)(i)
-            Dim detail1 As [TO].DetailInfo = StyleInvoice.GetDetailInfoList(2)(i)
-            Dim detail2 As [TO].DetailInfo = StyleInvoice.GetDetailInfoList(3)(i)
+            Dim detail0 As [TO].DetailInfo = StyleInvoice.GetDetailInfoListForSyoguksn(1)(i)
+            Dim detail1 As [TO].DetailInfo = StyleInvoice.GetDetailInfoListForSyoguksn(2)(i)
+            Dim detail2 As [TO].DetailInfo = StyleInvoice.GetDetailInfoListForSyoguksn(3)(i)
             Dim totalUnitage As Long = 0
 
             ' The stored unit price is divided by 100 for display, so 1072 is shown as "10.72".

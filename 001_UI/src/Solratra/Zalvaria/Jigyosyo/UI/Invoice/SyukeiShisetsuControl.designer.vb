@@ -1510,6 +1510,7 @@ Partial Public Class SyukeiShisetsuControl
         '
         Me.ctrl_ScreenSwitchControl.Location = New System.Drawing.Point(447, 599)
         Me.ctrl_ScreenSwitchControl.Name = "ctrl_ScreenSwitchControl"
+        Me.ctrl_ScreenSwitchControl.SelectedScreenType = Solratra.Zalvaria.Jigyosyo.UI.Invoice.ScreenSwitchControl.ScreenType.Syukei
         Me.ctrl_ScreenSwitchControl.Size = New System.Drawing.Size(354, 21)
         Me.ctrl_ScreenSwitchControl.TabIndex = 6
         '

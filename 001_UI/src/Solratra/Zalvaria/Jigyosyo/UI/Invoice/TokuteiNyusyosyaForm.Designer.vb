@@ -697,7 +697,7 @@ Partial Class TokuteiNyusyosyaForm
         InvalidRange1.MaxValue = New Decimal(New Integer() {999999, 0, 0, 0})
         InvalidRange1.MinValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.GcNumberValidator1.GetValidateItems(Me.inm_HiyoGaku).AddRange(New Object() {InvalidRange1})
-        Me.inm_HiyoGaku.Value = Nothing
+        Me.inm_HiyoGaku.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_HiyoGaku.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         '
         'lbl_Kigo1
@@ -918,7 +918,7 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHnninFtnGk1.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton11})
         Me.inm_GokeiHnninFtnGk1.Size = New System.Drawing.Size(80, 20)
         Me.inm_GokeiHnninFtnGk1.TabIndex = 19
-        Me.inm_GokeiHnninFtnGk1.Value = Nothing
+        Me.inm_GokeiHnninFtnGk1.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_GokeiHnninFtnGk1.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         Me.inm_GokeiHnninFtnGk1.Tag = "公費1請求額"
         '
@@ -937,7 +937,7 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHnninFtnGk2.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton13})
         Me.inm_GokeiHnninFtnGk2.Size = New System.Drawing.Size(80, 20)
         Me.inm_GokeiHnninFtnGk2.TabIndex = 20
-        Me.inm_GokeiHnninFtnGk2.Value = Nothing
+        Me.inm_GokeiHnninFtnGk2.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_GokeiHnninFtnGk2.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         Me.inm_GokeiHnninFtnGk2.Tag = "公費2請求額"
         '
@@ -956,7 +956,7 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHnninFtnGk3.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton14})
         Me.inm_GokeiHnninFtnGk3.Size = New System.Drawing.Size(80, 20)
         Me.inm_GokeiHnninFtnGk3.TabIndex = 21
-        Me.inm_GokeiHnninFtnGk3.Value = Nothing
+        Me.inm_GokeiHnninFtnGk3.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_GokeiHnninFtnGk3.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         Me.inm_GokeiHnninFtnGk3.Tag = "公費3請求額"
         '
@@ -1007,7 +1007,7 @@ Partial Class TokuteiNyusyosyaForm
         InvalidRange6.MaxValue = New Decimal(New Integer() {999999, 0, 0, 0})
         InvalidRange6.MinValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.GcNumberValidator1.GetValidateItems(Me.inm_RiyosyaFtn).AddRange(New Object() {InvalidRange6})
-        Me.inm_RiyosyaFtn.Value = Nothing
+        Me.inm_RiyosyaFtn.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_RiyosyaFtn.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         '
         'btn_Kakutei
