@@ -433,7 +433,7 @@ Public Class DetailInfoInvoice
         Dim current As TotalInfo = GetTotal(total.GetServiceKindCode())
         If current Is Nothing Then
             totalList.Add(total)
-        Else
+        ElseIf current IsNot total Then
             totalList(totalList.IndexOf(current)) = total
         End If
     End Sub
@@ -453,7 +453,7 @@ Public Class DetailInfoInvoice
         If totalList IsNot Nothing AndAlso totalList IsNot Me.totalList Then
             For index As Integer = 0 To totalList.Count - 1
                 If DirectCast(totalList(index), TotalInfo).GetServiceKindCode().Equals(total.GetServiceKindCode()) Then
-                    totalList(index) = total
+                    If totalList(index) IsNot total Then totalList(index) = total
                     Return
                 End If
             Next

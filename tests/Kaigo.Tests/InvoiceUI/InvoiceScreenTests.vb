@@ -1,6 +1,8 @@
 Imports System.IO
 Imports System.Text
 Imports Xunit
+Imports GrapeCity.Win.Editors
+Imports Solratra.Zalvaria.Jigyosyo.Business.ControlMaster.TO
 Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice
 Imports Solratra.Zalvaria.Jigyosyo.Business.Invoice.TO
 Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice
@@ -19,7 +21,7 @@ Namespace InvoiceUI
     ''' The invoice jobs J8-J12 of 請求明細書 (001) through InvoiceController and DataController as the
     ''' screens call them (RiyousyaControl, ScreenControl and its pages, PrintForm), for a registered
     ''' user of the login office: a home-visit (様式 03, 訪問介護), a short-stay (04, 短期入所生活介護)
-    ''' and a facility (07, 介護福祉施設) invoice. The business rules under them are in
+    ''' and a facility (08, 介護福祉施設) invoice. The business rules under them are in
     ''' tests/Kaigo.Tests/Invoice. Printed sheets are read from the ReportPrinter stand-in's spool.
     ''' </summary>
     <Collection("Database")>
@@ -27,28 +29,37 @@ Namespace InvoiceUI
 
         Private Const OfficeNo As String = "1300000210"
         Private Const Month As String = "202404"
+        ''' <summary>The styles and their kinds: 訪問介護, 短期入所生活介護, 介護福祉施設サービス.</summary>
+        Private Shared ReadOnly StyleKinds As String()() = {New String() {"03", "11"}, New String() {"04", "21"}, New String() {"08", "51"}}
 
         ''' <summary>
-        ''' J8: RiyousyaControl lists the users of the month and style (DataController checks the unit
-        ''' master), InvoiceController.CreateStyle takes a claim number, the pages fill the style
-        ''' (one detail line, the totals) and SaveStyle stores it; the user is then listed as created.
+        ''' J8: 新規作成 of the user's invoice in ScreenControl (SetMode, as RiyousyaControl.DoCreation
+        ''' calls it), then the style's pages as a person works them: the basic page, MeisaiControl's
+        ''' line of the kind's 1111 service (確定, 3 times, ↓), the total page (home visit and short
+        ''' stay: plan units, 自動計算; the facility: 特定入所者 with one food line, ↓登録, 確定) and
+        ''' 終了. The stored invoice holds the line's units and the 特定入所者 amounts, and the user
+        ''' is listed as created.
         ''' </summary>
         <Fact>
-        Public Sub CreatesAHomeVisitAShortStayAndAFacilityInvoice()
+        Public Sub CreatesAHomeVisitAShortStayAndAFacilityInvoiceThroughItsPages()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
                 Dim controller As New InvoiceController()
-                For Each styleKind As String() In {New String() {"03", "11"}, New String() {"04", "21"}, New String() {"07", "51"}}
-                    Assert.True(New DataController().IsExistServiceMaster(styleKind(0), Month))
+                For Each styleKind As String() In StyleKinds
                     Dim user As User = RegisteredUser("00002100" & styleKind(0))
 
-                    Dim style As IStyleInvoice = NewInvoice(controller, user, styleKind(0), styleKind(1), 3)
+                    Dim messages As List(Of String) = OnScreen(Sub(screen) CreateThroughThePages(screen, user, styleKind(0), styleKind(1)),
+                                                               Function(shown) True, AddressOf EnterOneFoodLine)
 
-                    Dim listed As CreationUser = ListedUser(controller, styleKind(0), user)
-                    Assert.True(listed.GetUntransmissionData())
-                    Dim info As CreationInfo = CType(Assert.Single(controller.GetCreationInfoList(user, styleKind(0), Month)), CreationInfo)
-                    Assert.Equal(style.GetBasicInfo().GetInvoiceYmmSeqNo(), info.GetClaimYmmSeqNo())
+                    Assert.True(ListedUser(controller, styleKind(0), user).GetUntransmissionData(), String.Join(" / ", messages))
+                    Dim style As IStyleInvoice = Open(controller, user, styleKind(0))
+                    Dim total As TotalInfo = CType(Assert.Single(style.GetTotalInfoList()), TotalInfo)
+                    Assert.Equal(3L * ServiceMaster.GetInstance().GetInvoiceCareService(styleKind(1), "1111", Month).GetUnitage(), total.GetTotalUnitage())
+                    If styleKind(0) = "08" Then
+                        ' 食費 1,445 yen a day (the office's base cost) for the 3 days, less the user's limit 390
+                        Dim person As SpecificImprisonedPerson = CType(style, OptionStyleInvoice).GetImprisonedPerson()
+                        Assert.Equal(New Long() {4335, 3165, 1170}, New Long() {person.GetCostAmountTotal(), person.GetInsuranceAmountClaimedTotal(), person.GetUserWeightedAmountTotal()})
+                    End If
                 Next
-                Assert.Equal(3L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3MEI01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
             End Using
         End Sub
 
@@ -83,13 +94,13 @@ Namespace InvoiceUI
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
                 Dim controller As New InvoiceController()
                 Dim user As User = RegisteredUser("0000210201")
-                NewInvoice(controller, user, "07", "51", 30)
+                NewInvoice(controller, user, "08", "51", 30)
 
-                controller.DeleteStyle(Month, "07", user)
+                controller.DeleteStyle(Month, "08", user)
                 controller.DeleteUnnecessaryClaimYears(New ArrayList())
 
-                Assert.Empty(controller.GetCreationInfoList(user, "07", Month))
-                Assert.False(ListedUser(controller, "07", user).GetUntransmissionData())
+                Assert.Empty(controller.GetCreationInfoList(user, "08", Month))
+                Assert.False(ListedUser(controller, "08", user).GetUntransmissionData())
                 Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3INF01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
             End Using
         End Sub
@@ -155,7 +166,7 @@ Namespace InvoiceUI
         End Sub
 
         ''' <summary>
-        ''' A facility invoice (07) whose basic page lacks the admission date (入所年月日) is refused
+        ''' A facility invoice (08) whose basic page lacks the admission date (入所年月日) is refused
         ''' by the page's check with N001, and the page stays.
         ''' </summary>
         <Fact>
@@ -164,12 +175,12 @@ Namespace InvoiceUI
                 Dim user As User = RegisteredUser("0000210501")
                 Dim info As New CreationInfo()
                 info.SetServiceYmd(Month)
-                info.SetStyleNo("07")
+                info.SetStyleNo("08")
                 Dim page As Control = Nothing
 
                 Dim messages As List(Of String) = OnScreen(
                     Sub(screen)
-                        ' RiyousyaControl.DoCreation: 新規作成 of the user's style-07 invoice
+                        ' RiyousyaControl.DoCreation: 新規作成 of the user's style-08 invoice
                         screen.SetMode(PageMode.Creation, info, user)
                         page = screen.Controls.OfType(Of KihonShisetsuControl)().Single()
                         FindControl(Of Button)(page, "btn_Next").PerformClick()
@@ -182,6 +193,70 @@ Namespace InvoiceUI
         End Sub
 
 #Region "Steps of the screens"
+
+        ''' <summary>
+        ''' ScreenControl.SetMode (新規作成), then the pages: the basic page (home visit and short stay:
+        ''' 作成区分 自己作成, the stay from 4/1 of 3 days; facility: admission 4/1, 3 days, the first 入所前の状況),
+        ''' MeisaiControl's line of the kind's 1111 service 3 times, the total page (plan units,
+        ''' 自動計算; the facility: 特定入所者), 終了. The detail and total pages offer the way back.
+        ''' </summary>
+        Private Shared Sub CreateThroughThePages(ByVal screen As ScreenControl, ByVal user As User, ByVal styleNo As String, ByVal kind As String)
+            Dim info As New CreationInfo()
+            info.SetServiceYmd(Month)
+            info.SetStyleNo(styleNo)
+            screen.SetMode(PageMode.Creation, info, user)
+
+            Dim page As Control = CurrentPage(screen)
+            If styleNo <> "03" Then
+                FindControl(Of GcDateTime)(page, "idt_PFrom").Value = New Date(2024, 4, 1)
+                FindControl(Of GcNumber)(page, "inm_PJituDays").Value = 3
+            End If
+            If styleNo = "08" Then
+                FindControl(Of GcComboBox)(page, "icmb_PNyuusyo").SelectedIndex = 0
+            Else
+                Dim creationTypes As GcComboBox = FindControl(Of GcComboBox)(page, "icmb_KSKSakuseiKubun")
+                creationTypes.SelectedIndex = Enumerable.Range(0, creationTypes.Items.Count).First(Function(i) CType(creationTypes.Items(i).SubItems(1).Value, CodeName).GetCode() = "2")
+            End If
+            Click(page, "btn_Next")
+
+            page = CurrentPage(screen)
+            Assert.True(FindControl(Of Button)(page, "btn_Back").Enabled)
+            FindControl(Of GcMask)(page, "imsk_ServiceCode").Value = kind & "1111"
+            Click(page, "btn_Decision")
+            FindControl(Of GcNumber)(page, "inm_ServiceCount").Value = 3
+            Click(page, "btn_Down")
+            Click(page, "btn_Next")
+
+            page = CurrentPage(screen)
+            Assert.True(FindControl(Of Button)(page, "btn_Back").Enabled)
+            If styleNo = "08" Then
+                Click(page, "btn_TokuteiNyusyo")
+            Else
+                If styleNo = "03" Then FindControl(Of GcNumber)(page, "inm_ServiceDays").Value = 3
+                FindControl(Of GcNumber)(page, "inm_IKeikakuTani").Value = 5000
+                Click(page, "btn_AutoButton")
+            End If
+            Click(page, "btn_End")
+        End Sub
+
+        ''' <summary>TokuteiNyusyosyaForm: the first service (食費) → its line (the office's cost, the user's limit, the days) ↓登録, 確定.</summary>
+        Private Shared Sub EnterOneFoodLine(ByVal dialog As Form)
+            Click(dialog, "btn_Right")
+            Click(dialog, "btn_Down")
+            Click(dialog, "btn_Kakutei")
+        End Sub
+
+        ''' <summary>The page ScreenControl shows.</summary>
+        Private Shared Function CurrentPage(ByVal screen As ScreenControl) As Control
+            Return screen.Controls.OfType(Of UserControl)().Single(Function(p) p.Visible)
+        End Function
+
+        ''' <summary>A click on the button: it takes the focus, then its Click runs.</summary>
+        Private Shared Sub Click(ByVal parent As Control, ByVal name As String)
+            Dim button As Button = FindControl(Of Button)(parent, name)
+            button.Focus()
+            button.PerformClick()
+        End Sub
 
         ''' <summary>
         ''' InvoiceController.CreateStyle, then the pages: the basic page's dates, MeisaiControl's line
@@ -247,10 +322,13 @@ Namespace InvoiceUI
         ''' <summary>
         ''' The invoice screen (ScreenControl, as the menu hosts it) on a form: runs the person's
         ''' steps, then waits until done(the messages so far) (at most a minute). Every message box that comes up is
-        ''' answered with its first button (はい / OK); their texts are returned.
+        ''' answered with its first button (はい / OK); their texts are returned. A dialog the steps open is
+        ''' worked by dialog (closed, its error noted, when that fails).
         ''' </summary>
-        Private Shared Function OnScreen(ByVal steps As Action(Of ScreenControl), ByVal done As Func(Of List(Of String), Boolean)) As List(Of String)
+        Private Shared Function OnScreen(ByVal steps As Action(Of ScreenControl), ByVal done As Func(Of List(Of String), Boolean),
+                                         Optional ByVal dialog As Action(Of Form) = Nothing) As List(Of String)
             Dim messages As New List(Of String)
+            Dim dialogs As New HashSet(Of Form)
             Using form As New Form(), screen As New ScreenControl(), answerer As New Timer()
                 form.Size = New Size(1024, 768)
                 form.Controls.Add(screen)
@@ -261,6 +339,19 @@ Namespace InvoiceUI
                             Dim text As Reflection.FieldInfo = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                             messages.Add(If(text Is Nothing, box.Text, CStr(text.GetValue(box))))
                             box.Controls.OfType(Of Button)().OrderBy(Function(b) b.Left).First().PerformClick()
+                        Next
+                        For Each shown As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Not dialogs.Contains(f)).ToArray()
+                            dialogs.Add(shown)
+                            If dialog Is Nothing Then Continue For
+                            shown.BeginInvoke(New MethodInvoker(
+                                Sub()
+                                    Try
+                                        dialog(shown)
+                                    Catch ex As Exception
+                                        messages.Add(ex.Message)
+                                        shown.Close()
+                                    End Try
+                                End Sub))
                         Next
                     End Sub
                 answerer.Start()
@@ -314,14 +405,11 @@ Namespace InvoiceUI
 
         ''' <summary>
         ''' The login office (own office with 訪問介護, 短期入所生活介護 and 介護福祉施設サービス from
-        ''' 2024/04), a unit-count master of 2024/04 with one service of each kind (KM file) and the
-        ''' styles of the kinds (03, 04, 07, which the seeded control master leaves empty); undone on
-        ''' Dispose.
+        ''' 2024/04; the facility's base cost of food 1,445 yen) and a unit-count master of 2024/04 with one
+        ''' service of each kind and the facility's food (59-5111) (KM file); undone on Dispose.
         ''' </summary>
         Private NotInheritable Class LoginOffice
             Implements IDisposable
-
-            Private ReadOnly kinds As New List(Of ServiceKind)
 
             Public Sub New()
                 Foundation.UseApplicationDirectory()
@@ -331,11 +419,11 @@ Namespace InvoiceUI
                 office.SetOfficeNo(OfficeNo)
                 office.SetOfficeName("請求画面テスト事業所")
                 office.SetOwnOffice(True)
-                For Each styleKind As String() In {New String() {"03", "11"}, New String() {"04", "21"}, New String() {"07", "51"}}
-                    Dim kind As ServiceKind = ServiceKindMaster.GetInstance().GetServiceKind(ServiceType.CareService, styleKind(1), Month)
-                    kind.SetIdentificationNo(styleKind(0))
-                    kinds.Add(kind)
-                    office.AddOfficeService(New OfficeService(ServiceType.CareService, styleKind(1), Month), Office.buttonModule.Create)
+                For Each styleKind As String() In StyleKinds
+                    Dim service As New OfficeService(ServiceType.CareService, styleKind(1), Month)
+                    service.GetFoodResidentCost().SetFoodCost(1445)
+                    service.SetHasFoodResidentCost(styleKind(1) = "51")
+                    office.AddOfficeService(service, Office.buttonModule.Create)
                 Next
                 OfficeLedger.GetInstance().RegistOffice(office)
                 OfficeLedger.GetInstance().SetLoginOffice(OfficeNo)
@@ -343,13 +431,13 @@ Namespace InvoiceUI
 
             Public Sub Dispose() Implements IDisposable.Dispose
                 OfficeLedger.GetInstance().SetLoginOffice(Nothing)
-                For Each kind As ServiceKind In kinds
-                    kind.SetIdentificationNo(String.Empty)
-                Next
             End Sub
         End Class
 
-        ''' <summary>A user registered in the user ledger for styles 03, 04 and 07: insured by 131001 at 90 % from 2024/04, care level 1.</summary>
+        ''' <summary>
+        ''' A user registered in the user ledger for styles 03, 04 and 08: insured by 131001 at 90 % from
+        ''' 2024/04, care level 1, with a food limit (負担限度額) of 390 yen.
+        ''' </summary>
         Private Shared Function RegisteredUser(ByVal insuredNo As String) As User
             Dim user As New User()
             user.SetInsuredNo(insuredNo)
@@ -364,8 +452,13 @@ Namespace InvoiceUI
             insurance.SetBenefitRate(90)
             user.AddUserInsurance(insurance)
             user.AddUserCareState(New UserCareState("20240401", "20250331", "21"))
-            ' 対象様式: 様式第二 (03), 第三 (04), 第六 (07)
-            For Each form As UserService.TargetForm In {UserService.TargetForm.No2Form, UserService.TargetForm.No3Form, UserService.TargetForm.No6Form}
+            Dim cost As New UserFoodResidenceCost()
+            cost.SetStartMonth(Month)
+            cost.SetEndMonth("999999")
+            cost.SetFoodLimitCost(New UserLimitCost(True, 390))
+            user.AddUserFoodResidenceCost(cost)
+            ' 対象様式: 様式第二 (03), 第三 (04), 第八 (08)
+            For Each form As UserService.TargetForm In {UserService.TargetForm.No2Form, UserService.TargetForm.No3Form, UserService.TargetForm.No8Form}
                 user.GetUserService().SetTargetForm(form, True)
             Next
             UserLedger.GetInstance().RegistUser(user)

@@ -518,8 +518,8 @@ Partial Public Class SyukeiHoumonTsuusyoControl
         Dim detailInfo As DetailInfo = GetServiceKindDetailInfo(i)
 
         'サービス実日数・計画単位数（未入力は空欄）
-        inm_ServiceDays.Value = IIf(totalInfo.GetServiceDays() = 0, Nothing, totalInfo.GetServiceDays())
-        inm_IKeikakuTani.Value = IIf(totalInfo.GetPlanUnits() = 0, Nothing, totalInfo.GetPlanUnits())
+        inm_ServiceDays.Value = If(totalInfo.GetServiceDays() = 0, Nothing, CType(totalInfo.GetServiceDays(), Decimal?))
+        inm_IKeikakuTani.Value = If(totalInfo.GetPlanUnits() = 0, Nothing, CType(totalInfo.GetPlanUnits(), Decimal?))
 
         '限度額管理対象／対象外（明細情報追加分は照会以外で対象外に加える）
         lbl_ILmtIn.Text = Format(totalInfo.GetUnitsLimitAmountManagement(), "#,0")

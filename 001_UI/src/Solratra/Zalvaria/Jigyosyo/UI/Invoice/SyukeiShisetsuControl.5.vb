@@ -131,7 +131,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                 inm_PublicExpenseUserWeightedAmount3.Value = totalInfo.GetPublicExpenseUserWeightedAmount(3)
             End If
 
-            inm_foodCostUserWeightedTotal.Value = totalInfoList.Item(i).GetFoodCostUserWeightedTotal
+            inm_foodCostUserWeightedTotal.Value = CType(totalInfoList.Item(i), [TO].TotalInfo).GetFoodCostUserWeightedTotal
 
         End Sub
 

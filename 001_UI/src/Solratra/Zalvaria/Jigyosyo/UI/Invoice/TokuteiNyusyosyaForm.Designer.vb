@@ -52,8 +52,9 @@ Partial Class TokuteiNyusyosyaForm
         Me.lbl_Kigo5 = New System.Windows.Forms.Label()
         Me.lbl_GokeiHnninFtnGk1 = New System.Windows.Forms.Label()
         Me.lbl_GokeiHnninFtnGk2 = New System.Windows.Forms.Label()
-        Me.inm_GokeiHnninFtnGk1 = New GrapeCity.Win.Editors.GcNumber(Me.components)
-        Me.inm_GokeiHnninFtnGk2 = New GrapeCity.Win.Editors.GcNumber(Me.components)
+        ' 本人負担額合計は0から始める（ValueChangedはStyleInvoiceを読むので、ハンドラがつく前に設定する）
+        Me.inm_GokeiHnninFtnGk1 = New GrapeCity.Win.Editors.GcNumber(Me.components) With {.Value = 0}
+        Me.inm_GokeiHnninFtnGk2 = New GrapeCity.Win.Editors.GcNumber(Me.components) With {.Value = 0}
         Me.DropDownButton13 = New GrapeCity.Win.Editors.DropDownButton()
         Me.lbl_HokenSeikyu = New System.Windows.Forms.Label()
         Me.lbl_Kigo2 = New System.Windows.Forms.Label()
@@ -65,7 +66,7 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHobetsu2 = New GrapeCity.Win.Editors.GcNumber(Me.components)
         Me.DropDownButton10 = New GrapeCity.Win.Editors.DropDownButton()
         Me.lbl_Kigo4 = New System.Windows.Forms.Label()
-        Me.inm_GokeiHnninFtnGk3 = New GrapeCity.Win.Editors.GcNumber(Me.components)
+        Me.inm_GokeiHnninFtnGk3 = New GrapeCity.Win.Editors.GcNumber(Me.components) With {.Value = 0}
         Me.DropDownButton14 = New GrapeCity.Win.Editors.DropDownButton()
         Me.lbl_GokeiHnninFtnGk3 = New System.Windows.Forms.Label()
         Me.lbl_Line3 = New System.Windows.Forms.Label()
@@ -918,7 +919,6 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHnninFtnGk1.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton11})
         Me.inm_GokeiHnninFtnGk1.Size = New System.Drawing.Size(80, 20)
         Me.inm_GokeiHnninFtnGk1.TabIndex = 19
-        Me.inm_GokeiHnninFtnGk1.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_GokeiHnninFtnGk1.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         Me.inm_GokeiHnninFtnGk1.Tag = "公費1請求額"
         '
@@ -937,7 +937,6 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHnninFtnGk2.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton13})
         Me.inm_GokeiHnninFtnGk2.Size = New System.Drawing.Size(80, 20)
         Me.inm_GokeiHnninFtnGk2.TabIndex = 20
-        Me.inm_GokeiHnninFtnGk2.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_GokeiHnninFtnGk2.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         Me.inm_GokeiHnninFtnGk2.Tag = "公費2請求額"
         '
@@ -956,7 +955,6 @@ Partial Class TokuteiNyusyosyaForm
         Me.inm_GokeiHnninFtnGk3.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton14})
         Me.inm_GokeiHnninFtnGk3.Size = New System.Drawing.Size(80, 20)
         Me.inm_GokeiHnninFtnGk3.TabIndex = 21
-        Me.inm_GokeiHnninFtnGk3.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.inm_GokeiHnninFtnGk3.ValueSign = GrapeCity.Win.Editors.ValueSignControl.Positive
         Me.inm_GokeiHnninFtnGk3.Tag = "公費3請求額"
         '
