@@ -40,7 +40,8 @@ Namespace JRO
             Using con As New SqliteConnection("Data Source=" & source)
                 con.Open()
                 Using cmd As SqliteCommand = con.CreateCommand()
-                    cmd.CommandText = "VACUUM INTO '" & dest.Replace("'", "''") & "'"
+                    cmd.CommandText = "VACUUM INTO ?"
+                    cmd.Parameters.Add(New SqliteParameter() With {.Value = dest})
                     cmd.ExecuteNonQuery()
                 End Using
             End Using

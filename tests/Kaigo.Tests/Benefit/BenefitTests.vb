@@ -68,7 +68,7 @@ Namespace Benefit
 
                 Assert.Empty(list.GetCreationInfoList(first, "13", Month))
                 Assert.False(CBool(ClaimYearDAO(Function(dao, con) dao.IsUnnecessaryBenefit(con, claim))))
-                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3KYU02 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3KYU02 WHERE DB_JGS_BAN = ?", OfficeNo)))
             End Using
         End Sub
 
@@ -111,7 +111,7 @@ Namespace Benefit
                 opened.DeleteStyle()
 
                 Assert.Equal(String.Empty, Listed(list.GetCreationUserList2(Month, styleNo), first).GetChargeCareManagerNumber())
-                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3SV702 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3SV702 WHERE DB_JGS_BAN = ?", OfficeNo)))
             End Using
         End Sub
 
@@ -125,7 +125,7 @@ Namespace Benefit
                 Dim first As User = RegistUser("0000180005", "12")
                 RegistUser("0000180006", "13")
                 Business.SavedDatabase.Execute("INSERT INTO T1MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_SVSRYK_KNJ, DB_GSI_TNI) " & _
-                                               "VALUES ('131001', 'AF', '1111', '20240401', '99991231', '介護予防ケアマネジメント費', 442)")
+                                               "VALUES (?, ?, ?, ?, ?, ?, ?)", "131001", "AF", "1111", "20240401", "99991231", "介護予防ケアマネジメント費", 442)
                 Dim list As New InvoiceSevenSOCreationInfoList()
                 Dim users As IList = list.GetCreationUserList(Month)
                 Assert.Equal(2, CountOurs(users))
@@ -167,7 +167,7 @@ Namespace Benefit
                 opened.DeleteStyle(result, first)
 
                 Assert.Empty(list.GetCreationConsultList(result))
-                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3KHN01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3KHN01 WHERE DB_JGS_BAN = ?", OfficeNo)))
             End Using
         End Sub
 

@@ -18,28 +18,36 @@ Namespace Business
             File.Delete(copy)
         End Sub
 
-        ''' <summary>Runs one statement on the database.</summary>
-        Public Shared Sub Execute(ByVal sql As String)
+        ''' <summary>Runs one statement on the database, the values bound to its ? in order.</summary>
+        Public Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
             Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
             Try
-                Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = sql
-                cmd.ExecuteNonQuery()
+                Command(con, sql, values).ExecuteNonQuery()
             Finally
                 con.Close()
             End Try
         End Sub
 
-        ''' <summary>The first value that a query returns.</summary>
-        Public Shared Function Scalar(ByVal sql As String) As Object
+        ''' <summary>The first value that a query returns, the values bound to its ? in order.</summary>
+        Public Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
             Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
             Try
-                Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = sql
-                Return cmd.ExecuteScalar()
+                Return Command(con, sql, values).ExecuteScalar()
             Finally
                 con.Close()
             End Try
+        End Function
+
+        ''' <summary>A command of the connection with the values bound to its ? in order.</summary>
+        Public Shared Function Command(ByVal con As IDbConnection, ByVal sql As String, ByVal ParamArray values() As Object) As IDbCommand
+            Dim cmd As IDbCommand = con.CreateCommand()
+            cmd.CommandText = sql
+            For Each value As Object In values
+                Dim parameter As IDbDataParameter = cmd.CreateParameter()
+                parameter.Value = value
+                cmd.Parameters.Add(parameter)
+            Next
+            Return cmd
         End Function
     End Class
 

@@ -23,16 +23,17 @@ Namespace Converter
     <Collection("Database")>
     Public Class ConvertManagerTests
 
-        Private Const OldRows As String =
-            "INSERT INTO TB2100 VALUES ('1370000099', '200004', '200603', '旧中央ケアセンター', '1', '1000001', '千代田区千代田1-1', '', '03', '1234', '5678', '1', '0');" & vbLf &
-            "INSERT INTO TB2100 VALUES ('1370000099', '200604', '999999', '中央ケアセンター', '1', '1000001', '千代田区千代田1-1', '', '03', '1234', '5678', '1', '0');" & vbLf &
-            "INSERT INTO TB2100 VALUES ('0000000001', '200004', '999999', '見本事業所', '1', '', '', '', '', '', '', '1', '0');" & vbLf &
-            "INSERT INTO TB2200 VALUES ('1370000099', '43', '200604', '999999', '0', 0, 0, 0, 0, 0, 0);" & vbLf &
-            "INSERT INTO TB2300 VALUES ('131001', '200004', '999999', '千代田区');" & vbLf &
-            "INSERT INTO TB2310 VALUES ('131001', '11', 90);" & vbLf &
-            "INSERT INTO TB2410 VALUES ('0000012345', '00131001', 'ｶｲｺﾞ ｲﾁﾛｳ', '介護 一郎', '1945-01-01 00:00:00', '1', '1000001', '千代田区千代田1-1', '', '03', '1111', '2222', '', '', '', '0');" & vbLf &
-            "INSERT INTO TB2420 VALUES ('0000012345', '00131001', '2024-04-01 00:00:00', '2025-03-31 00:00:00', '21');" & vbLf &
-            "INSERT INTO TB2430 (DB_HHS_BAN, DB_PWI_BAN, DB_HBT_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KYF_PER, DB_STDFTN_GAK) VALUES ('0000012345', '00131001', '00', '202404', '999999', 90, 0);" & vbLf
+        ''' <summary>The rows of the old database: each a table (with its columns where not all are given) and its values.</summary>
+        Private Shared ReadOnly OldRows As Object()() = {
+            New Object() {"TB2100", "1370000099", "200004", "200603", "旧中央ケアセンター", "1", "1000001", "千代田区千代田1-1", "", "03", "1234", "5678", "1", "0"},
+            New Object() {"TB2100", "1370000099", "200604", "999999", "中央ケアセンター", "1", "1000001", "千代田区千代田1-1", "", "03", "1234", "5678", "1", "0"},
+            New Object() {"TB2100", "0000000001", "200004", "999999", "見本事業所", "1", "", "", "", "", "", "", "1", "0"},
+            New Object() {"TB2200", "1370000099", "43", "200604", "999999", "0", 0, 0, 0, 0, 0, 0},
+            New Object() {"TB2300", "131001", "200004", "999999", "千代田区"},
+            New Object() {"TB2310", "131001", "11", 90},
+            New Object() {"TB2410", "0000012345", "00131001", "ｶｲｺﾞ ｲﾁﾛｳ", "介護 一郎", "1945-01-01 00:00:00", "1", "1000001", "千代田区千代田1-1", "", "03", "1111", "2222", "", "", "", "0"},
+            New Object() {"TB2420", "0000012345", "00131001", "2024-04-01 00:00:00", "2025-03-31 00:00:00", "21"},
+            New Object() {"TB2430 (DB_HHS_BAN, DB_PWI_BAN, DB_HBT_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KYF_PER, DB_STDFTN_GAK)", "0000012345", "00131001", "00", "202404", "999999", 90, 0}}
 
         <Fact>
         Public Sub ConvertsTheOfficesInsurersAndUsersOfTheOldVersion()
@@ -90,7 +91,7 @@ Namespace Converter
         ''' <summary>
         ''' The old version as ApplicationInfo finds it: Application\kaigo_k.exe with file version
         ''' 3.1.0.0 (an empty assembly made here), Application\kaigo_k.ini with [LASTLOGIN] ID, and
-        ''' Db\hotei.mdb made by sqlite3 from db/schema_old.sql and the rows above.
+        ''' Db\hotei.mdb made by sqlite3 from db/schema_old.sql, with the rows above.
         ''' </summary>
         Private Shared Sub MakeOldVersion(ByVal oldRoot As String, ByVal loginNo As String)
             Dim appDir As String = Path.Combine(oldRoot, "Application")
@@ -108,15 +109,21 @@ Namespace Converter
             File.WriteAllText(Path.Combine(appDir, "kaigo_k.ini"), "[LASTLOGIN]" & vbCrLf & "ID=" & loginNo & vbCrLf)
 
             Dim schema As String = Path.Combine(oldRoot, "..", "db", "schema_old.sql")
-            Dim sql As String = Path.Combine(dbDir, "hotei.sql")
-            File.WriteAllText(sql, File.ReadAllText(schema) & vbLf & OldRows)
-            Dim start As New ProcessStartInfo("sqlite3", "-bail """ & Path.Combine(dbDir, "hotei.mdb") & """ "".read '" & sql & "'""")
+            Dim database As String = Path.Combine(dbDir, "hotei.mdb")
+            Dim start As New ProcessStartInfo("sqlite3", "-bail """ & database & """ "".read '" & schema & "'""")
             start.UseShellExecute = False
             start.RedirectStandardError = True
             Using sqlite As Process = Process.Start(start)
                 Dim errors As String = sqlite.StandardError.ReadToEnd()
                 sqlite.WaitForExit()
                 Assert.True(sqlite.ExitCode = 0, errors)
+            End Using
+            Using con As New System.Data.OleDb.OleDbConnection("Data Source=" & database)
+                con.Open()
+                For Each row As Object() In OldRows
+                    Dim marks As String = String.Join(", ", Enumerable.Repeat("?", row.Length - 1))
+                    Business.SavedDatabase.Command(con, "INSERT INTO " & CStr(row(0)) & " VALUES (" & marks & ")", row.Skip(1).ToArray()).ExecuteNonQuery()
+                Next
             End Using
         End Sub
 

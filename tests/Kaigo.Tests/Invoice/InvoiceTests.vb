@@ -78,8 +78,8 @@ Namespace Invoice
                 StyleInvoiceFactory.GetBasicInfoInvoice("03").DeleteStyle(New CreationInfo(Month, "999999", claim.GetInvoiceYmmSeqNo(), "03", 0L), user)
 
                 Assert.Empty(New CreationInfoList().GetCreationInfoList(user, "03", Month))
-                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3MEI01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
-                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3SYU01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3MEI01 WHERE DB_JGS_BAN = ?", OfficeNo)))
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3SYU01 WHERE DB_JGS_BAN = ?", OfficeNo)))
             End Using
         End Sub
 

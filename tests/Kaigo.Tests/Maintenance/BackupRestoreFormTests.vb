@@ -51,7 +51,7 @@ Namespace Maintenance
 
                     ' After a restore the program ends (Application.Exit), which closes the dialog.
                     Assert.Equal(New String() {Title("C008"), Title("I004")}, captions.ToArray())
-                    Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM sqlite_master WHERE name = 'TBAK01'")))
+                    Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM sqlite_master WHERE name = ?", "TBAK01")))
                     Assert.False(File.Exists(ApplicationInfo.GetInstance().GetWorkDirectory() & "ebisu.mdb"))
                 End Using
             Finally

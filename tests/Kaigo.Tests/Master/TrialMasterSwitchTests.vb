@@ -45,8 +45,8 @@ Namespace Master
         End Sub
 
         ''' <summary>
-        ''' The trial database Db\ebisu_T.mdb as the program is shipped with it: db/schema_try.sql
-        ''' with one trial service and the trial's management dates; removed on Dispose.
+        ''' A trial database Db\ebisu_T.mdb made for the test (it does not ship: release data, see the
+        ''' README): db/schema_try.sql with one trial service and the trial's management dates; removed on Dispose.
         ''' </summary>
         Private NotInheritable Class TrialDatabase
             Implements IDisposable
@@ -56,17 +56,21 @@ Namespace Master
             Public Sub New()
                 Dim schema As String = System.IO.Path.GetFullPath(System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, _
                     "..", "..", "db", "schema_try.sql"))
-                Dim rows As String = _
-                    "INSERT INTO TTMST01 (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_MSTTNU_KBN, DB_SVSRYK_KNJ, DB_GSI_TNI, DB_MSTSBT_KBN) " & _
-                    "VALUES ('11', '1111', '20240401', '99999999', '0', '身体介護１', 163, '1');" & _
-                    "INSERT INTO TTKNR01 VALUES ('9', '20240401', '20991231');"
                 File.Delete(path)
-                Dim info As New ProcessStartInfo("sqlite3", """" & path & """ "".read '" & schema & "'"" """ & rows & """")
+                Dim info As New ProcessStartInfo("sqlite3", """" & path & """ "".read '" & schema & "'""")
                 info.UseShellExecute = False
                 Using sqlite As Process = Process.Start(info)
                     sqlite.WaitForExit()
                     Assert.Equal(0, sqlite.ExitCode)
                 End Using
+                Dim con As IDbConnection = ConnectionFactory.GetTryOpenConnection()
+                Try
+                    Business.SavedDatabase.Command(con, "INSERT INTO TTMST01 (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_MSTTNU_KBN, DB_SVSRYK_KNJ, DB_GSI_TNI, DB_MSTSBT_KBN) " & _
+                        "VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "11", "1111", "20240401", "99999999", "0", "身体介護１", 163, "1").ExecuteNonQuery()
+                    Business.SavedDatabase.Command(con, "INSERT INTO TTKNR01 VALUES (?, ?, ?)", "9", "20240401", "20991231").ExecuteNonQuery()
+                Finally
+                    con.Close()
+                End Try
             End Sub
 
             Public Sub Dispose() Implements IDisposable.Dispose

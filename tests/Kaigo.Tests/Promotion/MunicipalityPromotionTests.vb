@@ -127,16 +127,15 @@ Namespace Promotion
                     "DB_SKYHKN_COD TEXT COLLATE NOCASE, DB_RED_PER INTEGER, DB_ALLFTN_GAK INTEGER, DB_EATFTN_GAK INTEGER, " &
                     "DB_SIPFTN_GAK INTEGER, DB_RED_GAK INTEGER, DB_EATRED_GAK INTEGER, DB_SIPRED_GAK INTEGER, " &
                     "DB_BIK_KNJ TEXT COLLATE NOCASE, PRIMARY KEY (DB_JGS_BAN, DB_SVSSYU_COD, DB_SKY_YMM, DB_HHS_BAN, DB_PWI_BAN, DB_SVSTKY_YMM))")
-            Execute("INSERT INTO T2JGY01 (DB_JGS_BAN, DB_JGSNAM_KNJ, DB_MYJGS_FLG) VALUES ('" & OfficeNo & "', '社会福祉法人 中央園', '1')")
-            Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES ('0000000101', '00131011', 9101, '介護 太郎')")
-            Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES ('0000000102', '00131011', 9102, '介護 次郎')")
-            Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES ('" & OfficeNo & "', '202404', 1, '7111', '202405')")
-            Execute("INSERT INTO T3RED01 (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_SVSSYU_COD, " &
+            Execute("INSERT INTO T2JGY01 (DB_JGS_BAN, DB_JGSNAM_KNJ, DB_MYJGS_FLG) VALUES (?, ?, ?)", OfficeNo, "社会福祉法人 中央園", "1")
+            Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES (?, ?, ?, ?)", "0000000101", "00131011", 9101, "介護 太郎")
+            Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES (?, ?, ?, ?)", "0000000102", "00131011", 9102, "介護 次郎")
+            Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)", OfficeNo, "202404", 1, "7111", "202405")
+            Const insertReduction As String = "INSERT INTO T3RED01 (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_SVSSYU_COD, " &
                     "DB_SKYHKN_COD, DB_RED_PER, DB_ALLFTN_GAK, DB_RED_GAK, DB_REDFTN_GAK, DB_EATFTN_GAK, DB_SIPFTN_GAK, DB_EATRED_GAK, DB_SIPRED_GAK) " &
-                    "VALUES ('" & OfficeNo & "', '202404', 1, '21', '0000000101', '00131011', '15', '" & ClaimInsuranceNo & "', 250, 20000, 5000, 15000, 0, 0, 0, 0)")
-            Execute("INSERT INTO T3RED01 (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_SVSSYU_COD, " &
-                    "DB_SKYHKN_COD, DB_RED_PER, DB_ALLFTN_GAK, DB_RED_GAK, DB_REDFTN_GAK, DB_EATFTN_GAK, DB_SIPFTN_GAK, DB_EATRED_GAK, DB_SIPRED_GAK) " &
-                    "VALUES ('" & OfficeNo & "', '202404', 1, '21', '0000000102', '00131011', '15', '" & ClaimInsuranceNo & "', 250, 10000, 2500, 7500, 30000, 0, 7500, 0)")
+                    "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
+            Execute(insertReduction, OfficeNo, "202404", 1, "21", "0000000101", "00131011", "15", ClaimInsuranceNo, 250, 20000, 5000, 15000, 0, 0, 0, 0)
+            Execute(insertReduction, OfficeNo, "202404", 1, "21", "0000000102", "00131011", "15", ClaimInsuranceNo, 250, 10000, 2500, 7500, 30000, 0, 7500, 0)
 
             Dim before As Office = OfficeLedger.GetInstance().GetLoginOffice()
             OfficeLedger.GetInstance().SetLoginOffice(OfficeNo)
@@ -151,15 +150,8 @@ Namespace Promotion
             End If
         End Sub
 
-        Private Shared Sub Execute(ByVal sql As String)
-            Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
-            Try
-                Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = sql
-                cmd.ExecuteNonQuery()
-            Finally
-                con.Close()
-            End Try
+        Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
+            Business.SavedDatabase.Execute(sql, values)
         End Sub
 
     End Class

@@ -147,10 +147,12 @@ Namespace PromotionUI
                 OfficeLedger.GetInstance().RegistOffice(office)
                 OfficeLedger.GetInstance().SetLoginOffice(officeNo)
 
-                SavedDatabase.Execute("INSERT INTO T2HKN01 (DB_PWI_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_HKSNAM_KNJ, DB_TIK_KBN, DB_HKS_KBN) VALUES ('131011', '200004', '999999', '新宿区', '1', '1')")
-                SavedDatabase.Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES ('0000040101', '00131011', 9401, '介護 太郎')")
-                SavedDatabase.Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES ('0000040102', '00131011', 9402, '介護 次郎')")
-                SavedDatabase.Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES ('" & officeNo & "', '202404', 1, '7111', '202405')")
+                SavedDatabase.Execute("INSERT INTO T2HKN01 (DB_PWI_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_HKSNAM_KNJ, DB_TIK_KBN, DB_HKS_KBN) VALUES (?, ?, ?, ?, ?, ?)",
+                                      "131011", "200004", "999999", "新宿区", "1", "1")
+                SavedDatabase.Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES (?, ?, ?, ?)", "0000040101", "00131011", 9401, "介護 太郎")
+                SavedDatabase.Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_NAM_KNJ) VALUES (?, ?, ?, ?)", "0000040102", "00131011", 9402, "介護 次郎")
+                SavedDatabase.Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)",
+                                      officeNo, "202404", 1, "7111", "202405")
                 Reduction(officeNo, "0000040101", 20000, 5000, 0, 0)
                 Reduction(officeNo, "0000040102", 10000, 2500, 30000, 7500)
             End Sub
@@ -159,8 +161,9 @@ Namespace PromotionUI
                                          ByVal foodBurden As Long, ByVal foodReduction As Long)
                 SavedDatabase.Execute("INSERT INTO T3RED01 (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_SVSSYU_COD, " &
                     "DB_SKYHKN_COD, DB_RED_PER, DB_ALLFTN_GAK, DB_RED_GAK, DB_REDFTN_GAK, DB_EATFTN_GAK, DB_SIPFTN_GAK, DB_EATRED_GAK, DB_SIPRED_GAK) " &
-                    "VALUES ('" & officeNo & "', '202404', 1, '03', '" & insuredNo & "', '00131011', '15', '" & ClaimInsuranceNo & "', 250, " &
-                    burden & ", " & reduction & ", " & (burden - reduction) & ", " & foodBurden & ", 0, " & foodReduction & ", 0)")
+                    "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)",
+                    officeNo, "202404", 1, "03", insuredNo, "00131011", "15", ClaimInsuranceNo, 250,
+                    burden, reduction, burden - reduction, foodBurden, 0, foodReduction, 0)
             End Sub
 
             Public Sub Dispose() Implements IDisposable.Dispose
