@@ -15,9 +15,8 @@ Namespace LedgerUI
     ''' <summary>
     ''' The office ledger screens (003): OfficeLedgerControl and its service and care-manager parts
     ''' (J29) through OfficeLedgerController / OfficeLedgerDataController as they call them, the print
-    ''' dialog OfficePrintForm (J30). The rules of OfficeLedger and its DAO are in
-    ''' tests/Kaigo.Tests/Business/OfficeLedgerTests.vb. Each test has its own office numbers, because
-    ''' OfficeLedger keeps the offices it has read.
+    ''' dialog OfficePrintForm (J30). Each test has its own office numbers, because OfficeLedger keeps
+    ''' the offices it has read.
     ''' </summary>
     <Collection("Database")>
     Public Class OfficeLedgerScreenTests
@@ -27,7 +26,7 @@ Namespace LedgerUI
         ''' <summary>
         ''' J29: a new office (CreateNewOffice) with 居宅介護支援 and 訪問介護 picked from the service kinds
         ''' that the service part offers, and a care manager (CareManagerForm), is registered, found,
-        ''' modified and, after the checks RemoveOffice makes, deleted.
+        ''' modified (a second care manager) and, after the checks RemoveOffice makes, deleted.
         ''' </summary>
         <Fact>
         Public Sub RegistersFindsModifiesAndDeletesAnOfficeWithTwoServices()
@@ -43,20 +42,24 @@ Namespace LedgerUI
                 Assert.Equal("介護 太郎", CType(Assert.Single(found.GetCareManagers()), CareManager).GetCareManagerName())
 
                 found.SetOfficeName("台帳ケアセンター本館")
+                Dim manager As New CareManager("22222222")
+                manager.SetCareManagerName("介護 花子")
+                found.AddCareManager(manager)
                 controller.ModifyOffice(found)
                 Assert.Equal("台帳ケアセンター本館", Listed(controller, "1300000301").GetOfficeName())
+                Assert.Equal(2L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM T2JGY03 WHERE DB_JGS_BAN = ?", "1300000301")))
 
                 Assert.False(controller.IsApartmentOffice(found))
                 Assert.Empty(controller.HasUntransmissions(found))
                 controller.RemoveOffice(found)
                 Assert.Null(Listed(controller, "1300000301"))
-                Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM T2JGY02 WHERE DB_JGS_BAN = '1300000301'")))
+                Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM T2JGY02 WHERE DB_JGS_BAN = ?", "1300000301")))
             End Using
         End Sub
 
         ''' <summary>
         ''' J30: OfficePrintForm (tlb_Menu 印刷 on the selected office) prints the office ledger
-        ''' (Office) and the office's care managers (CareManager).
+        ''' (Office, with the own-office mark ○) and the office's care managers (CareManager).
         ''' </summary>
         <Fact>
         Public Sub OfficePrintFormPrintsTheOfficeLedgerAndTheCareManagers()
@@ -78,7 +81,7 @@ Namespace LedgerUI
                     Assert.Empty(shown)
                 End Using
 
-                Assert.Contains("""1300000302"",""印刷ケア台帳""", Spooled("Office"))
+                Assert.Matches("""1300000302"",""印刷ケア台帳"",""[^""]*"",""○""", Spooled("Office"))
                 Assert.Contains("介護 太郎", Spooled("CareManager"))
             End Using
         End Sub
@@ -111,15 +114,16 @@ Namespace LedgerUI
 
         ''' <summary>
         ''' A duplicate office number that the screen's list does not show (its service rows are stored,
-        ''' its office row is not): registering it through OfficeLedgerController comes back as W081,
-        ''' the message MenuManager shows (同じ事業所サービスが既に登録されています。), and nothing is kept.
+        ''' its office row is not): the duplicate key of the service insert comes back through
+        ''' OfficeLedgerController as W081, the message MenuManager shows (同じ事業所サービスが既に登録されています。),
+        ''' and the office row inserted before it is rolled back (the list reads T2JGY01).
         ''' </summary>
         <Fact>
         Public Sub DuplicateOfficeNumberGivesW081()
             Foundation.UseApplicationDirectory()
             Using New SavedDatabase()
                 Dim controller As New OfficeLedgerController()
-                SavedDatabase.Execute("INSERT INTO T2JGY02 (DB_JGS_BAN, DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM) VALUES ('1300000303', '43', '202404', '999999')")
+                SavedDatabase.Execute("INSERT INTO T2JGY02 (DB_JGS_BAN, DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM) VALUES (?, ?, ?, ?)", "1300000303", "43", Month, "999999")
                 Assert.Null(Listed(controller, "1300000303"))
 
                 Dim ex As DAOException = Assert.Throws(Of DAOException)(Sub() controller.RegistOffice(NewOffice("1300000303", "重複ケアセンター")))

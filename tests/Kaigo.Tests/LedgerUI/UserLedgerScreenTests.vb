@@ -12,8 +12,7 @@ Namespace LedgerUI
     ''' <summary>
     ''' The user and insurer ledger screens (010): UserLedgerControl with its insurance and care-state
     ''' tabs (J32) through UserLedgerController / UserLedgerDataController as they call them, the print
-    ''' dialog UserPrintForm (J33), InsuranceLedgerControl (J31) through InsuranceLedgerController. The
-    ''' rules of UserLedger, InsuranceLedger and their DAOs are in tests/Kaigo.Tests/Ledger.
+    ''' dialog UserPrintForm (J33), InsuranceLedgerControl (J31) through InsuranceLedgerController.
     ''' </summary>
     <Collection("Database")>
     Public Class UserLedgerScreenTests
@@ -55,7 +54,7 @@ Namespace LedgerUI
 
         ''' <summary>
         ''' J33: UserPrintForm (tlb_Menu 印刷 on the selected user) prints the list of the month's users
-        ''' (Users) and the selected user's sheet (User).
+        ''' (Users) and the selected user's sheet (User), dates in the Japanese era.
         ''' </summary>
         <Fact>
         Public Sub UserPrintFormPrintsTheListAndTheSheet()
@@ -81,10 +80,10 @@ Namespace LedgerUI
                 End Using
 
                 Dim list As String = Spooled("Users")
-                Assert.Contains("""0000030201"",""00131001"",""印刷 一郎""", list)
+                Assert.Contains("""0000030201"",""00131001"",""印刷 一郎"",""令和06年04月01日"",""～"",""令和07年03月31日"",""要介護１""", list)
                 Assert.Contains("""0000030202"",""00131001"",""印刷 花子""", list)
                 Dim sheet As String = Spooled("User")
-                Assert.Contains("""0000030202"",""00131001""", sheet)
+                Assert.Contains("""H2"",""0000030202"",""00131001"",""ﾀﾞｲﾁｮｳ"",""印刷 花子"",""昭和20年01月01日"",""男""", sheet)
                 Assert.DoesNotContain("""0000030201""", sheet)
             End Using
         End Sub

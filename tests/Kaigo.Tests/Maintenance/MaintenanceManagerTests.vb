@@ -13,9 +13,9 @@ Namespace Maintenance
     ''' <summary>
     ''' The maintenance jobs as MenuController and MaintenanceController call them, through
     ''' MaintenanceManager (007), MDBUpdateDAO and MDBOptimizer (016), on the database file
-    ''' Db\ebisu.mdb of the run-time root: optimise (J5), update the MDB (J6), back up (J39),
-    ''' restore (J40) and the trial-period check. Each test puts back the database file and the
-    ''' files and settings it changes.
+    ''' Db\ebisu.mdb of the run-time root: optimise (J5), update the MDB (J6), a restore refused
+    ''' (J40; back up and restore themselves are in BackupRestoreFormTests) and the trial-period
+    ''' check. Each test puts back the database file and the files and settings it changes.
     ''' </summary>
     <Collection("Database")>
     Public Class MaintenanceManagerTests
@@ -29,7 +29,7 @@ Namespace Maintenance
                     ' Rows written and dropped leave free pages that compaction gives back.
                     Execute("CREATE TABLE TFILL01 (DB_TEXT TEXT)")
                     For i As Integer = 1 To 100
-                        Execute("INSERT INTO TFILL01 (DB_TEXT) VALUES ('" & New String("x"c, 2000) & "')")
+                        Execute("INSERT INTO TFILL01 (DB_TEXT) VALUES (?)", New String("x"c, 2000))
                     Next
                     Execute("DROP TABLE TFILL01")
                     Dim sizeBefore As Long = New FileInfo(ConnectionFactory.GetDBPath()).Length
@@ -37,7 +37,7 @@ Namespace Maintenance
                     MaintenanceManager.GetInstance().OptimizeMDB()
 
                     Assert.True(New FileInfo(ConnectionFactory.GetDBPath()).Length < sizeBefore)
-                    Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM T0SET01 WHERE DB_KEY_NAME = 'Limit_MasterUse'")))
+                    Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM T0SET01 WHERE DB_KEY_NAME = ?", "Limit_MasterUse")))
                     Assert.Equal(Date.Today.ToString("yyyyMMdd"), info.GetLastOptimizationDate())
                     ' The backup taken first is an LZH archive of the uncompacted file.
                     Dim backup As String = Assert.Single(saved.NewBackups("*.back"))
@@ -46,28 +46,6 @@ Namespace Maintenance
                 Finally
                     info.SetLastOptimizationDate(optimized)
                 End Try
-            End Using
-        End Sub
-
-        <Fact>
-        Public Sub RestoreMDBBringsBackTheDatabaseOfABackup()
-            Dim manager As MaintenanceManager = MaintenanceManager.GetInstance()
-            Dim backupDir As String = ApplicationInfo.GetInstance().GetBackupDirectory()
-            Using saved As New SavedDatabase()
-                Dim limit As String = manager.GetLimitMasterUse()
-
-                manager.BackupMDB(backupDir)
-                Dim backup As String = Assert.Single(saved.NewBackups("*.kaigo"))
-                Dim name As String = Path.GetFileName(backup)
-                Assert.Matches("^\d{14}-" & Text.RegularExpressions.Regex.Escape(ApplicationInfo.GetInstance().GetZalvariaVersion()) & "\.kaigo$", name)
-
-                manager.UpdateMasterUse(If(limit = "1", "0", "1"))
-                Assert.NotEqual(limit, manager.GetLimitMasterUse())
-
-                manager.RestoreMDB(backupDir, name)
-
-                Assert.Equal(limit, manager.GetLimitMasterUse())
-                Assert.False(File.Exists(ApplicationInfo.GetInstance().GetWorkDirectory() & "ebisu.mdb"))
             End Using
         End Sub
 
@@ -108,8 +86,8 @@ Namespace Maintenance
                     Assert.Equal(4, result.GetExecutableSqlCount())
                     Assert.Equal(4, result.GetCompleteSqlCount())
                     ' The second INSERT of an existing key is skipped, as MDBUpdateDAO says.
-                    Assert.Equal("VALUE1", CStr(Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = 'KEY1'")))
-                    Assert.Equal("1", CStr(Scalar("SELECT DB_VER_BAN FROM T0VER01 WHERE DB_OBJ_IDX = 'UPD01' AND DB_OBJ_KBN = 'T0'")))
+                    Assert.Equal("VALUE1", CStr(Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = ?", "KEY1")))
+                    Assert.Equal("1", CStr(Scalar("SELECT DB_VER_BAN FROM T0VER01 WHERE DB_OBJ_IDX = ? AND DB_OBJ_KBN = ?", "UPD01", "T0")))
                     Assert.False(manager.CanUpdateMDB())
                     Assert.Single(saved.NewBackups("*.back"))
                     Assert.Equal(Date.Today.ToString("yyyyMMdd"), info.GetLastUpdateDate())
@@ -130,9 +108,9 @@ Namespace Maintenance
             Using saved As New SavedDatabase()
                 MakeTrialDatabase("20000101")
                 Execute("DELETE FROM T9KNR01")
-                Execute("INSERT INTO T9KNR01 (DB_RYO_JYOTAI_CD, DB_TTK_YMD, DB_TSD_YMD) VALUES ('9', '19991201', '20000101')")
-                Execute("DELETE FROM T0VER01 WHERE DB_OBJ_IDX = 'MST01' AND DB_OBJ_KBN = 'T1'")
-                Execute("INSERT INTO T0VER01 (DB_OBJ_IDX, DB_OBJ_KBN, DB_VER_BAN, DB_VER_YMD, DB_DAT_YMD) VALUES ('MST01', 'T1', '1', '20240401', '20240401')")
+                Execute("INSERT INTO T9KNR01 (DB_RYO_JYOTAI_CD, DB_TTK_YMD, DB_TSD_YMD) VALUES (?, ?, ?)", "9", "19991201", "20000101")
+                Execute("DELETE FROM T0VER01 WHERE DB_OBJ_IDX = ? AND DB_OBJ_KBN = ?", "MST01", "T1")
+                Execute("INSERT INTO T0VER01 (DB_OBJ_IDX, DB_OBJ_KBN, DB_VER_BAN, DB_VER_YMD, DB_DAT_YMD) VALUES (?, ?, ?, ?, ?)", "MST01", "T1", "1", "20240401", "20240401")
                 For Each table As String In New String() {"T1MST01", "T1MST02", "T1MST04", "T1MST05", "T9MST01", "T9MST02", "T9MST05"}
                     Execute("DELETE FROM " & table)
                 Next
@@ -142,21 +120,21 @@ Namespace Maintenance
                 InsertService("T9MST01", "11", "2222", "1")
                 InsertService("T1MST02", "11", "1111", Nothing)
                 InsertService("T9MST02", "11", "2222", Nothing)
-                Execute("INSERT INTO T1MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES ('000000', '11', '1111', '20240401')")
-                Execute("INSERT INTO T1MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES ('000001', '11', '1111', '20240401')")
-                Execute("INSERT INTO T9MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES ('000000', '11', '2222', '20240401')")
+                Execute("INSERT INTO T1MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES (?, ?, ?, ?)", "000000", "11", "1111", "20240401")
+                Execute("INSERT INTO T1MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES (?, ?, ?, ?)", "000001", "11", "1111", "20240401")
+                Execute("INSERT INTO T9MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES (?, ?, ?, ?)", "000000", "11", "2222", "20240401")
 
                 Dim moved As Integer = MaintenanceManager.GetInstance().DoTimeLimitCheck()
 
                 Assert.Equal(3, moved)
                 Assert.False(File.Exists(ConnectionFactory.GetDBForTryPath()))
-                Assert.Equal("11-2222,59-1111", Keys("T1MST01", "DB_SVSSYU_COD || '-' || DB_SVSKMK_COD"))
-                Assert.Equal("11-2222", Keys("T1MST02", "DB_SVSSYU_COD || '-' || DB_SVSKMK_COD"))
-                Assert.Equal("000000-2222,000001-1111", Keys("T1MST05", "DB_PWI_BAN || '-' || DB_SVSKMK_COD"))
+                Assert.Equal("11-2222,59-1111", Keys("T1MST01", "DB_SVSSYU_COD", "DB_SVSKMK_COD"))
+                Assert.Equal("11-2222", Keys("T1MST02", "DB_SVSSYU_COD", "DB_SVSKMK_COD"))
+                Assert.Equal("000000-2222,000001-1111", Keys("T1MST05", "DB_PWI_BAN", "DB_SVSKMK_COD"))
                 For Each table As String In New String() {"T9MST01", "T9MST02", "T9MST05"}
                     Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM " & table)))
                 Next
-                Assert.Equal("1--", Keys("T9KNR01", "DB_RYO_JYOTAI_CD || '-' || IFNULL(DB_TTK_YMD, '') || '-' || IFNULL(DB_TSD_YMD, '')"))
+                Assert.Equal("1--", Keys("T9KNR01", "DB_RYO_JYOTAI_CD", "DB_TTK_YMD", "DB_TSD_YMD"))
                 Assert.Equal("0", Keys("T1MST04", "DB_MSTTNU_KBN"))
             End Using
         End Sub
@@ -166,7 +144,7 @@ Namespace Maintenance
             Using saved As New SavedDatabase()
                 MakeTrialDatabase("99991231")
                 Execute("DELETE FROM T9KNR01")
-                Execute("INSERT INTO T9KNR01 (DB_RYO_JYOTAI_CD, DB_TTK_YMD, DB_TSD_YMD) VALUES ('9', '20000101', '99991231')")
+                Execute("INSERT INTO T9KNR01 (DB_RYO_JYOTAI_CD, DB_TTK_YMD, DB_TSD_YMD) VALUES (?, ?, ?)", "9", "20000101", "99991231")
 
                 Assert.Equal(-2, MaintenanceManager.GetInstance().DoTimeLimitCheck())
 
@@ -191,8 +169,8 @@ Namespace Maintenance
             File.Copy(ConnectionFactory.GetDBPath(), ConnectionFactory.GetDBForTryPath(), True)
             Dim con As IDbConnection = ConnectionFactory.GetTryOpenConnection()
             Try
-                Run(con, "CREATE TABLE TTKNR01 (DB_RYO_JYOTAI_CD TEXT, DB_TTK_YMD TEXT, DB_TSD_YMD TEXT)")
-                Run(con, "INSERT INTO TTKNR01 (DB_RYO_JYOTAI_CD, DB_TTK_YMD, DB_TSD_YMD) VALUES ('9', '19991201', '" & tsdYmd & "')")
+                Business.SavedDatabase.Command(con, "CREATE TABLE TTKNR01 (DB_RYO_JYOTAI_CD TEXT, DB_TTK_YMD TEXT, DB_TSD_YMD TEXT)").ExecuteNonQuery()
+                Business.SavedDatabase.Command(con, "INSERT INTO TTKNR01 (DB_RYO_JYOTAI_CD, DB_TTK_YMD, DB_TSD_YMD) VALUES (?, ?, ?)", "9", "19991201", tsdYmd).ExecuteNonQuery()
             Finally
                 con.Close()
             End Try
@@ -200,22 +178,23 @@ Namespace Maintenance
 
         Private Shared Sub InsertService(ByVal table As String, ByVal kind As String, ByVal item As String, ByVal msttnuKbn As String)
             If msttnuKbn Is Nothing Then
-                Execute("INSERT INTO " & table & " (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES ('" & kind & "', '" & item & "', '20240401')")
+                Execute("INSERT INTO " & table & " (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD) VALUES (?, ?, ?)", kind, item, "20240401")
             Else
-                Execute("INSERT INTO " & table & " (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_MSTTNU_KBN) VALUES ('" & kind & "', '" & item & "', '20240401', '" & msttnuKbn & "')")
+                Execute("INSERT INTO " & table & " (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_MSTTNU_KBN) VALUES (?, ?, ?, ?)", kind, item, "20240401", msttnuKbn)
             End If
         End Sub
 
-        ''' <summary>The values of an expression over all rows of a table, sorted and joined by commas.</summary>
-        Private Shared Function Keys(ByVal table As String, ByVal expression As String) As String
+        ''' <summary>The rows of a table, each its columns joined by "-" (NULL as empty), sorted and joined by commas.</summary>
+        Private Shared Function Keys(ByVal table As String, ByVal ParamArray columns() As String) As String
             Dim values As New List(Of String)
             Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
             Try
                 Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = "SELECT " & expression & " FROM " & table
+                cmd.CommandText = "SELECT " & String.Join(", ", columns) & " FROM " & table
                 Dim reader As IDataReader = cmd.ExecuteReader()
                 While reader.Read()
-                    values.Add(CStr(reader(0)))
+                    Dim row As IDataRecord = reader
+                    values.Add(String.Join("-", Enumerable.Range(0, columns.Length).Select(Function(i) Convert.ToString(row(i)))))
                 End While
                 reader.Close()
             Finally
@@ -225,30 +204,12 @@ Namespace Maintenance
             Return String.Join(",", values)
         End Function
 
-        Private Shared Sub Execute(ByVal sql As String)
-            Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
-            Try
-                Run(con, sql)
-            Finally
-                con.Close()
-            End Try
+        Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
+            Business.SavedDatabase.Execute(sql, values)
         End Sub
 
-        Private Shared Sub Run(ByVal con As IDbConnection, ByVal sql As String)
-            Dim cmd As IDbCommand = con.CreateCommand()
-            cmd.CommandText = sql
-            cmd.ExecuteNonQuery()
-        End Sub
-
-        Private Shared Function Scalar(ByVal sql As String) As Object
-            Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
-            Try
-                Dim cmd As IDbCommand = con.CreateCommand()
-                cmd.CommandText = sql
-                Return cmd.ExecuteScalar()
-            Finally
-                con.Close()
-            End Try
+        Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+            Return Business.SavedDatabase.Scalar(sql, values)
         End Function
 
         ''' <summary>

@@ -136,7 +136,7 @@ Namespace Menu
 
         ''' <summary>
         ''' J44: サポート情報 writes Support.html next to the program and shows it; 印刷 prints the
-        ''' support information (Support.csv through the ReportPrinter stand-in).
+        ''' support information (Support.csv through the ReportPrinter stand-in); both name the imported master.
         ''' </summary>
         <Fact>
         Public Sub SupportInformationIsWrittenShownAndPrinted()
@@ -154,7 +154,9 @@ Namespace Menu
                     Assert.Contains("お問い合わせ先", html)
                     Assert.Contains("<td class='td-2'>" & version & "</td>", html)
                     Assert.Contains("介護給付費単位数表標準マスタを取込み", html)
-                    Assert.Contains("""" & version & """", Spooled("Support"))
+                    Dim printed As String = Spooled("Support")
+                    Assert.Contains("""" & version & """", printed)
+                    Assert.Contains("介護給付費単位数表標準マスタを取込み", printed)
                 Finally
                     File.Delete(page)
                 End Try
@@ -213,7 +215,7 @@ Namespace Menu
                             close.PerformClick()
                         End Sub))
                     Assert.Equal("4 / 4", count)
-                    Assert.Equal("VALUE1", CStr(SavedDatabase.Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = 'KEY1'")))
+                    Assert.Equal("VALUE1", CStr(SavedDatabase.Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = ?", "KEY1")))
                     Assert.Equal("", ApplicationInfo.GetInstance().GetLastLoginNo())
                     Assert.Null(New MenuController().GetCurrentLoginOffice())
                 Finally

@@ -31,42 +31,6 @@ Namespace Print
 
         Private Const Month As String = "202404"
 
-        ''' <summary>J33: the user list (Users) and the user sheet (User) of the users of a month.</summary>
-        <Fact>
-        Public Sub UserListAndSheetHoldTheUserEntered()
-            Using New Business.SavedDatabase()
-                ClearSpool()
-                UserLedger.GetInstance().RegistUser(NewUser("0000130001", "印刷 一郎"))
-                ' UserPrintForm: the users of the month shown (令和06年04月), as UserLedgerController gives them
-                Dim users As IList = UserLedger.GetInstance().GetPrintCompleteUsers(Month)
-
-                Call New UsersReportPrint().Print("令和06年04月", users)
-                Call New UserReportPrint().Print("令和06年04月", users)
-
-                Dim list As String = Spooled("Users")
-                Assert.StartsWith("""H1"",""令和06年04月""", list)
-                Assert.Contains("""0000130001"",""00131001"",""印刷 一郎"",""令和06年04月01日"",""～"",""令和07年03月31日"",""要介護１""", list)
-                Dim sheet As String = Spooled("User")
-                Assert.Contains("""H2"",""0000130001"",""00131001"",""ｲﾝｻﾂ ﾀﾛｳ"",""印刷 一郎"",""昭和20年01月01日"",""男""", sheet)
-                Assert.Contains("""D1"",""令和06年04月01日"",""～"",""令和07年03月31日"",""要介護１""", sheet)
-                Assert.False(File.Exists(ReportFolder() & "/User.csv"))
-            End Using
-        End Sub
-
-        ''' <summary>J30: the office ledger lists the offices with their number, name and own-office mark.</summary>
-        <Fact>
-        Public Sub OfficeLedgerHoldsTheOfficeEntered()
-            Using New Business.SavedDatabase()
-                ClearSpool()
-                OfficeLedger.GetInstance().RegistOffice(NewOffice("1300000131", "印刷ケアセンター"))
-
-                ' OfficePrintForm.PreviewOffice: every office (OfficeLedgerController.GetOffices)
-                Call New OfficeReportPrint().Print(OfficeLedger.GetInstance().GetOffices())
-
-                Assert.Contains("""D1"",""1300000131"",""印刷ケアセンター"","""",""○""", Spooled("Office"))
-            End Using
-        End Sub
-
         ''' <summary>
         ''' J11: PrintForm prints an invoice as one capsule of its sheets: the basic sheet (Basic2) holds
         ''' the first 14 service lines, the detail sheet (Detail) the lines after them.
@@ -169,10 +133,12 @@ Namespace Print
                 ClearSpool()
                 UserLedger.GetInstance().RegistUser(NewUser("0000130005", "減額 五郎"))
                 ' the user's 通所介護 invoice of 2024/04 with its reduction, sent in claim month 2024/05
-                Business.SavedDatabase.Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES ('1300000135', '202404', 1, '7111', '202405')")
+                Business.SavedDatabase.Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)", _
+                    "1300000135", Month, 1, "7111", "202405")
                 Business.SavedDatabase.Execute("INSERT INTO T3RED01 (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_SVSSYU_COD, " & _
                     "DB_SKYHKN_COD, DB_RED_PER, DB_ALLFTN_GAK, DB_RED_GAK, DB_REDFTN_GAK, DB_EATFTN_GAK, DB_SIPFTN_GAK, DB_EATRED_GAK, DB_SIPRED_GAK) " & _
-                    "VALUES ('1300000135', '202404', 1, '21', '0000130005', '00131001', '15', '00131001', 250, 12000, 3000, 9000, 0, 0, 0, 0)")
+                    "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", _
+                    "1300000135", Month, 1, "21", "0000130005", "00131001", "15", "00131001", 250, 12000, 3000, 9000, 0, 0, 0, 0)
                 Dim promotion As IMunicipalityPromotion = New MunicipalityPromotion("2024", ServiceKindMaster.GetInstance().GetRecentServiceKind("15"))
                 promotion.CreateMonthlyInfo("202405")
                 Dim style As New IdentificationNo()
@@ -184,22 +150,6 @@ Namespace Print
                 Assert.StartsWith("""H1"",""1300000135"",""印刷テスト事業所"",""令和06年04月""", list)
                 Assert.Contains("""D1"",""1"",""0000130005"",""00131001"",""減額 五郎"",""25.0"",""15""", list)
                 Assert.Contains("""12,000"",""3,000"",""9,000""", list)
-            End Using
-        End Sub
-
-        ''' <summary>J44: the support sheet shows the program's version and which unit-count master is imported.</summary>
-        <Fact>
-        Public Sub SupportSheetShowsTheImportedMaster()
-            Using New Business.SavedDatabase()
-                ClearSpool()
-                LoadCareServiceMaster()
-
-                Call New SupportReportPrint().Print()
-
-                Dim fields As String() = Spooled("Support").TrimEnd().Split(New String() {""","""}, StringSplitOptions.None)
-                Assert.Equal("""H1", fields(0))
-                Assert.Equal(Solratra.Zalvaria.Jigyosyo.Util.Info.ApplicationInfo.GetInstance().GetZalvariaVersion(), fields(4))
-                Assert.Equal("介護給付費単位数表標準マスタを取込み""", fields(fields.Length - 1))
             End Using
         End Sub
 

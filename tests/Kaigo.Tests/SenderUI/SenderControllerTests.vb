@@ -56,6 +56,9 @@ Namespace SenderUI
 
                     Dim lines As String() = File.ReadAllLines(folder & "SE404405.csv", Encoding.GetEncoding("Shift_JIS"))
                     Assert.StartsWith("1,1,0," & (lines.Length - 2) & ",711,0,000000,1300000301,13,4,202405,", lines(0))
+                    ' the invoice information: 2 invoices, 2 × 652 units, cost 2 × 6520, insurance 2 × 5868, users 2 × 652; the end record
+                    Assert.StartsWith("2,2,01,202404,1300000301,1,00,01,2,1304,13040,11736,0,1304,", lines(1).Replace("""", ""))
+                    Assert.Equal("3," & lines.Length, lines(lines.Length - 1))
                     Assert.Contains(lines, Function(line) line.Contains("0000030101"))
                     Assert.Contains(lines, Function(line) line.Contains("0000030102"))
                     Assert.Empty(controller.GetInvoiceUntransmissions())
