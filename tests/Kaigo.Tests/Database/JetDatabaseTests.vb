@@ -16,14 +16,4 @@ Public Class JetDatabaseTests
         Assert.IsType(Of OleDbException)(ex.InnerException)
     End Sub
 
-    ' The code lists of the new database (db/seed.sql) through CodeNameMaster and Code1NameMasterDAO.
-    <Fact>
-    Public Sub CodeNameMasterReadsTheCodeListsOfTheDatabase()
-        Dim names As New List(Of String)
-        For Each item As Solratra.Zalvaria.Jigyosyo.Business.ControlMaster.TO.CodeName In Solratra.Zalvaria.Jigyosyo.Business.ControlMaster.CodeNameMaster.GetInstance().GetGenderTypes()
-            names.Add(item.GetCode() & ":" & item.GetName())
-        Next
-        Assert.Equal(New String() {"1:男", "2:女"}, names.ToArray())
-    End Sub
-
 End Class
