@@ -70,7 +70,7 @@ Public Class DriveInfo
             driveType = GetDriveType(drive)
             ' 2 -> リムーバブルディスク、5 -> CD-ROMドライブ
             If 2 = driveType OrElse 5 = driveType Then
-                floppyDrives.Add(drive)
+                floppyDrives.Add(drive.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar)
             End If
         Next
         Return floppyDrives
@@ -96,7 +96,7 @@ Public Class DriveInfo
             driveType = GetDriveType(drive)
             ' 2 -> リムーバブルディスク
             If 2 = driveType Then
-                floppyDrives.Add(drive)
+                floppyDrives.Add(drive.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar)
             End If
         Next
         Return floppyDrives
@@ -122,7 +122,7 @@ Public Class DriveInfo
             driveType = GetDriveType(drive)
             ' 3 -> ローカルディスク
             If 3 = driveType Then
-                systemDrives.Add(drive)
+                systemDrives.Add(drive.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar)
             End If
         Next
         Return systemDrives
@@ -160,7 +160,7 @@ Public Class DriveInfo
                 Case Else ' その他のドライブ
                     Continue For
             End Select
-            usableDrives.Add(drive)
+            usableDrives.Add(drive.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar)
         Next
         Return usableDrives
     End Function
