@@ -282,7 +282,7 @@ Friend Class MDBUpdateTargetTableListFile
 
         Try
             'SQLファイルのオープン
-            sr = New StreamReader(sqlFilePath, System.Text.Encoding.Default)
+            sr = New StreamReader(sqlFilePath, System.Text.Encoding.GetEncoding(932))
 
             'すべてのテキストを読み込む
             Dim sqlTextAll As String = sr.ReadToEnd

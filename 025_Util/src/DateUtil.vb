@@ -46,8 +46,8 @@ Public Class DateUtil
             erasList = New ArrayList()
             Try
                 ' The file name is relative, so it is resolved against the current working
-                ' directory. It is read with the system ANSI code page.
-                Dim reader As StreamReader = New StreamReader("JapaneseCalendar.ini", Encoding.Default)
+                ' directory. It is read as Shift_JIS (code page 932).
+                Dim reader As StreamReader = New StreamReader("JapaneseCalendar.ini", Encoding.GetEncoding(932))
                 While reader.Peek >= 0
                     Dim lines As String = reader.ReadLine()
                     ' Blank lines are skipped.

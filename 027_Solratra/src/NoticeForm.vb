@@ -31,9 +31,8 @@ Public Class NoticeForm
 
             'テキストファイルを開く
             i_Directry += NoticeFile
-            ' Encoding.Default is the machine's ANSI code page, so the notice file must be saved
-            ' in it.
-            Dim DebugSr As New System.IO.StreamReader(i_Directry, System.Text.Encoding.Default)
+            ' The notice file is saved in Shift_JIS (code page 932).
+            Dim DebugSr As New System.IO.StreamReader(i_Directry, System.Text.Encoding.GetEncoding(932))
 
             'テキストボックスに読み込む
             ied_Notice.Text = DebugSr.ReadToEnd

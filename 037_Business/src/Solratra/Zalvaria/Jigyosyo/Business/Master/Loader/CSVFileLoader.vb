@@ -29,8 +29,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.Loader
 				Throw exception2
 			End If
 			CheckMasterFile(filePath)
-			' Encoding.Default is the machine's ANSI code page, so the file must be written in it.
-			Return New System.IO.StreamReader(filePath, System.Text.Encoding.Default)
+			' The federation's master files are Shift_JIS (code page 932).
+			Return New System.IO.StreamReader(filePath, System.Text.Encoding.GetEncoding(932))
 		End Function
 
 	End Class
