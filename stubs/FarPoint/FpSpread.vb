@@ -231,7 +231,7 @@ Namespace FarPoint.Win.Spread
                 End If
             End If
             If column >= 0 AndAlso column < sheet.ColumnCount Then
-                If column < _leftColumn Then
+                If Hidden(column) Then
                     _leftColumn = column
                 ElseIf columnAtRight OrElse ColumnRight(column) > DataRight() Then
                     While _leftColumn < column AndAlso ColumnRight(column) > DataRight()
@@ -291,10 +291,20 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Right edge of a column as drawn from the current left column.</summary>
         Private Function ColumnRight(ByVal column As Integer) As Integer
             Dim x As Integer = RowHeaderWidth()
-            For c As Integer = _leftColumn To column
-                x += ColumnWidth(ActiveSheet, c)
+            For c As Integer = 0 To column
+                If Not Hidden(c) Then x += ColumnWidth(ActiveSheet, c)
             Next
             Return x
+        End Function
+
+        ''' <summary>A column scrolled out of view: the frozen columns (FrozenColumnCount) stay in view left of the scrolled ones.</summary>
+        Private Function Hidden(ByVal column As Integer) As Boolean
+            Return column >= ActiveSheet.FrozenColumnCount AndAlso column < _leftColumn
+        End Function
+
+        ''' <summary>The first column drawn.</summary>
+        Private Function FirstColumn() As Integer
+            Return If(ActiveSheet.FrozenColumnCount > 0, 0, _leftColumn)
         End Function
 
         ''' <summary>How many rows fit from a row, going down (direction 1) or up (direction -1).</summary>
@@ -402,8 +412,8 @@ Namespace FarPoint.Win.Spread
                 y += RowHeight(sheet, r)
             Next
             Dim x As Integer = RowHeaderWidth()
-            For c As Integer = _leftColumn To column - 1
-                x += ColumnWidth(sheet, c)
+            For c As Integer = 0 To column - 1
+                If Not Hidden(c) Then x += ColumnWidth(sheet, c)
             Next
             Dim w As Integer = 0
             Dim info As CellInfo = sheet.GetInfo(row, column, False)
@@ -432,7 +442,8 @@ Namespace FarPoint.Win.Spread
             Dim rowHeaderW As Integer = RowHeaderWidth()
             If p.X >= rowHeaderW Then
                 Dim x As Integer = rowHeaderW
-                For c As Integer = _leftColumn To sheet.ColumnCount - 1
+                For c As Integer = 0 To sheet.ColumnCount - 1
+                    If Hidden(c) Then Continue For
                     Dim w As Integer = ColumnWidth(sheet, c)
                     If p.X >= x AndAlso p.X < x + w Then
                         column = c
@@ -501,7 +512,7 @@ Namespace FarPoint.Win.Spread
             For r As Integer = 0 To sheet.ColumnHeader.RowCount - 1
                 Dim h As Integer = HeaderRowHeight(r)
                 Dim x As Integer = rowHeaderW
-                Dim c As Integer = _leftColumn
+                Dim c As Integer = FirstColumn()
                 While c < sheet.ColumnCount AndAlso x < right
                     Dim span As Integer = Math.Max(1, sheet.ColumnHeader.Cells.Get(r, c).ColumnSpan)
                     Dim w As Integer = 0
@@ -515,6 +526,7 @@ Namespace FarPoint.Win.Spread
                     End If
                     x += w
                     c += span
+                    If Hidden(c) Then c = _leftColumn
                 End While
                 y += h
             Next
@@ -534,9 +546,9 @@ Namespace FarPoint.Win.Spread
                         back = alternating(row Mod alternating.Count).BackColor
                     End If
                     Dim x As Integer = rowHeaderW
-                    Dim c As Integer = SpanStart(sheet, row, _leftColumn)
-                    If c < _leftColumn Then
-                        For k As Integer = c To _leftColumn - 1
+                    Dim c As Integer = SpanStart(sheet, row, FirstColumn())
+                    If c < FirstColumn() Then
+                        For k As Integer = c To FirstColumn() - 1
                             x -= ColumnWidth(sheet, k)
                         Next
                     End If
@@ -550,6 +562,7 @@ Namespace FarPoint.Win.Spread
                         If w > 0 Then DrawCell(g, sheet, row, c, New Rectangle(x, y, w, h), back, gridPen)
                         x += w
                         c += span
+                        If Hidden(c) Then c = _leftColumn
                     End While
                     y += h
                 End If
