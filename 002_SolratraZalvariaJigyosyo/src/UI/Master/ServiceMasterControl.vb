@@ -218,7 +218,7 @@ Public Class ServiceMasterControl
             sheetData.SetValue(i, 2, service.GetServiceName())
             sheetData.SetValue(i, 3, StringConverter.ToCommaEditZeroToZero(service.GetUnitage()))
             sheetData.SetValue(i, 4, DateUtil.ToJapaneseDate(service.GetStartDate()))
-            sheetData.SetValue(i, 5, DateUtil.ToJapaneseDate(service.GetEndDate()))
+            sheetData.SetValue(i, 5, If(service.GetEndDate() = "99999999", "", DateUtil.ToJapaneseDate(service.GetEndDate())))
             sheetData.SetValue(i, COL_SERVICE, service)
             If Not target Is Nothing AndAlso IsSameKey(service, target) Then
                 selectIndex = i

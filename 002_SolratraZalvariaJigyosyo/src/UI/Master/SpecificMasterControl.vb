@@ -199,7 +199,7 @@ Public Class SpecificMasterControl
             sheetData.SetValue(i, 1, medicalCare.GetServiceName())
             sheetData.SetValue(i, 2, StringConverter.ToCommaEditZeroToZero(medicalCare.GetUnitage()))
             sheetData.SetValue(i, 3, DateUtil.ToJapaneseDate(medicalCare.GetStartDate()))
-            sheetData.SetValue(i, 4, DateUtil.ToJapaneseDate(medicalCare.GetEndDate()))
+            sheetData.SetValue(i, 4, If(medicalCare.GetEndDate() = "99999999", "", DateUtil.ToJapaneseDate(medicalCare.GetEndDate())))
             sheetData.SetValue(i, COL_MEDICALCARE, medicalCare)
             If Not target Is Nothing AndAlso IsSameKey(medicalCare, target) Then
                 selectIndex = i
