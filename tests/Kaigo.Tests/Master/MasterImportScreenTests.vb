@@ -11,14 +11,15 @@ Namespace Master
     ''' マスタ > 取込み (J24, J25) as ImportMasterControl (002) drives it: MasterImportController for
     ''' the import and removal, MasterImportDataController for the counts and dates it shows, and the
     ''' controllers of the master menu and the registration screens that read the result
-    ''' (ServiceMasterController, MedicalCareMasterController). The files are in Master/Data (UTF-8,
-    ''' the host's Encoding.Default).
+    ''' (ServiceMasterController, MedicalCareMasterController). The files are in Master/Data
+    ''' (Shift_JIS, as the federation's files).
     ''' </summary>
     <Collection("Database")>
     Public Class MasterImportScreenTests
 
         ''' <summary>
-        ''' Tab 0: the KM and TM files are imported; the menu then sees the standard master
+        ''' Tab 0: the KM and TM files are imported from a CD, named as the screen names them (the
+        ''' drive as DriveInfo lists it, then the file name); the menu then sees the standard master
         ''' (support information: "介護給付費単位数表標準マスタを取込み"), the care-service kinds
         ''' leave the unit-master registration, and the special medical entries are found through
         ''' the registration screen's controller. Delete (C047) removes both masters again.
@@ -26,14 +27,14 @@ Namespace Master
         <Fact>
         Public Sub ImportsTheKMAndTMFilesAndRemovesThem()
             Foundation.UseApplicationDirectory()
-            Using New Business.SavedDatabase()
+            Using database As New Business.SavedDatabase(), cd As New CompactDisc("KM240601.csv", "TM240601.csv")
                 Dim importController As New MasterImportController()
                 Dim dataController As New MasterImportDataController()
                 Dim serviceController As New ServiceMasterController()
                 Dim medicalCareController As New MedicalCareMasterController()
 
-                Assert.Equal(2, importController.ImportServiceMaster(DataFile("KM240601.csv")))
-                Assert.Equal(1, importController.ImportMedicalCareMaster(DataFile("TM240601.csv")))
+                Assert.Equal(2, importController.ImportServiceMaster(cd.Drive & "KM240601.csv"))
+                Assert.Equal(1, importController.ImportMedicalCareMaster(cd.Drive & "TM240601.csv"))
 
                 Assert.Equal(2, dataController.GetCountOfCareService())
                 Assert.Equal("20240601", dataController.GetImportedDateOfCareService())
@@ -112,6 +113,49 @@ Namespace Master
             Return Path.GetFullPath(Path.Combine(System.Windows.Forms.Application.StartupPath, _
                 "..", "..", "tests", "Kaigo.Tests", "Master", "Data", name))
         End Function
+
+        ''' <summary>
+        ''' A CD holding files of Master/Data: a file system mounted on an empty folder under the
+        ''' name of a CD drive's device (/dev/sr0), which the kernel32 stand-in reports as a CD-ROM
+        ''' drive. It is a tmpfs (the kernel here mounts no ISO 9660 image); mounting takes root, as
+        ''' .ci/run runs the tests. Drive is the folder as DriveInfo lists it among the FD and CD drives.
+        ''' </summary>
+        Private NotInheritable Class CompactDisc
+            Implements IDisposable
+
+            Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+            Public ReadOnly Drive As String
+
+            Public Sub New(ByVal ParamArray names As String())
+                Directory.CreateDirectory(folder)
+                Run("mount", "-t tmpfs /dev/sr0 """ & folder & """")
+                Try
+                    For Each name As String In names
+                        File.Copy(DataFile(name), Path.Combine(folder, name))
+                    Next
+                    For Each listed As String In Solratra.Zalvaria.Jigyosyo.Util.Info.DriveInfo.GetInstance().GetFloppyCDDrives()
+                        If listed.StartsWith(folder) Then Drive = listed
+                    Next
+                    If Drive Is Nothing Then Throw New InvalidOperationException(folder & " is not listed as a CD drive")
+                Catch
+                    Dispose()
+                    Throw
+                End Try
+            End Sub
+
+            Public Sub Dispose() Implements IDisposable.Dispose
+                Run("umount", """" & folder & """")
+                Directory.Delete(folder)
+            End Sub
+
+            Private Shared Sub Run(ByVal command As String, ByVal arguments As String)
+                Using p As Process = Process.Start(New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardError = True})
+                    Dim errors As String = p.StandardError.ReadToEnd()
+                    p.WaitForExit()
+                    If p.ExitCode <> 0 Then Throw New InvalidOperationException(command & " " & arguments & ": " & errors)
+                End Using
+            End Sub
+        End Class
 
     End Class
 
