@@ -71,11 +71,10 @@ Public Class JapaneseCalendarInfo
     ''' <remarks></remarks>
     Public Shared Function CreateCalendarInfo() As Integer
         ' Clearing first makes a reload replace the era list instead of appending to it. The file
-        ' is opened relative to the current directory and decoded with the system's default ANSI
-        ' code page.
+        ' is opened relative to the current directory and decoded as Shift_JIS (code page 932).
         jCalendarInfoList.Clear()
         '読み込みストリーム生成
-        Dim sr As New System.IO.StreamReader("JapaneseCalendar.ini", System.Text.Encoding.Default)
+        Dim sr As New System.IO.StreamReader("JapaneseCalendar.ini", System.Text.Encoding.GetEncoding(932))
         '一行ずつ読み込む
         While sr.Peek() >= 0
             Dim readString As String = sr.ReadLine()

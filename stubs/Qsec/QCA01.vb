@@ -1,6 +1,7 @@
 ' Stand-in for the Qsec character-check library (Qsec.QCA01), written from the program's calls.
-' The caller (UIDataValidator.CheckUnicodeCharacterInclude) wants to know whether a text holds characters
-' outside the Shift_JIS character set, which the program's files and reports can't carry, and which.
+' The callers (UIDataValidator.CheckUnicodeCharacterInclude; 041's CustomComboBox and CustomTextBox) want to
+' know whether a text holds characters outside the Shift_JIS character set, which the program's files and
+' reports can't carry, and which.
 
 Imports System.Globalization
 Imports System.Text
@@ -50,6 +51,17 @@ Namespace Qsec
                 characters = badCharacters.ToArray()
             End If
             Return 0
+        End Function
+
+        ''' <summary>
+        ''' Whether a text holds characters that Shift_JIS (code page 932) can't represent.
+        ''' Returns 0 when the check ran (any other value: it could not run, reason in message);
+        ''' found is 1 when there are such characters, else 0.
+        ''' </summary>
+        Public Function GetCharacterCode01(ByVal text As String, ByRef found As Integer, ByRef message As String) As Integer
+            Dim positions As Integer() = Nothing
+            Dim characters As String() = Nothing
+            Return GetCharacterCode02(text, found, positions, characters, message)
         End Function
 
         ''' <summary>True when the code point comes back unchanged from Shift_JIS (none above U+FFFF does).</summary>
