@@ -1,4 +1,4 @@
-Namespace UI.Invoice
+Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class SumPrintForm
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports Business.ControlMaster
 
-Namespace UI.Invoice
+Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 Public Class SumPrintForm
 
     ''' <summary>
@@ -294,17 +294,17 @@ Public Class SumPrintForm
             '基本情報印刷クラス生成
             Dim basicReportPrint As New Print.BasicReportPrint(Me)
             '基本情報印刷
-            basicReportPrint.Print(totalcnt, styleInvoiceList, Me.styleNo, i)
+            basicReportPrint.Print2(totalcnt, styleInvoiceList)
 
             '明細情報印刷クラス生成
             Dim detailReportPrint As New Print.DetailReportPrint()
             '明細情報印刷
-            detailReportPrint.Print(totalcnt, styleInvoiceList, Me.styleNo, i)
+            detailReportPrint.Print(totalcnt, styleInvoiceList)
 
             '特記事項印刷クラス生成
             Dim specificReportPrint As New Print.SpecificReportPrint()
             '特記事項印刷
-            specificReportPrint.Print(totalcnt, styleInvoiceList, i)
+            specificReportPrint.Print(totalcnt, styleInvoiceList)
 
             '療養費・柔整鍼灸施術料・移送費を一括印刷する
             ' Add By No.46
@@ -312,10 +312,10 @@ Public Class SumPrintForm
 
             If Me.styleNo = "09" Then
                 Dim recuperationSyoteiReportPrint As New Print.RecuperationSyoteiReportPrint(Me)
-                recuperationSyoteiReportPrint.Print(totalcnt, styleInvoiceList, i)
+                recuperationSyoteiReportPrint.Print(totalcnt, styleInvoiceList)
             Else
                 Dim recuperationReportPrint As New Print.RecuperationReportPrint(Me)
-                recuperationReportPrint.Print(totalcnt, styleInvoiceList, i)
+                recuperationReportPrint.Print(totalcnt, styleInvoiceList)
             End If
 
             '---csvフィル作成処理---

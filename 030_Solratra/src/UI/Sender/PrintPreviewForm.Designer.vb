@@ -1,4 +1,4 @@
-Namespace UI.Sender
+Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class PrintPreviewForm
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-Namespace UI.Sender
+Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
 ''' <summary>
 ''' Dialog notice shown while a print preview is open; it has no control box or minimize/maximize
 ''' buttons.
