@@ -1,4 +1,4 @@
-Namespace Business.Master.TO
+Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
 ''' <summary>
 ''' An add-on and deduction calculation row, keyed by service kind code and service item code and
 ''' valid from startDate to endDate. Every value is a String that starts empty. Setters store what

@@ -1,4 +1,4 @@
-Namespace Business.Master.[TO]
+Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.[TO]
 ''' <summary>
 ''' Header fields for one itemized billing statement. Every field starts as an empty string. The
 ''' setters store values as given without checks, so a Nothing passed in is returned as Nothing.

@@ -1,6 +1,6 @@
 Imports Business.ControlMaster
 
-Namespace Business.Ledger.MOffice.TO
+Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
 
     ''' <summary>
     ''' 請求書作成事業所サービス(様式単位)を表します。
