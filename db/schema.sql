@@ -1271,17 +1271,6 @@ CREATE TABLE T3JSH01 (
   PRIMARY KEY (DB_JGS_BAN, DB_SVSSYU_COD, DB_SKY_YMM, DB_HHS_BAN, DB_PWI_BAN, DB_SVSTKY_YMM)
 );
 
--- T3CPL01: care plans loaded for the service-end confirmation (Business.CarePlan CarePlanDAO).
-CREATE TABLE T3CPL01 (
-  DB_TSY_YMM TEXT COLLATE NOCASE,        -- 対象年月
-  DB_PWI_BAN TEXT COLLATE NOCASE,        -- 保険者番号
-  DB_HHS_BAN TEXT COLLATE NOCASE,        -- 被保険者番号
-  DB_SVSSYU_COD TEXT COLLATE NOCASE,     -- サービス種類コード
-  DB_JGS_BAN TEXT COLLATE NOCASE,        -- 事業所番号
-  DB_TKYSTA_YMM TEXT COLLATE NOCASE,     -- 適用開始年月
-  DB_TKYEND_YMM TEXT COLLATE NOCASE      -- 適用終了年月
-);
-
 -- Benefit-management forms (給付管理票) and care-support invoices style 7 / 7-2 (様式第七・七の二):
 -- the tables of src/Benefit.Data (Business.Benefit.DAO). Style 7-3 (様式第七の三, style no. 28) is kept
 -- in the invoice tables (T3KHN01, T3MEI01, T3SYU01) through the invoice DAOs; no table of its own.

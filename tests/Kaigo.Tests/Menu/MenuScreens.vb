@@ -84,7 +84,7 @@ Namespace Menu
 
     ''' <summary>
     ''' An own office in the ledger (訪問介護 11 with social-welfare reduction, 居宅介護支援 43) with
-    ''' an insurer, a user, a care plan and the unit master, ledger and master in use, logged in as
+    ''' an insurer, a user and the unit master, ledger and master in use, logged in as
     ''' the menu logs in (MenuController.SetLoginOffice, last-login-no). Dispose puts back the
     ''' database, the settings of kaigo_L.xml and the login.
     ''' </summary>
@@ -114,7 +114,6 @@ Namespace Menu
             OfficeLedger.GetInstance().RegistOffice(office)
             SavedDatabase.Execute("INSERT INTO T2HKN01 (DB_PWI_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_HKSNAM_KNJ, DB_TIK_KBN, DB_HKS_KBN) VALUES ('00131011', '202404', '999999', 'テスト市', '1', '1')")
             SavedDatabase.Execute("INSERT INTO T2RYS01 (DB_HHS_BAN, DB_PWI_BAN, DB_SEQ_BAN, DB_FGN_KNA, DB_NAM_KNJ, DB_BTH_YMD, DB_SEX_COD) VALUES ('0000027101', '00131011', 1, 'ﾒﾆｭｰ ﾀﾛｳ', 'メニュー太郎', '19400101', '1')")
-            SavedDatabase.Execute("INSERT INTO T3CPL01 (DB_TSY_YMM, DB_PWI_BAN, DB_HHS_BAN, DB_SVSSYU_COD, DB_JGS_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM) VALUES ('202404', '00131011', '0000027101', '11', '" & OfficeNo & "', '202404', '202409')")
 
             ' The ledger and the master are in use (台帳 and マスタ set these when first opened),
             ' so the menu is not limited to LimitedMenu.html.

@@ -68,8 +68,8 @@ Namespace Menu
 
         ''' <summary>
         ''' Each menu button, the entries of the sub-menus マスタ, 台帳 and 給付管理票, and the Tool
-        ''' items 公費マスタ登録, 市町村助成費請求書 and サービス提供終了確認 put their screen on the
-        ''' menu without a message.
+        ''' items 公費マスタ登録 and 市町村助成費請求書 put their screen on the menu without a
+        ''' message (サービス提供終了確認: CarePlan/CarePlanScreenTests).
         ''' </summary>
         <Fact>
         Public Sub MenuButtonsAndToolItemsHostTheirScreens()
@@ -92,8 +92,7 @@ Namespace Menu
                 OpenFrom(Of DaichoMenuForm)(menu, "btn_Daicho", "btn_Hokensya", "InsuranceLedgerControl")
                 OpenFrom(Of DaichoMenuForm)(menu, "btn_Daicho", "btn_Riyousya", "UserLedgerControl")
                 For Each entry As String() In {New String() {"mnu_Kouhi", "PublicExpenseMasterControl"},
-                                               New String() {"mnu_Joseihi", "JoseihiControl"},
-                                               New String() {"mnu_CarePlan", "CarePlanControl"}}
+                                               New String() {"mnu_Joseihi", "JoseihiControl"}}
                     Dim item As MenuItem = MenuItemOf(menu, entry(0))
                     Assert.True(item.Enabled, entry(0))
                     Assert.Empty(Answering(Sub() item.PerformClick()))
