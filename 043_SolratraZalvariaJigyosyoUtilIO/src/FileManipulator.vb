@@ -97,6 +97,8 @@ Public Class FileManipulator
         If folderPath.EndsWith("\") OrElse folderPath.EndsWith("/") Then
             files = Array.ConvertAll(files, Function(f) folderPath & Path.GetFileName(f))
         End If
+        ' Windows finds the files in name order; Mono in the order the folder holds them.
+        Array.Sort(files, StringComparer.OrdinalIgnoreCase)
         Return files
 
     End Function

@@ -59,6 +59,34 @@ Namespace Maintenance
             End Try
         End Sub
 
+        ''' <summary>The restore list gives the backups of the medium newest first, whatever order the folder holds them in.</summary>
+        <Fact>
+        Public Sub RestoreListsTheNewestBackupFirst()
+            Dim medium As String = NewMedium()
+            Dim version As String = ApplicationInfo.GetInstance().GetZalvariaVersion()
+            Try
+                For Each stamp As String In New String() {"20241201090000", "20241130090000", "20241215090000"}
+                    File.WriteAllText(medium & stamp & "-" & version & ".kaigo", "")
+                Next
+                Dim listed As New List(Of String)
+
+                RunDialog(
+                    Sub(form, owner) form.ShowRestoreDialog(owner),
+                    Sub(form)
+                        PickMedium(form, medium)
+                        Dim files As GrapeCity.Win.Editors.GcComboBox = FindControl(Of GrapeCity.Win.Editors.GcComboBox)(form, "icmb_File")
+                        For i As Integer = 0 To files.Items.Count - 1
+                            listed.Add(CStr(files.Items(i).SubItems(1).Value).Substring(0, 8))
+                        Next
+                        form.btn_Cancel.PerformClick()
+                    End Sub)
+
+                Assert.Equal(New String() {"20241215", "20241201", "20241130"}, listed.ToArray())
+            Finally
+                Directory.Delete(medium, True)
+            End Try
+        End Sub
+
 #Region "Helpers"
 
         ''' <summary>An empty folder that stands in for a removable drive ("E:\"): its name ends with a separator.</summary>

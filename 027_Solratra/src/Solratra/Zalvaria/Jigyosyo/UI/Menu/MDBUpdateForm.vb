@@ -5,7 +5,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Maintenance.TO
 Namespace Solratra.Zalvaria.Jigyosyo.UI.Menu
 ''' <summary>
 ''' MDB更新画面. Runs MenuController.UpdateMDB on a worker thread, shows how many of the update SQL
-''' have completed, then the result. hasMDBUpdate tells the caller whether an update was run, so
+''' have completed, then the result. hasMDBUpdate tells the caller whether an update completed, so
 ''' that it can drop the login office.
 ''' </summary>
 Public Class MDBUpdateForm
@@ -23,7 +23,7 @@ Public Class MDBUpdateForm
     ''' </summary>
     Private updateError As Exception = Nothing
 
-    ''' <summary>更新が実行された場合True</summary>
+    ''' <summary>更新が完了した場合True</summary>
     Private isUpdated As Boolean = False
 
     #End Region
@@ -158,7 +158,7 @@ Public Class MDBUpdateForm
     ''' </summary>
     Private Sub ShowResult()
         Dim result As MDBUpdateResult = New MenuController().GetMDBUpdateResult()
-        isUpdated = result.GetUpdateState() <> MDBUpdateState.UPDATE_NO
+        isUpdated = result.GetUpdateState() = MDBUpdateState.UPDATE_COMPLETE
 
         If updateError IsNot Nothing Then
             lbl_Message.Text = "データベースの更新に失敗しました。"
