@@ -50,7 +50,7 @@ Namespace Maintenance
                         End Sub)
 
                     Assert.Equal(New String() {"エラー:MDB更新SQLの実行時にエラーが発生しました。"}, shown.ToArray())
-                    Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM sqlite_master WHERE name = 'T0UPD01'")))
+                    Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM sqlite_master WHERE name = ?", "T0UPD01")))
                     Assert.Equal(MenuOffice.OfficeNo, ApplicationInfo.GetInstance().GetLastLoginNo())
                     Assert.Equal(MenuOffice.OfficeNo, New MenuController().GetCurrentLoginOffice().GetOfficeNo())
                 Finally
