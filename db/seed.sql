@@ -284,3 +284,139 @@ INSERT INTO T0SKB01 (DB_YSK_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SKB_BAN, DB_YS
 INSERT INTO T0SKB01 (DB_YSK_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SKB_BAN, DB_YSKNAM1XX_KNJ, DB_YSKNAM2XX_KNJ) VALUES ('10', '200004', '999999', '10', '様式第十', '様式第十');
 INSERT INTO T0SKB01 (DB_YSK_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SKB_BAN, DB_YSKNAM1XX_KNJ, DB_YSKNAM2XX_KNJ) VALUES ('11', '200004', '999999', '11', '様式第十一', '様式第十一');
 INSERT INTO T0SKB01 (DB_YSK_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SKB_BAN, DB_YSKNAM1XX_KNJ, DB_YSKNAM2XX_KNJ) VALUES ('13', '200004', '999999', '8222', '給付管理票', '給付管理票');
+
+-- ---------------------------------------------------------------------------------------------
+-- Control masters of the amounts: area classes, unit prices, pay limits, the kinds' price flags
+-- and the code lists of the facility invoices (published figures, one current period each).
+-- ---------------------------------------------------------------------------------------------
+
+-- A011 地域区分 (T0COD01; CodeNameMaster.GetAreaTypes reads it in DB_IDX_SEQ order, the office
+-- ledger offers it per office service, ServiceUnitPriceMaster.GetUnitPrices keeps only the prices
+-- of the classes listed here). The classes in force since 平成27年4月 (厚生労働大臣が定める一単位の
+-- 単価, 平成27年厚生労働省告示第93号): １級地 … ７級地, その他. Codes: 1 (１級地), 2 (４級地),
+-- 3 (５級地), 4 (６級地) and 5 (その他) are the national 地域区分コード; the program gives 6 and 7
+-- meanings of its own (6 = 特別地域加算: OfficeServiceInfoControl.vb:614-656, OfficeLedgerDAO.vb:1016,
+-- DataController.vb:44; 7 = 中山間地域等の小規模事業所, saved as その他 (5) with both statuses 2:
+-- OfficeServiceInfoControl.vb:1164-1175), so ２級地 and ３級地 (nationally 6 and 7 since 平成24年)
+-- take A and B, and ７級地 takes E, the one class RiyousyaControl.vb:1386-1387 (W076) refuses before
+-- 201504, the month ７級地 began (C and D, refused from 201504 by W075, are the older ones: not
+-- seeded). The program's special entries 6 and 7 are not seeded: they carry no published price.
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', '1', '１級地', 1);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', 'A', '２級地', 2);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', 'B', '３級地', 3);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', '2', '４級地', 4);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', '3', '５級地', 5);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', '4', '６級地', 6);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', 'E', '７級地', 7);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A011', '5', 'その他', 8);
+
+-- T0TNK02: unit price of one unit by area class (DB_TIK_KBN, A011) and personnel-cost ratio class
+-- (DB_JKHWI_KBN), in 1/100 yen as the DAOs read it (DBUtil.ToInt; 1140 = 11.40円, the scale of
+-- ServiceUnitPrice and of CalculationInvoiceSeven.GetSyntheticUnit). AreaPriceMasterDAO finds a
+-- row by DB_TKYSTA_YMM <= 提供年月 (yyyymm) <= DB_TKYEND_YMM. Figures: 厚生労働大臣が定める一単位の単価
+-- (平成27年厚生労働省告示第93号, as revised 令和6年4月), 人件費割合 70% / 55% / 45%. The program
+-- names no ratio-class code (T2HKN03.DB_JKHWI_KBN is written by no screen): 1 = 70%, 2 = 55%,
+-- 3 = 45%, in the order of the 告示.
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('1', '1', '202404', '999999', 1140);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('A', '1', '202404', '999999', 1112);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('B', '1', '202404', '999999', 1105);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('2', '1', '202404', '999999', 1084);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('3', '1', '202404', '999999', 1070);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('4', '1', '202404', '999999', 1042);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('E', '1', '202404', '999999', 1021);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('5', '1', '202404', '999999', 1000);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('1', '2', '202404', '999999', 1110);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('A', '2', '202404', '999999', 1088);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('B', '2', '202404', '999999', 1083);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('2', '2', '202404', '999999', 1066);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('3', '2', '202404', '999999', 1055);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('4', '2', '202404', '999999', 1033);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('E', '2', '202404', '999999', 1017);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('5', '2', '202404', '999999', 1000);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('1', '3', '202404', '999999', 1090);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('A', '3', '202404', '999999', 1072);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('B', '3', '202404', '999999', 1068);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('2', '3', '202404', '999999', 1054);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('3', '3', '202404', '999999', 1045);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('4', '3', '202404', '999999', 1027);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('E', '3', '202404', '999999', 1014);
+INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK) VALUES ('5', '3', '202404', '999999', 1000);
+
+-- T0TNK01: unit price by service kind and area class (ServiceUnitPriceMasterDAO.FindByServiceMonth,
+-- same month test and scale; ServiceUnitPriceMaster keys it kind & area class, and the invoices take
+-- the price of the office service's area class: CalculationInvoiceSeven(2).GetUnitPrice, MeisaiControl.8.vb:
+-- 401-445). Each kind gets the row of its 人件費割合 in the 告示 above (70%: 訪問介護, 訪問入浴介護,
+-- 訪問看護, 居宅介護支援, 定期巡回・随時対応型訪問介護看護, 夜間対応型訪問介護 and their 予防 kinds, 介護予防支援;
+-- 55%: 訪問リハビリテーション, 通所リハビリテーション, 認知症対応型通所介護, 小規模多機能型居宅介護, 看護小規模多機能型
+-- 居宅介護, 短期入所生活介護 and their 予防 kinds; 45%: 通所介護, 地域密着型通所介護, 短期入所療養介護, 特定施設・
+-- 地域密着型特定施設入居者生活介護, 認知症対応型共同生活介護 (also 短期利用), the 施設 kinds and their 予防 kinds;
+-- 10円 in every class: 居宅療養管理指導, 福祉用具貸与 and their 予防 kinds). 介護予防ケアマネジメント (AF) takes the
+-- 70% prices of 介護予防支援, and the みなし kinds A1 / A5 the prices of 介護予防訪問介護 (61, 70%) / 介護予防通所介護
+-- (65, 45%), which they copy (those four kinds ended in 平成30年3月; their rows only keep an office service of
+-- them priced). The other 総合事業 kinds (A2-AE) take the insurer's price from T0TNK02 (MeisaiControl.8.vb:401-424).
+INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK)
+    SELECT K.DB_SVSSYU_COD, P.DB_TIK_KBN, P.DB_TKYSTA_YMM, P.DB_TKYEND_YMM, P.DB_TNI_TNK FROM T0CTR01 K, T0TNK02 P
+    WHERE P.DB_JKHWI_KBN = '1' AND K.DB_SVSSYU_COD IN ('11', '12', '13', '43', '46', '61', '62', '63', '71', '76', 'A1', 'AF');
+INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK)
+    SELECT K.DB_SVSSYU_COD, P.DB_TIK_KBN, P.DB_TKYSTA_YMM, P.DB_TKYEND_YMM, P.DB_TNI_TNK FROM T0CTR01 K, T0TNK02 P
+    WHERE P.DB_JKHWI_KBN = '2' AND K.DB_SVSSYU_COD IN ('14', '16', '21', '24', '64', '66', '72', '73', '74', '75', '77');
+INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK)
+    SELECT K.DB_SVSSYU_COD, P.DB_TIK_KBN, P.DB_TKYSTA_YMM, P.DB_TKYEND_YMM, P.DB_TNI_TNK FROM T0CTR01 K, T0TNK02 P
+    WHERE P.DB_JKHWI_KBN = '3' AND K.DB_SVSSYU_COD IN ('15', '22', '23', '25', '26', '27', '28', '32', '33', '38', '39', '51', '52', '53', '54', '65', '78', 'A5');
+INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK)
+    SELECT K.DB_SVSSYU_COD, P.DB_TIK_KBN, P.DB_TKYSTA_YMM, P.DB_TKYEND_YMM, 1000 FROM T0CTR01 K, T0TNK02 P
+    WHERE P.DB_JKHWI_KBN = '1' AND K.DB_SVSSYU_COD IN ('17', '31', '34', '67');
+
+-- T0CTR01 DB_TIKTNK_KBN 地域区分・単位数単価種類: '1' = the office ledger asks the office service's area
+-- class (OfficeServiceInfoControl.vb:728-736, required at 1137, saved at 1164), whose price the invoices
+-- take from T0TNK01: set for every kind priced above. The 総合事業 kinds A2-AE keep '' (their area class and
+-- price are the insurer's). DB_SKHKJH_FLG 食費・居住費の基準費用額: the office ledger's 基準費用額 button
+-- (OfficeServiceInfoControl.vb:765, OfficeKijyunhiyougakuForm) for the kinds of 特定入所者介護(予防)サービス費
+-- (介護保険法第51条の3, 第61条の3): 短期入所生活介護, 短期入所療養介護, their 予防 kinds and the 施設 kinds.
+-- No column holds the kinds' 人件費割合: it is in their T0TNK01 prices. 割引率 (DB_WBKTNK_JKN) stays '0'.
+UPDATE T0CTR01 SET DB_TIKTNK_KBN = '1' WHERE DB_SVSSYU_COD IN (SELECT DB_SVSSYU_COD FROM T0TNK01);
+UPDATE T0CTR01 SET DB_SKHKJH_FLG = '1' WHERE DB_SVSSYU_COD IN ('21', '22', '23', '24', '25', '26', '51', '52', '53', '54');
+
+-- T0LMT01: 区分支給限度基準額 in units by care level (DB_YKGJTI_KBN, the B004/B006 codes
+-- InsurancePayLimitMap reads; DivisionPayLimitMaster takes the latest DB_TKYSTA_YMM of each level for a
+-- new insurer's limits, which the benefit form shows: Insurance.vb:56-84, BenefitDetailInfoList.vb:131).
+-- Figures: 居宅介護サービス費等区分支給限度基準額 and 介護予防サービス費等区分支給限度基準額 (厚生労働省告示),
+-- as revised from 令和元年10月. T0LMT02 (外部サービス利用型 limits) stays empty: no kind above is an external-
+-- service kind and ExternalServiceKindPayLimitMaster.GetExternalServiceUnitage has no caller.
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('12', '201910', '999999', 5032);
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('13', '201910', '999999', 10531);
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('21', '201910', '999999', 16765);
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('22', '201910', '999999', 19705);
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('23', '201910', '999999', 27048);
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('24', '201910', '999999', 30938);
+INSERT INTO T0LMT01 (DB_YKGJTI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KBNSKUGND_TNI) VALUES ('25', '201910', '999999', 36217);
+
+-- A022 中止理由, A023 退所(院)後の状況, A024 入所(院)前の状況 (CodeNameMaster, in code order; the invoice pages'
+-- combos from 200604 on, A024 required on the facility styles' basic page from 200904: KihonShisetsuControl.vb:
+-- 108-109, 268-290). National codes of 介護給付費請求書等の記載要領 (平成13年老老発第31号, as revised 平成30年4月,
+-- which added 介護医療院 as 9).
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '1', '非該当', 1);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '3', '医療機関入院', 2);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '4', '死亡', 3);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '5', 'その他', 4);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '6', '介護老人福祉施設入所', 5);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '7', '介護老人保健施設入所', 6);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '8', '介護療養型医療施設入院', 7);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A022', '9', '介護医療院入所', 8);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '1', '居宅', 1);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '3', '医療機関入院', 2);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '4', '死亡', 3);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '5', 'その他', 4);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '6', '介護老人福祉施設入所', 5);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '7', '介護老人保健施設入所', 6);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '8', '介護療養型医療施設入院', 7);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A023', '9', '介護医療院入所', 8);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '1', '居宅', 1);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '2', '医療機関', 2);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '3', '介護老人福祉施設', 3);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '4', '介護老人保健施設', 4);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '5', '介護療養型医療施設', 5);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '6', '認知症対応型共同生活介護', 6);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '7', '特定施設入居者生活介護', 7);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '8', 'その他', 8);
+INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A024', '9', '介護医療院', 9);

@@ -53,6 +53,8 @@ Namespace Benefit
                 Dim opened As IStyleBenefit = StyleBenefitFactory.OpenBasicInfoBenefit(info, first)
                 Assert.Equal(2, opened.GetDetailCount())
                 Assert.Equal(2000L, opened.GetTerminalInfo().GetSupplyPlanTotalUnits())
+                ' 要介護１: the 区分支給限度基準額 of the control master (T0LMT01) through the insurer
+                Assert.Equal(16765L, opened.GetTerminalInfo().GetAmountSuppliedLimit())
                 Assert.Equal("11111111", opened.GetBasicInfo().GetChargeCareManagerNumber())
 
                 ' SenderBenefitInfo: the untransmitted claim lists the form, whose CSV has the two rows and the totals row
@@ -89,8 +91,9 @@ Namespace Benefit
                 basic.SetChargeCareManagerNumber("11111111")
                 basic.SetServiceCode("431111")
                 basic.SetUnitage(1076)
-                basic.SetUnitPrice(1000)
-                basic.SetAmountClaimed(CalculationInvoiceSeven2.GetSyntheticUnit(1076, 1000))
+                ' the unit price of the office service's area class (１級地, 70 %) in the control master (T0TNK01)
+                basic.SetUnitPrice(CalculationInvoiceSeven2.GetUnitPrice("43", basic))
+                basic.SetAmountClaimed(CalculationInvoiceSeven2.GetSyntheticUnit(1076, basic.GetUnitPrice()))
                 seven.SaveStyle(basic)
                 Assert.Equal("11111111", Listed(list.GetCreationUserList2(Month, styleNo), first).GetChargeCareManagerNumber())
 
@@ -100,13 +103,13 @@ Namespace Benefit
                 Dim opened As IStyleInvoiceSeven2 = StyleInvoiceSevenFactory.GetBasicInfoInvoiceSeven2(pk)
                 Dim row As InvoiceSevenBasicInfo2 = CType(Assert.Single(opened.GetInvoiceSevenInfoList()), InvoiceSevenBasicInfo2)
                 Assert.Equal("99", row.GetServiceNo())
-                Assert.Equal(10760L, row.GetAmountClaimed())
+                Assert.Equal(12266L, row.GetAmountClaimed())
 
                 ' SenderInvoiceInfo (from 2009/04): the untransmitted claim lists the row, with its CSV line
                 Dim sent As InvoiceSevenBasicInfo2 = CType(Assert.Single(ClaimYearDAO(Function(dao, con) dao.FindByClaimYearInvoiceSevenInfoList2(con, claim))), InvoiceSevenBasicInfo2)
                 Dim line As String = CStr(Assert.Single(StyleInvoiceSevenFactory.GetBasicInfoInvoiceSeven2(sent).GetCSVData()))
                 Assert.Contains("431111", line)
-                Assert.Contains("10760", line)
+                Assert.Contains("12266", line)
 
                 opened.DeleteStyle()
 
@@ -224,8 +227,8 @@ Namespace Benefit
         End Function
 
         ''' <summary>
-        ''' The login office: an own care-support office (居宅介護支援, 43) from 2024/04 with one care
-        ''' manager, and the users' insurer 131001; logged out on Dispose.
+        ''' The login office: an own care-support office (居宅介護支援, 43, １級地) from 2024/04 with one
+        ''' care manager, and the users' insurer 131001; logged out on Dispose.
         ''' </summary>
         Private NotInheritable Class LoginOffice
             Implements IDisposable
@@ -236,7 +239,9 @@ Namespace Benefit
                 office.SetOfficeNo(OfficeNo)
                 office.SetOfficeName("居宅介護支援センター")
                 office.SetOwnOffice(True)
-                office.AddOfficeService(New OfficeService(ServiceType.CareService, "43", Month), Office.buttonModule.Create)
+                Dim service As New OfficeService(ServiceType.CareService, "43", Month)
+                service.SetAreaType("1")
+                office.AddOfficeService(service, Office.buttonModule.Create)
                 Dim manager As New CareManager("11111111")
                 manager.SetCareManagerName("介護 太郎")
                 office.AddCareManager(manager)
