@@ -297,7 +297,7 @@ INSERT INTO T0SKB01 (DB_YSK_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SKB_BAN, DB_YS
 -- 3 (５級地), 4 (６級地) and 5 (その他) are the national 地域区分コード; the program gives 6 and 7
 -- meanings of its own (6 = 特別地域加算: OfficeServiceInfoControl.vb:614-656, OfficeLedgerDAO.vb:1016,
 -- DataController.vb:44; 7 = 中山間地域等の小規模事業所, saved as その他 (5) with both statuses 2:
--- OfficeServiceInfoControl.vb:1164-1175), so ２級地 and ３級地 (nationally 6 and 7 since 平成24年)
+-- OfficeServiceInfoControl.vb:1164-1175), so ２級地 and ３級地 (whose national codes are 6 and 7)
 -- take A and B, and ７級地 takes E, the one class RiyousyaControl.vb:1386-1387 (W076) refuses before
 -- 201504, the month ７級地 began (C and D, refused from 201504 by W075, are the older ones: not
 -- seeded). The program's special entries 6 and 7 are not seeded: they carry no published price.
@@ -373,13 +373,13 @@ INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB
 -- price are the insurer's). DB_SKHKJH_FLG 食費・居住費の基準費用額: the office ledger's 基準費用額 button
 -- (OfficeServiceInfoControl.vb:765, OfficeKijyunhiyougakuForm) for the kinds of 特定入所者介護(予防)サービス費
 -- (介護保険法第51条の3, 第61条の3): 短期入所生活介護, 短期入所療養介護, their 予防 kinds and the 施設 kinds.
--- No column holds the kinds' 人件費割合: it is in their T0TNK01 prices. 割引率 (DB_WBKTNK_JKN) stays '0'.
+-- No column holds the kinds' 人件費割合: it is in their T0TNK01 prices. 割引率 (DB_WBKTNK_JKN) stays unset.
 UPDATE T0CTR01 SET DB_TIKTNK_KBN = '1' WHERE DB_SVSSYU_COD IN (SELECT DB_SVSSYU_COD FROM T0TNK01);
 UPDATE T0CTR01 SET DB_SKHKJH_FLG = '1' WHERE DB_SVSSYU_COD IN ('21', '22', '23', '24', '25', '26', '51', '52', '53', '54');
 
 -- T0LMT01: 区分支給限度基準額 in units by care level (DB_YKGJTI_KBN, the B004/B006 codes
--- InsurancePayLimitMap reads; DivisionPayLimitMaster takes the latest DB_TKYSTA_YMM of each level for a
--- new insurer's limits, which the benefit form shows: Insurance.vb:56-84, BenefitDetailInfoList.vb:131).
+-- InsurancePayLimitMap reads; DivisionPayLimitMaster takes the latest DB_TKYSTA_YMM of each level for
+-- the insurers' limits, which the benefit form shows: Insurance.vb:56-84, BenefitDetailInfoList.vb:131).
 -- Figures: 居宅介護サービス費等区分支給限度基準額 and 介護予防サービス費等区分支給限度基準額 (厚生労働省告示),
 -- as revised from 令和元年10月. T0LMT02 (外部サービス利用型 limits) stays empty: no kind above is an external-
 -- service kind and ExternalServiceKindPayLimitMaster.GetExternalServiceUnitage has no caller.
