@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports Solratra.Zalvaria.Jigyosyo.DAO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice
 Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Imports Solratra.Zalvaria.Jigyosyo.Util.Logger
 Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
@@ -143,13 +144,14 @@ Public Class ReexaminationManager
 #Region "再審査申立"
 
     ''' <summary>
-    ''' 未送信の再審査申立を全て取得する。
+    ''' ログイン中の事業所の未送信の再審査申立を全て取得する。
     ''' </summary>
     ''' <returns>再審査申立（ReexaminationRequest）のリスト</returns>
     Public Function GetReexaminations() As IList
         Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
         Try
-            Return ReexaminationDAOFactory.GetReexaminationDAO().FindUntransmissionReexaminations(con)
+            Dim officeNo As String = OfficeLedger.GetInstance().GetLoginOffice().GetOfficeNo()
+            Return ReexaminationDAOFactory.GetReexaminationDAO().FindUntransmissionReexaminations(con, officeNo)
         Catch ex As DAOException
             Throw ex
         Catch ex1 As Exception

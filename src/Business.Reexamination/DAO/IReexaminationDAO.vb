@@ -24,12 +24,13 @@ Namespace DAO
         Sub DeleteReexamination(ByRef tx As IDbTransaction, ByVal reexamination As ReexaminationRequest)
 
         ''' <summary>
-        ''' 未送信の請求年度（T3INF01、業務コード71B1、請求年月999999）に属する再審査申立を
+        ''' 事業所の未送信の請求年度（T3INF01、業務コード71B1、請求年月999999）に属する再審査申立を
         ''' サービス年月順に取得します。
         ''' </summary>
         ''' <param name="con">DBコネクション</param>
+        ''' <param name="officeNo">事業所番号</param>
         ''' <returns>再審査申立（ReexaminationRequest）のリスト</returns>
-        Function FindUntransmissionReexaminations(ByRef con As IDbConnection) As IList
+        Function FindUntransmissionReexaminations(ByRef con As IDbConnection, ByVal officeNo As String) As IList
 
         ''' <summary>
         ''' 増減単位数通知の明細に当たる請求明細（T3MEI01）のサービス単位数の合計を返します。

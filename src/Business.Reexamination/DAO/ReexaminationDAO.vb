@@ -120,17 +120,18 @@ Namespace DAO
 #Region "検索"
 
         ''' <summary>
-        ''' 未送信の再審査申立を取得する
+        ''' 事業所の未送信の再審査申立を取得する
         ''' </summary>
         ''' <param name="con">コネクション</param>
+        ''' <param name="officeNo">事業所番号</param>
         ''' <returns>取得結果(List(Of ReexaminationRequest))</returns>
-        Public Function FindUntransmissionReexaminations(ByRef con As IDbConnection) As IList Implements IReexaminationDAO.FindUntransmissionReexaminations
+        Public Function FindUntransmissionReexaminations(ByRef con As IDbConnection, ByVal officeNo As String) As IList Implements IReexaminationDAO.FindUntransmissionReexaminations
             Dim sql As New StringBuilder
             sql.Append("SELECT SAI.DB_JGS_BAN, SAI.DB_SVSTKY_YMM, SAI.DB_SKYYMMJUN_BAN, SAI.DB_PWI_BAN, SAI.DB_HHS_BAN, ")
             sql.Append("SAI.DB_SVSSYU_COD, SAI.DB_SVSKMK_COD, SAI.DB_YSK_BAN, SAI.DB_MSTTNI_TNI, SAI.DB_MSTKMK_COD, SAI.DB_MSTRYU_COD ")
             sql.Append("FROM T3SAI01 AS SAI INNER JOIN T3INF01 AS INF ON (INF.DB_JGS_BAN = SAI.DB_JGS_BAN ")
             sql.Append("AND INF.DB_TSY_YMM = SAI.DB_SVSTKY_YMM AND INF.DB_SKYYMMJUN_BAN = SAI.DB_SKYYMMJUN_BAN) ")
-            sql.Append("WHERE INF.DB_KKNJHOSKB_BAN = ? AND INF.DB_SKY_YMM = ? ")
+            sql.Append("WHERE SAI.DB_JGS_BAN = ? AND INF.DB_KKNJHOSKB_BAN = ? AND INF.DB_SKY_YMM = ? ")
             sql.Append("ORDER BY SAI.DB_SVSTKY_YMM, SAI.DB_SKYYMMJUN_BAN, SAI.DB_PWI_BAN, SAI.DB_HHS_BAN, SAI.DB_SVSSYU_COD, SAI.DB_SVSKMK_COD")
 
             Try
@@ -138,6 +139,7 @@ Namespace DAO
                 Dim command As IDbCommand = con.CreateCommand()
                 command.CommandText = sql.ToString()
                 command.Connection = con
+                command.Parameters.Add(New OleDbParameter("DB_JGS_BAN", officeNo))
                 command.Parameters.Add(New OleDbParameter("DB_KKNJHOSKB_BAN", REEXAMINATION_CODE))
                 command.Parameters.Add(New OleDbParameter("DB_SKY_YMM", UNTRANSMITTED_MONTH))
 
@@ -154,7 +156,7 @@ Namespace DAO
 
             Catch ex As OleDbException
                 ' DBエラーログ出力
-                LogUtil.WriteLog(ex, sql.ToString(), Nothing)
+                LogUtil.WriteLog(ex, sql.ToString(), officeNo)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
             End Try
         End Function

@@ -4,6 +4,8 @@ Imports System.Text
 Imports Xunit
 Imports Solratra.Zalvaria.Jigyosyo.DAO
 Imports Solratra.Zalvaria.Jigyosyo.Util.Info
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
 Imports Solratra.Zalvaria.Jigyosyo.Business.Reexamination
 Imports Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 
@@ -25,16 +27,17 @@ Namespace Reexamination
             "DB_MSTRYU_COD TEXT COLLATE NOCASE, PRIMARY KEY (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_PWI_BAN, DB_HHS_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD))"
 
         ''' <summary>
-        ''' A request is registered under its untransmitted 71B1 claim year, listed with all it keeps
-        ''' (the transmission line is built from it), no longer listed once that claim year is
-        ''' transmitted, and removed.
+        ''' A request is registered under its untransmitted 71B1 claim year, listed (for its office,
+        ''' logged in) with all it keeps (the transmission line is built from it), no longer listed
+        ''' once that claim year is transmitted, and removed.
         ''' </summary>
         <Fact>
         Public Sub RegistFindAndRemoveARequest()
             Foundation.UseApplicationDirectory()
-            Using New Business.SavedDatabase()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice("1310000001")
                 CreateRequestTable()
-                Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES ('1310000001', '201504', 3, '71B1', '999999')")
+                Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)",
+                        "1310000001", "201504", 3, "71B1", "999999")
                 Dim manager As ReexaminationManager = ReexaminationManager.GetInstance()
 
                 manager.RegistReexamination(NewRequest())
@@ -53,9 +56,9 @@ Namespace Reexamination
                 Assert.Equal("01", found.GetRequestTargetItem())
                 Assert.Equal("02", found.GetRequestReason())
 
-                Execute("UPDATE T3INF01 SET DB_SKY_YMM = '201506' WHERE DB_JGS_BAN = '1310000001' AND DB_KKNJHOSKB_BAN = '71B1'")
+                Execute("UPDATE T3INF01 SET DB_SKY_YMM = ? WHERE DB_JGS_BAN = ? AND DB_KKNJHOSKB_BAN = ?", "201506", "1310000001", "71B1")
                 Assert.Empty(manager.GetReexaminations())
-                Execute("UPDATE T3INF01 SET DB_SKY_YMM = '999999' WHERE DB_JGS_BAN = '1310000001' AND DB_KKNJHOSKB_BAN = '71B1'")
+                Execute("UPDATE T3INF01 SET DB_SKY_YMM = ? WHERE DB_JGS_BAN = ? AND DB_KKNJHOSKB_BAN = ?", "999999", "1310000001", "71B1")
 
                 manager.RemoveReexamination(found)
 
@@ -82,8 +85,10 @@ Namespace Reexamination
                     File.WriteAllText(monthFolder & "\ZOUGEN201505.csv", _
                         File.ReadAllText(Application.StartupPath & "\Reexamination\Data\ZOUGEN201505.csv", Encoding.UTF8), _
                         Encoding.GetEncoding("Shift_JIS"))
-                    Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES ('1310000001', '201504', 1, '7111', '201505')")
-                    Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES ('1310000001', '201504', 2, '7111', '201506')")
+                    Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)",
+                            "1310000001", "201504", 1, "7111", "201505")
+                    Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)",
+                            "1310000001", "201504", 2, "7111", "201506")
                     InsertInvoiceDetail(1, "H000000001", 1, 300)
                     InsertInvoiceDetail(1, "H000000001", 2, 200)
                     InsertInvoiceDetail(2, "0000000002", 1, 400)
@@ -143,8 +148,8 @@ Namespace Reexamination
 
         Private Shared Sub InsertInvoiceDetail(ByVal seqNo As Integer, ByVal insuredNo As String, ByVal lineNo As Integer, ByVal unitage As Integer)
             Execute("INSERT INTO T3MEI01 (DB_JGS_BAN, DB_SVSTKY_YMM, DB_SKYYMMJUN_BAN, DB_YSK_BAN, DB_HHS_BAN, DB_PWI_BAN, DB_MSIJHOJUN_BAN, " & _
-                "DB_SVSSYU_COD, DB_SVSKMK_COD, DB_SVS_TNI) VALUES ('1310000001', '201504', " & seqNo & ", '02', '" & insuredNo & "', '00131011', " & _
-                lineNo & ", '11', '1111', " & unitage & ")")
+                "DB_SVSSYU_COD, DB_SVSKMK_COD, DB_SVS_TNI) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)",
+                "1310000001", "201504", seqNo, "02", insuredNo, "00131011", lineNo, "11", "1111", unitage)
         End Sub
 
         Private Shared Sub CreateRequestTable()
@@ -155,16 +160,37 @@ Namespace Reexamination
             End Try
         End Sub
 
-        Private Shared Sub Execute(ByVal sql As String)
+        Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
             Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
             Try
                 Dim cmd As IDbCommand = con.CreateCommand()
                 cmd.CommandText = sql
+                For Each value As Object In values
+                    cmd.Parameters.Add(New OleDbParameter("?", value))
+                Next
                 cmd.ExecuteNonQuery()
             Finally
                 con.Close()
             End Try
         End Sub
+
+        ''' <summary>An own office in the ledger, logged in; the login is undone on Dispose.</summary>
+        Private NotInheritable Class LoginOffice
+            Implements IDisposable
+
+            Public Sub New(ByVal officeNo As String)
+                Dim office As New Office()
+                office.SetOfficeNo(officeNo)
+                office.SetOfficeName("再審査テスト事業所")
+                office.SetOwnOffice(True)
+                OfficeLedger.GetInstance().RegistOffice(office)
+                OfficeLedger.GetInstance().SetLoginOffice(officeNo)
+            End Sub
+
+            Public Sub Dispose() Implements IDisposable.Dispose
+                OfficeLedger.GetInstance().SetLoginOffice(Nothing)
+            End Sub
+        End Class
 
         Private Shared Function Scalar(ByVal sql As String) As Object
             Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()

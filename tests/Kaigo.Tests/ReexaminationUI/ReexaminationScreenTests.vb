@@ -77,22 +77,7 @@ Namespace ReexaminationUI
         <Fact>
         Public Sub RequestsOfTheListArePrinted()
             Using saved As New SavedDatabase(), office As New RequestOffice("1300000412")
-                Dim controller As New ReexaminationController()
-                Dim detail As New UnitageNotificationDetail()
-                detail.SetOfficeNo("1300000412")
-                detail.SetInsuranceNo("00131011")
-                detail.SetInsuredNo("0000041201")
-                detail.SetServiceYM("202404")
-                detail.SetServiceKindCode("11")
-                detail.SetServiceItemCode("1111")
-                Dim request As New ReexaminationRequest()
-                request.SetInvoiceYmmSeqNo(CInt(controller.GetPossibleRegisterClaimNo("202404").GetInvoiceYmmSeqNo()))
-                request.SetStyleNo("11")
-                request.SetUnitageNotificationDetail(detail)
-                request.SetRequestUnitage(450)
-                request.SetRequestTargetItem("10")
-                request.SetRequestReason(RequestOffice.Reason)
-                controller.RegistReexamination(request)
+                RegistRequest("1300000412", "0000041201")
                 ClearSpool()
 
                 Using screen As New Solratra.Zalvaria.Jigyosyo.UI.Reexamination.SaishinsaControl(), window As Form = Host(screen)
@@ -105,6 +90,52 @@ Namespace ReexaminationUI
                 Assert.Contains("""D1"",""00131011"",""0000041201"","""",""令和06年04月"",""11-1111"",""450"",""10" & RequestOffice.Reason & """", report)
             End Using
         End Sub
+
+        ''' <summary>
+        ''' With two own offices, each logged in office lists only its own requests (as 追加 keeps
+        ''' them, with the office number), not the other office's.
+        ''' </summary>
+        <Fact>
+        Public Sub EachOfficeListsOnlyItsOwnRequests()
+            Using saved As New SavedDatabase(), first As New RequestOffice("1300000413")
+                RegistRequest("1300000413", "0000041301")
+                Using second As New RequestOffice("1300000414")
+                    RegistRequest("1300000414", "0000041401")
+                    Assert.Equal(New String() {"0000041401"}, ListedInsuredNos())
+
+                    OfficeLedger.GetInstance().SetLoginOffice("1300000413")
+                    Assert.Equal(New String() {"0000041301"}, ListedInsuredNos())
+                End Using
+            End Using
+        End Sub
+
+        ''' <summary>Registers, through ReexaminationController as 追加 does, a request of the logged-in office for service 11-1111 of 2024/04.</summary>
+        Private Shared Sub RegistRequest(ByVal officeNo As String, ByVal insuredNo As String)
+            Dim controller As New ReexaminationController()
+            Dim detail As New UnitageNotificationDetail()
+            detail.SetOfficeNo(officeNo)
+            detail.SetInsuranceNo("00131011")
+            detail.SetInsuredNo(insuredNo)
+            detail.SetServiceYM("202404")
+            detail.SetServiceKindCode("11")
+            detail.SetServiceItemCode("1111")
+            Dim request As New ReexaminationRequest()
+            request.SetInvoiceYmmSeqNo(CInt(controller.GetPossibleRegisterClaimNo("202404").GetInvoiceYmmSeqNo()))
+            request.SetStyleNo("11")
+            request.SetUnitageNotificationDetail(detail)
+            request.SetRequestUnitage(450)
+            request.SetRequestTargetItem("10")
+            request.SetRequestReason(RequestOffice.Reason)
+            controller.RegistReexamination(request)
+        End Sub
+
+        ''' <summary>The insured numbers (column 1) of the requests the screen lists when it opens.</summary>
+        Private Shared Function ListedInsuredNos() As String()
+            Using screen As New Solratra.Zalvaria.Jigyosyo.UI.Reexamination.SaishinsaControl(), window As Form = Host(screen)
+                Dim requests As FarPoint.Win.Spread.SheetView = FindControl(Of FarPoint.Win.Spread.FpSpread)(screen, "spr_Reexamination").ActiveSheet
+                Return Enumerable.Range(0, requests.RowCount).Select(Function(row) CStr(requests.GetValue(row, 1))).ToArray()
+            End Using
+        End Function
 
         ''' <summary>Picks the combo item whose code (SubItems(1)) is given, as the person picks it.</summary>
         Private Shared Sub Pick(ByVal screen As Control, ByVal name As String, ByVal code As String)
