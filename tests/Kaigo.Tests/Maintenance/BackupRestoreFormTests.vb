@@ -39,8 +39,12 @@ Namespace Maintenance
                     Backup(medium)
                     SavedDatabase.Execute("CREATE TABLE TBAK01 (DB_TEXT TEXT)")
 
+                    Dim menuClosed As Boolean = False
                     Dim captions As List(Of String) = RunDialog(
-                        Sub(form, owner) form.ShowRestoreDialog(owner),
+                        Sub(form, owner)
+                            form.ShowRestoreDialog(owner)
+                            menuClosed = owner.IsDisposed
+                        End Sub,
                         Sub(form)
                             PickMedium(form, medium)
                             Dim files As GrapeCity.Win.Editors.GcComboBox = FindControl(Of GrapeCity.Win.Editors.GcComboBox)(form, "icmb_File")
@@ -49,8 +53,9 @@ Namespace Maintenance
                             form.btn_Action.PerformClick()
                         End Sub)
 
-                    ' After a restore the program ends (Application.Exit), which closes the dialog.
+                    ' After a restore the program ends: Application.Exit closes the menu and its loop ends.
                     Assert.Equal(New String() {Title("C008"), Title("I004")}, captions.ToArray())
+                    Assert.True(menuClosed)
                     Assert.Equal(0L, CLng(SavedDatabase.Scalar("SELECT COUNT(*) FROM sqlite_master WHERE name = 'TBAK01'")))
                     Assert.False(File.Exists(ApplicationInfo.GetInstance().GetWorkDirectory() & "ebisu.mdb"))
                 End Using
@@ -95,9 +100,11 @@ Namespace Maintenance
         End Function
 
         ''' <summary>
-        ''' Opens the dialog modally over a menu window; once it shows, runs the person's steps. Every
-        ''' message box that comes up meanwhile is answered with its first button (はい / OK) and its
-        ''' caption noted. Steps that fail, or a dialog still open after a minute, fail the test.
+        ''' Opens the dialog modally over a menu window in the program's loop (Application.Run, as
+        ''' MenuManager.Main runs it); once it shows, runs the person's steps. Every message box that
+        ''' comes up meanwhile is answered with its first button (はい / OK) and its caption noted. The
+        ''' menu is closed after the dialog unless the program ended. Steps that fail, or a dialog or
+        ''' loop still running after a minute, fail the test.
         ''' </summary>
         Private Shared Function RunDialog(ByVal open As Action(Of BackupRestoreForm, Form),
                                           ByVal steps As Action(Of BackupRestoreForm)) As List(Of String)
@@ -106,7 +113,8 @@ Namespace Maintenance
             Dim clock As Stopwatch = Stopwatch.StartNew()
             ' Two timers: a tick handler that waits in a message box is not entered again, so the
             ' message boxes that the steps bring up are answered by the other timer.
-            Using owner As New Form(), form As New BackupRestoreForm(), person As New Timer(), answerer As New Timer()
+            Using owner As New Form(), form As New BackupRestoreForm(), person As New Timer(), answerer As New Timer(),
+                  program As New ApplicationContext(owner)
                 person.Interval = 100
                 AddHandler person.Tick,
                     Sub()
@@ -127,14 +135,20 @@ Namespace Maintenance
                             box.Controls.OfType(Of Button)().OrderBy(Function(b) b.Left).First().PerformClick()
                         Next
                         If clock.Elapsed > TimeSpan.FromMinutes(1) AndAlso failure Is Nothing Then
-                            failure = New TimeoutException("The dialog did not close; message boxes: " & String.Join(", ", captions))
+                            failure = New TimeoutException("The dialog or the loop did not end; message boxes: " & String.Join(", ", captions))
                             form.Close()
+                            program.MainForm = Nothing
+                            Application.ExitThread()
                         End If
                     End Sub
-                owner.Show()
+                AddHandler owner.Shown,
+                    Sub()
+                        open(form, owner)
+                        If Not owner.IsDisposed Then owner.Close()
+                    End Sub
                 person.Start()
                 answerer.Start()
-                open(form, owner)
+                Application.Run(program)
                 person.Stop()
                 answerer.Stop()
             End Using

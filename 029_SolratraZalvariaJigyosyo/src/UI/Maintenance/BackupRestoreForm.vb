@@ -39,7 +39,9 @@ Public Class BackupRestoreForm
         ' Restore starts disabled and is enabled only once a file is selected.
         Me.btn_Action.Enabled = False
         action = RestoreAction
-        ShowDialog(owner)
+        ' A successful restore ends the program once this dialog's loop is over (under Mono, Exit
+        ' inside that loop ends only the dialog's loop, and the menu's loop runs on with no window).
+        If ShowDialog(owner) = Global.System.Windows.Forms.DialogResult.OK Then System.Windows.Forms.Application.Exit()
     End Sub
 
     '------------------------------------------------------------------------------
@@ -170,9 +172,9 @@ Public Class BackupRestoreForm
             If DoRestore() = True Then
                 'リストアが正常終了の場合、メッセージを表示してシステムを終了する
                 MessageBoxViewer.ShowDialog("I004")
-                ' The whole application exits only after a successful restore; on failure the
-                ' dialog stays open.
-                System.Windows.Forms.Application.Exit()
+                ' The whole application exits only after a successful restore (ShowRestoreDialog);
+                ' on failure the dialog stays open.
+                Me.DialogResult = Global.System.Windows.Forms.DialogResult.OK
             End If
         End If
     End Sub
