@@ -61,7 +61,7 @@ Namespace ReexaminationUI
                     Assert.Equal("10", found.GetRequestTargetItem())
                     Assert.Equal(RequestOffice.Reason, found.GetRequestReason())
                     Assert.Equal(CLng(found.GetInvoiceYmmSeqNo()), CLng(SavedDatabase.Scalar(
-                        "SELECT DB_SKYYMMJUN_BAN FROM T3INF01 WHERE DB_JGS_BAN = '1300000411' AND DB_KKNJHOSKB_BAN = '71B1' AND DB_SKY_YMM = '999999'")))
+                        "SELECT DB_SKYYMMJUN_BAN FROM T3INF01 WHERE DB_JGS_BAN = ? AND DB_KKNJHOSKB_BAN = ? AND DB_SKY_YMM = ?", "1300000411", "71B1", "999999")))
 
                     Assert.Equal(New String() {ShownMessage("C003")}, Answering(Sub() FindControl(Of Button)(screen, "btn_Delete").PerformClick()).ToArray())
                     Assert.Equal(0, requests.RowCount)
