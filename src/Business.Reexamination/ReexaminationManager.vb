@@ -38,6 +38,9 @@ Public Class ReexaminationManager
     ''' <summary>増減単位数通知書のファイル</summary>
     Private Const RECEIVE_FILE_PATTERN As String = "*.csv"
 
+    ''' <summary>様式番号：単位数お知らせ（増減単位数通知書。受信フォルダには他の帳票のファイルもある）</summary>
+    Private Const STYLE_UNITAGE_NOTIFICATION As String = "7551"
+
 #End Region
 
     ' シングルトンパターン（インスタンスは１つ）を採用し、予めインスタンス生成。
@@ -79,7 +82,9 @@ Public Class ReexaminationManager
                 Array.Sort(files, Function(x, y) String.CompareOrdinal(x.Name, y.Name))
                 For Each file As FileInfo In files
                     Dim data As ReceiveData = ReadReceiveData(monthDirectory.Name, file.Name)
-                    headers.Add(AssembleHeader(data, monthDirectory.Name, file.Name))
+                    If STYLE_UNITAGE_NOTIFICATION.Equals(data.GetHeaderData(UnitageNotificationHeaders.StyleNo)) Then
+                        headers.Add(AssembleHeader(data, monthDirectory.Name, file.Name))
+                    End If
                 Next
             Next
             Return headers

@@ -85,6 +85,8 @@ Namespace Reexamination
                     File.WriteAllText(monthFolder & "\ZOUGEN201505.csv", _
                         File.ReadAllText(Application.StartupPath & "\Reexamination\Data\ZOUGEN201505.csv", Encoding.UTF8), _
                         Encoding.GetEncoding("Shift_JIS"))
+                    ' Another report received in the same month (a care-plan list, style 7581) is no notice.
+                    File.WriteAllText(monthFolder & "\KEIKAKU201505.csv", "2,1,""7581"",""1"",""""" & vbCrLf)
                     Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)",
                             "1310000001", "201504", 1, "7111", "201505")
                     Execute("INSERT INTO T3INF01 (DB_JGS_BAN, DB_TSY_YMM, DB_SKYYMMJUN_BAN, DB_KKNJHOSKB_BAN, DB_SKY_YMM) VALUES (?, ?, ?, ?, ?)",
@@ -98,6 +100,7 @@ Namespace Reexamination
                     For Each item As UnitageNotificationHeader In manager.GetExaminationYMs()
                         If item.GetFileName().Equals("ZOUGEN201505.csv") Then header = item
                     Next
+                    Assert.DoesNotContain(manager.GetExaminationYMs().Cast(Of UnitageNotificationHeader)(), Function(h) h.GetFileName().Equals("KEIKAKU201505.csv"))
                     Assert.Equal("201505", header.GetTargetYM())
                     Assert.Equal("201505", header.GetExaminationYM())
                     Assert.Equal("1310000001", header.GetOfficeNo())
