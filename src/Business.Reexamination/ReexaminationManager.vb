@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports Solratra.Zalvaria.Jigyosyo.DAO
+Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice
 Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Imports Solratra.Zalvaria.Jigyosyo.Util.Logger
 Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
@@ -36,6 +37,9 @@ Public Class ReexaminationManager
 
     ''' <summary>増減単位数通知書のファイル</summary>
     Private Const RECEIVE_FILE_PATTERN As String = "*.csv"
+
+    ''' <summary>様式番号：単位数お知らせ（増減単位数通知書。受信フォルダには他の帳票のファイルもある）</summary>
+    Private Const STYLE_UNITAGE_NOTIFICATION As String = "7551"
 
 #End Region
 
@@ -78,7 +82,9 @@ Public Class ReexaminationManager
                 Array.Sort(files, Function(x, y) String.CompareOrdinal(x.Name, y.Name))
                 For Each file As FileInfo In files
                     Dim data As ReceiveData = ReadReceiveData(monthDirectory.Name, file.Name)
-                    headers.Add(AssembleHeader(data, monthDirectory.Name, file.Name))
+                    If STYLE_UNITAGE_NOTIFICATION.Equals(data.GetHeaderData(UnitageNotificationHeaders.StyleNo)) Then
+                        headers.Add(AssembleHeader(data, monthDirectory.Name, file.Name))
+                    End If
                 Next
             Next
             Return headers
@@ -143,13 +149,14 @@ Public Class ReexaminationManager
 #Region "再審査申立"
 
     ''' <summary>
-    ''' 未送信の再審査申立を全て取得する。
+    ''' ログイン中の事業所の未送信の再審査申立を全て取得する。
     ''' </summary>
     ''' <returns>再審査申立（ReexaminationRequest）のリスト</returns>
     Public Function GetReexaminations() As IList
         Dim con As IDbConnection = ConnectionFactory.GetOpenConnection()
         Try
-            Return ReexaminationDAOFactory.GetReexaminationDAO().FindUntransmissionReexaminations(con)
+            Dim officeNo As String = OfficeLedger.GetInstance().GetLoginOffice().GetOfficeNo()
+            Return ReexaminationDAOFactory.GetReexaminationDAO().FindUntransmissionReexaminations(con, officeNo)
         Catch ex As DAOException
             Throw ex
         Catch ex1 As Exception

@@ -68,8 +68,8 @@ Namespace Menu
 
         ''' <summary>
         ''' Each menu button, the entries of the sub-menus マスタ, 台帳 and 給付管理票, and the Tool
-        ''' items 公費マスタ登録, 市町村助成費請求書 and サービス提供終了確認 put their screen on the
-        ''' menu without a message.
+        ''' items 公費マスタ登録 and 市町村助成費請求書 put their screen on the menu without a
+        ''' message (サービス提供終了確認: CarePlan/CarePlanScreenTests).
         ''' </summary>
         <Fact>
         Public Sub MenuButtonsAndToolItemsHostTheirScreens()
@@ -92,8 +92,7 @@ Namespace Menu
                 OpenFrom(Of DaichoMenuForm)(menu, "btn_Daicho", "btn_Hokensya", "InsuranceLedgerControl")
                 OpenFrom(Of DaichoMenuForm)(menu, "btn_Daicho", "btn_Riyousya", "UserLedgerControl")
                 For Each entry As String() In {New String() {"mnu_Kouhi", "PublicExpenseMasterControl"},
-                                               New String() {"mnu_Joseihi", "JoseihiControl"},
-                                               New String() {"mnu_CarePlan", "CarePlanControl"}}
+                                               New String() {"mnu_Joseihi", "JoseihiControl"}}
                     Dim item As MenuItem = MenuItemOf(menu, entry(0))
                     Assert.True(item.Enabled, entry(0))
                     Assert.Empty(Answering(Sub() item.PerformClick()))
@@ -136,7 +135,7 @@ Namespace Menu
 
         ''' <summary>
         ''' J44: サポート情報 writes Support.html next to the program and shows it; 印刷 prints the
-        ''' support information (Support.csv through the ReportPrinter stand-in).
+        ''' support information (Support.csv through the ReportPrinter stand-in); both name the imported master.
         ''' </summary>
         <Fact>
         Public Sub SupportInformationIsWrittenShownAndPrinted()
@@ -154,7 +153,9 @@ Namespace Menu
                     Assert.Contains("お問い合わせ先", html)
                     Assert.Contains("<td class='td-2'>" & version & "</td>", html)
                     Assert.Contains("介護給付費単位数表標準マスタを取込み", html)
-                    Assert.Contains("""" & version & """", Spooled("Support"))
+                    Dim printed As String = Spooled("Support")
+                    Assert.Contains("""" & version & """", printed)
+                    Assert.Contains("介護給付費単位数表標準マスタを取込み", printed)
                 Finally
                     File.Delete(page)
                 End Try
@@ -213,7 +214,7 @@ Namespace Menu
                             close.PerformClick()
                         End Sub))
                     Assert.Equal("4 / 4", count)
-                    Assert.Equal("VALUE1", CStr(SavedDatabase.Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = 'KEY1'")))
+                    Assert.Equal("VALUE1", CStr(SavedDatabase.Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = ?", "KEY1")))
                     Assert.Equal("", ApplicationInfo.GetInstance().GetLastLoginNo())
                     Assert.Null(New MenuController().GetCurrentLoginOffice())
                 Finally
