@@ -405,7 +405,7 @@ Namespace InvoiceUI
 
         ''' <summary>
         ''' The login office (own office with 訪問介護, 短期入所生活介護 and 介護福祉施設サービス from
-        ''' 2024/04; the facility's base cost of food 1,445 yen) and a unit-count master of 2024/04 with one
+        ''' 2024/04 in the area class その他 (10.00 yen a unit); the facility's base cost of food 1,445 yen) and a unit-count master of 2024/04 with one
         ''' service of each kind and the facility's food (59-5111) (KM file); undone on Dispose.
         ''' </summary>
         Private NotInheritable Class LoginOffice
@@ -421,6 +421,7 @@ Namespace InvoiceUI
                 office.SetOwnOffice(True)
                 For Each styleKind As String() In StyleKinds
                     Dim service As New OfficeService(ServiceType.CareService, styleKind(1), Month)
+                    service.SetAreaType("5")
                     service.GetFoodResidentCost().SetFoodCost(1445)
                     service.SetHasFoodResidentCost(styleKind(1) = "51")
                     office.AddOfficeService(service, Office.buttonModule.Create)
