@@ -87,7 +87,7 @@ Public Class RecuperationEmergencyInvoice
     ''' 合計情報と明細を全て削除する
     ''' </summary>
     Public Sub Remove() Implements IRecuperationEmergencyInvoice.Remove
-        detailList.Clear()
+        detailList = New ArrayList
         recuperation = New RecuperationEmergency
     End Sub
 

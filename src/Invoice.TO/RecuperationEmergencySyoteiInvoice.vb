@@ -87,7 +87,7 @@ Public Class RecuperationEmergencySyoteiInvoice
     ''' 合計情報と明細を全て削除する
     ''' </summary>
     Public Sub Remove() Implements IRecuperationEmergencySyoteiInvoice.Remove
-        detailList.Clear()
+        detailList = New ArrayList
         recuperation = New RecuperationEmergencySyotei
     End Sub
 

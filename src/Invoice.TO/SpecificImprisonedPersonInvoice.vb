@@ -56,7 +56,7 @@ Public Class SpecificImprisonedPersonInvoice
     ''' 明細と合計を全て削除する
     ''' </summary>
     Public Sub RemoveAllImprisonedPerson() Implements ISpecificImprisonedPersonInvoice.RemoveAllImprisonedPerson
-        detailList.Clear()
+        detailList = New ArrayList
         imprisonedPerson = New SpecificImprisonedPerson
     End Sub
 

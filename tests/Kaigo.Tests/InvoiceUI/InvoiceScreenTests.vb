@@ -63,6 +63,36 @@ Namespace InvoiceUI
             End Using
         End Sub
 
+        ''' <summary>
+        ''' A facility invoice with a 特定入所者 line, opened (PageMode.Open, as RiyousyaControl.DoOpen
+        ''' notifies it): leaving the 特定入所者 dialog with キャンセル puts back the lines it had,
+        ''' so 終了 stores them again.
+        ''' </summary>
+        <Fact>
+        Public Sub CancellingTheSpecificAdmissionDialogKeepsItsLines()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                Dim user As User = RegisteredUser("0000210601")
+                OnScreen(Sub(screen) CreateThroughThePages(screen, user, "08", "51"), Function(shown) True, AddressOf EnterOneFoodLine)
+                Dim info As CreationInfo = CType(Assert.Single(controller.GetCreationInfoList(user, "08", Month)), CreationInfo)
+
+                OnScreen(
+                    Sub(screen)
+                        screen.SetMode(PageMode.Open, info, controller.GetUser(user.GetInsuredNo(), user.GetInsuranceNo()))
+                        Click(CurrentPage(screen), "btn_Next")
+                        Click(CurrentPage(screen), "btn_Next")
+                        Dim page As Control = CurrentPage(screen)
+                        Click(page, "btn_TokuteiNyusyo")
+                        Click(page, "btn_End")
+                    End Sub,
+                    Function(shown) True,
+                    Sub(dialog) Click(dialog, "btn_Back"))
+
+                Dim person As SpecificImprisonedPerson = CType(Open(controller, user, "08"), OptionStyleInvoice).GetImprisonedPerson()
+                Assert.Equal(4335L, person.GetCostAmountTotal())
+            End Using
+        End Sub
+
         ''' <summary>J9: PrintForm lists the user's invoice, GetStyle opens it, the pages change it and save it again.</summary>
         <Fact>
         Public Sub OpensAShortStayInvoiceAndSavesAChange()
