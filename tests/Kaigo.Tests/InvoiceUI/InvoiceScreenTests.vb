@@ -131,7 +131,7 @@ Namespace InvoiceUI
 
                 Assert.Empty(controller.GetCreationInfoList(user, "08", Month))
                 Assert.False(ListedUser(controller, "08", user).GetUntransmissionData())
-                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3INF01 WHERE DB_JGS_BAN = '" & OfficeNo & "'")))
+                Assert.Equal(0L, CLng(Business.SavedDatabase.Scalar("SELECT COUNT(*) FROM T3INF01 WHERE DB_JGS_BAN = ?", OfficeNo)))
             End Using
         End Sub
 
