@@ -69,8 +69,11 @@ Public Class SpecificImprisonedPersonInvoice
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' 明細一覧の写しを返す（後の追加・置換・削除は返した一覧に及ばない）
+    ''' </summary>
     Public Function GetImprisonedPersonDetailList() As IList Implements ISpecificImprisonedPersonInvoice.GetImprisonedPersonDetailList
-        Return detailList
+        Return New ArrayList(detailList)
     End Function
 
     ''' <summary>
@@ -92,7 +95,7 @@ Public Class SpecificImprisonedPersonInvoice
     ''' <summary>
     ''' 明細を足し上げて合計（費用額・保険請求額・利用者負担額・公費負担額）を計算して返す
     ''' </summary>
-    ''' <remarks>公費の本人負担月額は画面の入力値を保ち、公費請求額は公費負担額から本人負担月額を引いた額とする</remarks>
+    ''' <remarks>合計は新しいインスタンスに計算し、それまでの合計は変えない。公費の本人負担月額は画面の入力値を保ち、公費請求額は公費負担額から本人負担月額を引いた額とする</remarks>
     Public Function CalcImprisonedPerson() As SpecificImprisonedPerson Implements ISpecificImprisonedPersonInvoice.CalcImprisonedPerson
         Dim cost As Long = 0
         Dim claimed As Long = 0
@@ -106,10 +109,13 @@ Public Class SpecificImprisonedPersonInvoice
                 publicLoad(no) += detail.GetPublicExpenseWeightedAmount(no)
             Next
         Next
+        Dim previous As SpecificImprisonedPerson = imprisonedPerson
+        imprisonedPerson = New SpecificImprisonedPerson
         imprisonedPerson.SetCostAmountTotal(cost)
         imprisonedPerson.SetInsuranceAmountClaimedTotal(claimed)
         imprisonedPerson.SetUserWeightedAmountTotal(userWeighted)
         For no As Short = 1 To DetailInfo.PublicExpenseMaxCount
+            imprisonedPerson.SetPersonLoadMonthlySum(previous.GetPersonLoadMonthlySum(no), no)
             imprisonedPerson.SetPublicExpenseLoadAmountTotal(publicLoad(no), no)
             imprisonedPerson.SetPublicExpenseAmountClaimed(publicLoad(no) - imprisonedPerson.GetPersonLoadMonthlySum(no), no)
         Next

@@ -65,8 +65,8 @@ Namespace InvoiceUI
 
         ''' <summary>
         ''' A facility invoice with a 特定入所者 line, opened (PageMode.Open, as RiyousyaControl.DoOpen
-        ''' notifies it): leaving the 特定入所者 dialog with キャンセル puts back the lines it had,
-        ''' so 終了 stores them again.
+        ''' notifies it): its line changed (↑, 2 days, ↓登録) and deleted, leaving the 特定入所者 dialog
+        ''' with キャンセル puts back the line and totals it had, so 終了 stores them again.
         ''' </summary>
         <Fact>
         Public Sub CancellingTheSpecificAdmissionDialogKeepsItsLines()
@@ -86,10 +86,18 @@ Namespace InvoiceUI
                         Click(page, "btn_End")
                     End Sub,
                     Function(shown) True,
-                    Sub(dialog) Click(dialog, "btn_Back"))
+                    Sub(dialog)
+                        FindControl(Of FarPoint.Win.Spread.FpSpread)(dialog, "spr_TNIchiran").ActiveSheet.ActiveRowIndex = 0
+                        Click(dialog, "btn_Up")
+                        FindControl(Of GcNumber)(dialog, "inm_TeikyoDaysuu").Value = 2
+                        Click(dialog, "btn_Down")
+                        Click(dialog, "btn_RowDelete")
+                        Click(dialog, "btn_Back")
+                    End Sub)
 
-                Dim person As SpecificImprisonedPerson = CType(Open(controller, user, "08"), OptionStyleInvoice).GetImprisonedPerson()
-                Assert.Equal(4335L, person.GetCostAmountTotal())
+                Dim opened As OptionStyleInvoice = CType(Open(controller, user, "08"), OptionStyleInvoice)
+                Assert.Equal(3S, CType(Assert.Single(opened.GetImprisonedPersonDetailList()), SpecificImprisonedPersonDetail).GetDays())
+                Assert.Equal(4335L, opened.GetImprisonedPerson().GetCostAmountTotal())
             End Using
         End Sub
 
