@@ -1,6 +1,7 @@
 Imports System.IO
 Imports Xunit
 Imports Solratra.Zalvaria.Jigyosyo.Business
+Imports Solratra.Zalvaria.Jigyosyo.Business.Master
 Imports Solratra.Zalvaria.Jigyosyo.Business.Master.TO
 Imports Solratra.Zalvaria.Jigyosyo.Controller.Master
 Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
@@ -22,11 +23,14 @@ Namespace Master
         ''' drive as DriveInfo lists it, then the file name); the menu then sees the standard master
         ''' (support information: "介護給付費単位数表標準マスタを取込み"), the care-service kinds
         ''' leave the unit-master registration, and the special medical entries are found through
-        ''' the registration screen's controller. Delete (C047) removes both masters again.
+        ''' the registration screen's controller. The KM file writes ⅰ of 居宅介護支援ⅰ１ as FA 40 (the
+        ''' IBM-extension rows of code page 932, read with the provider that MenuManager.Main
+        ''' registers); the name reaches T1MST01 and T1MST04. Delete (C047) removes both masters again.
         ''' </summary>
         <Fact>
         Public Sub ImportsTheKMAndTMFilesAndRemovesThem()
             Foundation.UseApplicationDirectory()
+            System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance)
             Using database As New Business.SavedDatabase(), cd As New CompactDisc("KM240601.csv", "TM240601.csv")
                 Dim importController As New MasterImportController()
                 Dim dataController As New MasterImportDataController()
@@ -48,6 +52,8 @@ Namespace Master
                 Dim cares As IList = medicalCareController.GetMedicalCares("22")
                 Assert.Equal(1, cares.Count)
                 Assert.Equal("感染対策指導管理", DirectCast(cares(0), MedicalCare).GetServiceName())
+                Assert.Equal("居宅介護支援ⅰ１", ServiceMaster.GetInstance().GetCareService("43", "1111", "202406", False).GetServiceName())
+                Assert.Equal("居宅介護支援ⅰ１", ServiceMaster.GetInstance().GetCareService("43", "1111", "202406", False, True).GetServiceName())
 
                 importController.RemoveMaster()
 

@@ -45,6 +45,9 @@ Namespace Solratra.Zalvaria.Jigyosyo
         ''' <remarks></remarks>
         <STAThread()> _
         Public Shared Sub Main()
+            ' Code page 932 with the IBM-extension rows (FA40-FC4B: ⅰ, ⅱ ...) that Mono's own
+            ' table lacks, for every reader and writer of Shift_JIS.
+            Encoding.RegisterProvider(CodePagesEncodingProvider.Instance)
             Dim info As New System.Globalization.CultureInfo("ja-JP", False)
             ' Pins the Gregorian calendar so dates are not parsed or formatted in the Japanese era
             ' calendar.
