@@ -307,17 +307,17 @@ Public Class KihonShisetsuControl
             lbl_HHIEndYMD.Text = DateUtil.ToJapaneseDate(basic.GetUserInsuranceEndYmd())
 
             If basic.GetStyleNo.Equals("08") Then
-                ' Only style 08 with old-measure "2" keeps the era field on 入所年月日, matching the
-                ' 昭和/平成 guide. Every other case fixes the era to 平成 and blanks the era guide
-                ' labels.
+                ' Only style 08 with old-measure "2" keeps the designer's fields on 入所年月日, matching
+                ' the 昭和/平成 guide. Every other case resets them to the era of the date and blanks
+                ' the era guide labels.
                 If basic.GetOldMeasure.Equals("2") Then
                     lbl_HHIKSNT.Text = StringConverter.ToOldMeasure("1")
                 Else
                     lbl_HHIKSNT.Text = StringConverter.ToOldMeasure("2")
                     idt_PFrom.DisplayFields.Clear()
-                    idt_PFrom.DisplayFields.AddRange("平成ee年MM月dd日")
+                    idt_PFrom.DisplayFields.AddRange("gggee年MM月dd日")
                     idt_PFrom.Fields.Clear()
-                    idt_PFrom.Fields.AddRange("平成ee年MM月dd日")
+                    idt_PFrom.Fields.AddRange("gggee年MM月dd日")
                     lbl_EraTitle.Text = ""
                     lbl_EraGuide.Text = ""
                 End If
@@ -325,9 +325,9 @@ Public Class KihonShisetsuControl
                 lbl_HHIKSNTokurei.Visible = False
                 lbl_HHIKSNT.Visible = False
                 idt_PFrom.DisplayFields.Clear()
-                idt_PFrom.DisplayFields.AddRange("平成ee年MM月dd日")
+                idt_PFrom.DisplayFields.AddRange("gggee年MM月dd日")
                 idt_PFrom.Fields.Clear()
-                idt_PFrom.Fields.AddRange("平成ee年MM月dd日")
+                idt_PFrom.Fields.AddRange("gggee年MM月dd日")
                 lbl_EraTitle.Text = ""
                 lbl_EraGuide.Text = ""
             End If

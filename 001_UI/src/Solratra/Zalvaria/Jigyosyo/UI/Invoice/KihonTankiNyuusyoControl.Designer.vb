@@ -33,19 +33,19 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         Dim DateEraYearDisplayField2 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField
         Dim DateEraYearField1 As GrapeCity.Win.Editors.Fields.DateEraYearField
         Dim DateEraYearField2 As GrapeCity.Win.Editors.Fields.DateEraYearField
-        Dim DateLiteralDisplayField1 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField1 As GrapeCity.Win.Editors.Fields.DateEraDisplayField
         Dim DateLiteralDisplayField2 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField3 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField4 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralDisplayField5 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField5 As GrapeCity.Win.Editors.Fields.DateEraDisplayField
         Dim DateLiteralDisplayField6 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField7 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField8 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateLiteralField2 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField3 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField4 As GrapeCity.Win.Editors.Fields.DateLiteralField
-        Dim DateLiteralField5 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField5 As GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateLiteralField6 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField7 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField8 As GrapeCity.Win.Editors.Fields.DateLiteralField
@@ -62,14 +62,14 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         Dim resources As System.ComponentModel.ComponentResourceManager
         Dim ValueProcess1 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
         InvalidRange1 = New GrapeCity.Win.Editors.GcNumberValidator.InvalidRange()
-        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField2 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField1 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField3 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateDayDisplayField1 = New GrapeCity.Win.Editors.Fields.DateDayDisplayField()
         DateLiteralDisplayField4 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField1 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField2 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField1 = New GrapeCity.Win.Editors.Fields.DateMonthField()
@@ -78,14 +78,14 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         DateLiteralField4 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         Dim ValueProcess2 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
         InvalidRange2 = New GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange()
-        DateLiteralDisplayField5 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField5 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField2 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField6 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField2 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField7 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateDayDisplayField2 = New GrapeCity.Win.Editors.Fields.DateDayDisplayField()
         DateLiteralDisplayField8 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField5 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField5 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField2 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField6 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField2 = New GrapeCity.Win.Editors.Fields.DateMonthField()
@@ -300,7 +300,6 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         Me.idt_PTo.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.idt_PTo.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.idt_PTo.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField1.Text = "平成"
         DateEraYearDisplayField1.ShowLeadingZero = True
         DateLiteralDisplayField2.Text = "年"
         DateMonthDisplayField1.ShowLeadingZero = True
@@ -312,7 +311,6 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         Me.idt_PTo.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!)
         Me.idt_PTo.DropDownCalendar.HeaderFormat = "ggg ee年 MM月"
         Me.idt_PTo.DropDownCalendar.UseHeaderFormat = True
-        DateLiteralField1.Text = "平成"
         DateLiteralField2.Text = "年"
         DateLiteralField3.Text = "月"
         DateLiteralField4.Text = "日"
@@ -340,7 +338,6 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         Me.idt_PFrom.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.idt_PFrom.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.idt_PFrom.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField5.Text = "平成"
         DateEraYearDisplayField2.ShowLeadingZero = True
         DateLiteralDisplayField6.Text = "年"
         DateMonthDisplayField2.ShowLeadingZero = True
@@ -352,7 +349,6 @@ Partial Class KihonTankiNyuusyoControl : Inherits System.Windows.Forms.UserContr
         Me.idt_PFrom.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!)
         Me.idt_PFrom.DropDownCalendar.HeaderFormat = "ggg ee年 MM月"
         Me.idt_PFrom.DropDownCalendar.UseHeaderFormat = True
-        DateLiteralField5.Text = "平成"
         DateLiteralField6.Text = "年"
         DateLiteralField7.Text = "月"
         DateLiteralField8.Text = "日"

@@ -26,12 +26,12 @@ Partial Class OfficePrintForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim DateLiteralDisplayField7 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        Dim DateLiteralDisplayField7 As GrapeCity.Win.Editors.Fields.DateEraDisplayField = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         Dim DateEraYearDisplayField7 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         Dim DateLiteralDisplayField8 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         Dim DateMonthDisplayField1 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         Dim DateLiteralDisplayField9 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        Dim DateLiteralField7 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        Dim DateLiteralField7 As GrapeCity.Win.Editors.Fields.DateEraField = New GrapeCity.Win.Editors.Fields.DateEraField()
         Dim DateEraYearField7 As GrapeCity.Win.Editors.Fields.DateEraYearField = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         Dim DateLiteralField8 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         Dim DateMonthField1 As GrapeCity.Win.Editors.Fields.DateMonthField = New GrapeCity.Win.Editors.Fields.DateMonthField()
@@ -127,7 +127,6 @@ Partial Class OfficePrintForm
         Me.idt_TaisyoNengetu.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.idt_TaisyoNengetu.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.idt_TaisyoNengetu.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField7.Text = "平成"
         DateEraYearDisplayField7.ShowLeadingZero = True
         DateLiteralDisplayField8.Text = "年"
         DateMonthDisplayField1.ShowLeadingZero = True
@@ -135,7 +134,6 @@ Partial Class OfficePrintForm
         Me.idt_TaisyoNengetu.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField7, DateEraYearDisplayField7, DateLiteralDisplayField8, DateMonthDisplayField1, DateLiteralDisplayField9})
         Me.idt_TaisyoNengetu.DropDown.AllowDrop = False
         Me.idt_TaisyoNengetu.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DateLiteralField7.Text = "平成"
         DateLiteralField8.Text = "年"
         DateLiteralField9.Text = "月"
         Me.idt_TaisyoNengetu.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField7, DateEraYearField7, DateLiteralField8, DateMonthField1, DateLiteralField9})

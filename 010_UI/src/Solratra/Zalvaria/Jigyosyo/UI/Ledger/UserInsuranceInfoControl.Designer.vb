@@ -31,16 +31,16 @@ Partial Class UserInsuranceInfoControl
         Dim DateEraYearDisplayField2 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField
         Dim DateEraYearField5 As GrapeCity.Win.Editors.Fields.DateEraYearField
         Dim DateEraYearField6 As GrapeCity.Win.Editors.Fields.DateEraYearField
-        Dim DateLiteralDisplayField1 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField1 As GrapeCity.Win.Editors.Fields.DateEraDisplayField
         Dim DateLiteralDisplayField10 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField11 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralDisplayField12 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField12 As GrapeCity.Win.Editors.Fields.DateEraDisplayField
         Dim DateLiteralDisplayField13 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField14 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateLiteralField10 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField11 As GrapeCity.Win.Editors.Fields.DateLiteralField
-        Dim DateLiteralField12 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField12 As GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateLiteralField13 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField14 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateMonthDisplayField7 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField
@@ -93,24 +93,24 @@ Partial Class UserInsuranceInfoControl
         CustomSkin = New FarPoint.Win.Spread.SpreadSkin()
         EnhancedInterfaceRenderer1 = New FarPoint.Win.Spread.EnhancedInterfaceRenderer()
         EnhancedScrollBarRenderer1 = New FarPoint.Win.Spread.EnhancedScrollBarRenderer()
-        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField10 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField7 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField11 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField5 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField10 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField3 = New GrapeCity.Win.Editors.Fields.DateMonthField()
         DateLiteralField11 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         Dim ValueProcess5 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
         GcDateTimeValidator_InvalidRange1 = New GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange()
-        DateLiteralDisplayField12 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField12 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField2 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField13 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField8 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField14 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField12 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField12 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField6 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField13 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField4 = New GrapeCity.Win.Editors.Fields.DateMonthField()
@@ -357,7 +357,6 @@ Partial Class UserInsuranceInfoControl
         Me.ied_ENengetsu.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.ied_ENengetsu.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.ied_ENengetsu.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField1.Text = "平成"
         DateEraYearDisplayField1.ShowLeadingZero = True
         DateLiteralDisplayField10.Text = "年"
         DateMonthDisplayField7.ShowLeadingZero = True
@@ -365,7 +364,6 @@ Partial Class UserInsuranceInfoControl
         Me.ied_ENengetsu.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField1, DateEraYearDisplayField1, DateLiteralDisplayField10, DateMonthDisplayField7, DateLiteralDisplayField11})
         Me.ied_ENengetsu.DropDown.AllowDrop = False
         Me.ied_ENengetsu.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DateLiteralField1.Text = "平成"
         DateLiteralField10.Text = "年"
         DateLiteralField11.Text = "月"
         Me.ied_ENengetsu.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField1, DateEraYearField5, DateLiteralField10, DateMonthField3, DateLiteralField11})
@@ -394,7 +392,6 @@ Partial Class UserInsuranceInfoControl
         Me.ied_SNengetsu.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.ied_SNengetsu.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.ied_SNengetsu.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField12.Text = "平成"
         DateEraYearDisplayField2.ShowLeadingZero = True
         DateLiteralDisplayField13.Text = "年"
         DateMonthDisplayField8.ShowLeadingZero = True
@@ -402,7 +399,6 @@ Partial Class UserInsuranceInfoControl
         Me.ied_SNengetsu.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField12, DateEraYearDisplayField2, DateLiteralDisplayField13, DateMonthDisplayField8, DateLiteralDisplayField14})
         Me.ied_SNengetsu.DropDown.AllowDrop = False
         Me.ied_SNengetsu.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DateLiteralField12.Text = "平成"
         DateLiteralField13.Text = "年"
         DateLiteralField14.Text = "月"
         Me.ied_SNengetsu.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField12, DateEraYearField6, DateLiteralField13, DateMonthField4, DateLiteralField14})

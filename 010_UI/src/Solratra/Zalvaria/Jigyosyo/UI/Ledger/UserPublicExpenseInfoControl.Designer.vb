@@ -29,8 +29,10 @@ Partial Class UserPublicExpenseInfoControl
         Dim CurrencyCellType1 As FarPoint.Win.Spread.CellType.CurrencyCellType
         Dim DateEraYearDisplayField1, DateEraYearDisplayField2 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField
         Dim DateEraYearField1, DateEraYearField2 As GrapeCity.Win.Editors.Fields.DateEraYearField
-        Dim DateLiteralDisplayField1, DateLiteralDisplayField2, DateLiteralDisplayField3, DateLiteralDisplayField4, DateLiteralDisplayField5, DateLiteralDisplayField6 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralField1, DateLiteralField2, DateLiteralField3, DateLiteralField4, DateLiteralField5, DateLiteralField6 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralDisplayField2, DateLiteralDisplayField3, DateLiteralDisplayField5, DateLiteralDisplayField6 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField1, DateLiteralDisplayField4 As GrapeCity.Win.Editors.Fields.DateEraDisplayField
+        Dim DateLiteralField2, DateLiteralField3, DateLiteralField5, DateLiteralField6 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField1, DateLiteralField4 As GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateMonthDisplayField1, DateMonthDisplayField2 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField
         Dim DateMonthField1, DateMonthField2 As GrapeCity.Win.Editors.Fields.DateMonthField
         Dim DefaultFocusIndicatorRenderer1 As FarPoint.Win.Spread.DefaultFocusIndicatorRenderer
@@ -58,24 +60,24 @@ Partial Class UserPublicExpenseInfoControl
         Dim TextCellType1, TextCellType2, TextCellType3, TextCellType4 As FarPoint.Win.Spread.CellType.TextCellType
         Dim Unnamed17 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
         GcNumberValidator1_InvalidRange = New GrapeCity.Win.Editors.GcNumberValidator.InvalidRange()
-        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField2 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField1 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField3 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField1 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField2 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField1 = New GrapeCity.Win.Editors.Fields.DateMonthField()
         DateLiteralField3 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         Dim Unnamed22 As GrapeCity.Win.Editors.ValueProcess = New GrapeCity.Win.Editors.ValueProcess()
         GcDateValidator1_InvalidRange1 = New GrapeCity.Win.Editors.GcDateTimeValidator.InvalidRange()
-        DateLiteralDisplayField4 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField4 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField2 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField5 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField2 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField6 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField4 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField4 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField2 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField5 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField2 = New GrapeCity.Win.Editors.Fields.DateMonthField()
@@ -356,7 +358,6 @@ Partial Class UserPublicExpenseInfoControl
         Me.idt_SToshitsuki.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.idt_SToshitsuki.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.idt_SToshitsuki.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField1.Text = "平成"
         DateEraYearDisplayField1.ShowLeadingZero = True
         DateLiteralDisplayField2.Text = "年"
         DateMonthDisplayField1.ShowLeadingZero = True
@@ -364,7 +365,6 @@ Partial Class UserPublicExpenseInfoControl
         Me.idt_SToshitsuki.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField1, DateEraYearDisplayField1, DateLiteralDisplayField2, DateMonthDisplayField1, DateLiteralDisplayField3})
         Me.idt_SToshitsuki.DropDown.AllowDrop = False
         Me.idt_SToshitsuki.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DateLiteralField1.Text = "平成"
         DateLiteralField2.Text = "年"
         DateLiteralField3.Text = "月"
         Me.idt_SToshitsuki.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField1, DateEraYearField1, DateLiteralField2, DateMonthField1, DateLiteralField3})
@@ -398,7 +398,6 @@ Partial Class UserPublicExpenseInfoControl
         Me.idt_EToshitsuki.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.idt_EToshitsuki.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.idt_EToshitsuki.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField4.Text = "平成"
         DateEraYearDisplayField2.ShowLeadingZero = True
         DateLiteralDisplayField5.Text = "年"
         DateMonthDisplayField2.ShowLeadingZero = True
@@ -406,7 +405,6 @@ Partial Class UserPublicExpenseInfoControl
         Me.idt_EToshitsuki.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField4, DateEraYearDisplayField2, DateLiteralDisplayField5, DateMonthDisplayField2, DateLiteralDisplayField6})
         Me.idt_EToshitsuki.DropDown.AllowDrop = False
         Me.idt_EToshitsuki.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DateLiteralField4.Text = "平成"
         DateLiteralField5.Text = "年"
         DateLiteralField6.Text = "月"
         Me.idt_EToshitsuki.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField4, DateEraYearField2, DateLiteralField5, DateMonthField2, DateLiteralField6})

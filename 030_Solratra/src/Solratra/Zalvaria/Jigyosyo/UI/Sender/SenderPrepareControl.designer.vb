@@ -55,12 +55,12 @@ Partial Class SenderPrepareControl
         Dim SubItem4 As GrapeCity.Win.Editors.SubItem = New GrapeCity.Win.Editors.SubItem
         Dim ItemTemplate1 As GrapeCity.Win.Editors.ItemTemplate = New GrapeCity.Win.Editors.ItemTemplate
         Dim ItemTemplate2 As GrapeCity.Win.Editors.ItemTemplate = New GrapeCity.Win.Editors.ItemTemplate
-        Dim DateLiteralDisplayField6 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField6 As GrapeCity.Win.Editors.Fields.DateEraDisplayField = New GrapeCity.Win.Editors.Fields.DateEraDisplayField
         Dim DateEraYearDisplayField6 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField
         Dim DateLiteralDisplayField7 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateMonthDisplayField6 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField
         Dim DateLiteralDisplayField8 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralField6 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField6 As GrapeCity.Win.Editors.Fields.DateEraField = New GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateEraYearField6 As GrapeCity.Win.Editors.Fields.DateEraYearField = New GrapeCity.Win.Editors.Fields.DateEraYearField
         Dim DateLiteralField7 As GrapeCity.Win.Editors.Fields.DateLiteralField = New GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateMonthField6 As GrapeCity.Win.Editors.Fields.DateMonthField = New GrapeCity.Win.Editors.Fields.DateMonthField
@@ -586,14 +586,12 @@ Partial Class SenderPrepareControl
         Me.ied_ClaimMonth.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.ied_ClaimMonth.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.ied_ClaimMonth.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField6.Text = "平成"
         DateEraYearDisplayField6.ShowLeadingZero = True
         DateLiteralDisplayField7.Text = "年"
         DateMonthDisplayField6.ShowLeadingZero = True
         DateLiteralDisplayField8.Text = "月"
         Me.ied_ClaimMonth.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField6, DateEraYearDisplayField6, DateLiteralDisplayField7, DateMonthDisplayField6, DateLiteralDisplayField8})
         Me.ied_ClaimMonth.DropDown.AllowDrop = False
-        DateLiteralField6.Text = "平成"
         DateLiteralField7.Text = "年"
         DateLiteralField8.Text = "月"
         Me.ied_ClaimMonth.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField6, DateEraYearField6, DateLiteralField7, DateMonthField6, DateLiteralField8})
