@@ -81,7 +81,7 @@ Public Class KihonShisetsuControl
                 End If
 
                 idt_PFrom.BackColor = Color.White
-                idt_PFrom.BackColor = Color.White
+                idt_PTo.BackColor = Color.White
                 inm_PJituDays.BackColor = Color.White
                 inm_PGaiDays.BackColor = Color.White
                 icmb_PTaisyo.BackColor = Color.White
