@@ -290,10 +290,12 @@ Partial Public Class KinkyuForm
 #Region "イベント"
 
     Private Sub inm_Tokutei1_ValueChanged(sender As System.Object, e As System.EventArgs) Handles inm_Tokutei1.ValueChanged
-        ' An emptied field leaves inm_TokuteiKouhi1 unchanged. For example, with 100 and 200
-        ' entered it shows 300, and clearing the 200 field still leaves 300 until another field
-        ' gets a value.
+        ' An emptied field counts as zero in inm_TokuteiKouhi1. For example, with 100 and 200
+        ' entered it shows 300, and clearing the 200 field leaves 100.
         If inm_Tokutei1.Value Is Nothing Then
+            If IsOnlyLifePublicExpense() = True Then
+                inm_TokuteiKouhi1.Value = GetTreatmentTotal()
+            End If
             Return
         End If
 
@@ -305,6 +307,9 @@ Partial Public Class KinkyuForm
     End Sub
     Private Sub inm_Tokutei2_ValueChanged(sender As System.Object, e As System.EventArgs) Handles inm_Tokutei2.ValueChanged
         If inm_Tokutei2.Value Is Nothing Then
+            If IsOnlyLifePublicExpense() = True Then
+                inm_TokuteiKouhi1.Value = GetTreatmentTotal()
+            End If
             Return
         End If
 
@@ -314,6 +319,9 @@ Partial Public Class KinkyuForm
     End Sub
     Private Sub inm_Tokutei3_ValueChanged(sender As System.Object, e As System.EventArgs) Handles inm_Tokutei3.ValueChanged
         If inm_Tokutei3.Value Is Nothing Then
+            If IsOnlyLifePublicExpense() = True Then
+                inm_TokuteiKouhi1.Value = GetTreatmentTotal()
+            End If
             Return
         End If
 
@@ -323,6 +331,9 @@ Partial Public Class KinkyuForm
     End Sub
     Private Sub inm_Tokutei4_ValueChanged(sender As System.Object, e As System.EventArgs) Handles inm_Tokutei4.ValueChanged
         If inm_Tokutei4.Value Is Nothing Then
+            If IsOnlyLifePublicExpense() = True Then
+                inm_TokuteiKouhi1.Value = GetTreatmentTotal()
+            End If
             Return
         End If
 
@@ -332,6 +343,9 @@ Partial Public Class KinkyuForm
     End Sub
     Private Sub inm_Tokutei5_ValueChanged(sender As System.Object, e As System.EventArgs) Handles inm_Tokutei5.ValueChanged
         If inm_Tokutei5.Value Is Nothing Then
+            If IsOnlyLifePublicExpense() = True Then
+                inm_TokuteiKouhi1.Value = GetTreatmentTotal()
+            End If
             Return
         End If
 
