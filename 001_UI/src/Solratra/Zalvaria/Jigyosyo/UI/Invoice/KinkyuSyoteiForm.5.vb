@@ -362,10 +362,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 #Region " イベントハンドラ "
 
         Private Sub inm_Tokutei1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei1.ValueChanged
-            ' A cleared field (Value Nothing) returns before recomputing. The derived total
-            ' changes only on the next non-empty value. This also keeps ClearSyukeiData from
-            ' recomputing while it clears the fields one by one.
-            If inm_Tokutei1.Value Is Nothing Then Exit Sub
+            ' A cleared field (Value Nothing) returns early unless public expense 1 holds the
+            ' derived total, which is then recomputed. ClearSyukeiData clears public expense 1
+            ' after it clears the five fields one by one.
+            If inm_Tokutei1.Value Is Nothing AndAlso Not IsOnlyLifePublicExpense() Then Exit Sub
 
             If IsOnlyLifePublicExpense() Then
                 ' In the life-only public-expense case, public expense 1 is disabled and always
@@ -377,7 +377,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 
         End Sub
         Private Sub inm_Tokutei2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei2.ValueChanged
-            If inm_Tokutei2.Value Is Nothing Then Exit Sub
+            If inm_Tokutei2.Value Is Nothing AndAlso Not IsOnlyLifePublicExpense() Then Exit Sub
 
             If IsOnlyLifePublicExpense() Then
                 inm_TokuteiKouhi1.Value = GetTreatmentTotal()
@@ -385,7 +385,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 
         End Sub
         Private Sub inm_Tokutei3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei3.ValueChanged
-            If inm_Tokutei3.Value Is Nothing Then Exit Sub
+            If inm_Tokutei3.Value Is Nothing AndAlso Not IsOnlyLifePublicExpense() Then Exit Sub
 
             If IsOnlyLifePublicExpense() Then
                 inm_TokuteiKouhi1.Value = GetTreatmentTotal()
@@ -393,7 +393,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 
         End Sub
         Private Sub inm_Tokutei4_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei4.ValueChanged
-            If inm_Tokutei4.Value Is Nothing Then Exit Sub
+            If inm_Tokutei4.Value Is Nothing AndAlso Not IsOnlyLifePublicExpense() Then Exit Sub
 
             If IsOnlyLifePublicExpense() Then
                 inm_TokuteiKouhi1.Value = GetTreatmentTotal()
@@ -401,7 +401,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 
         End Sub
         Private Sub inm_Tokutei5_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei5.ValueChanged
-            If inm_Tokutei5.Value Is Nothing Then Exit Sub
+            If inm_Tokutei5.Value Is Nothing AndAlso Not IsOnlyLifePublicExpense() Then Exit Sub
 
             If IsOnlyLifePublicExpense() Then
                 inm_TokuteiKouhi1.Value = GetTreatmentTotal()
