@@ -2066,8 +2066,8 @@ Partial Public Class MeisaiControl
                 '療養介護の場合のみ処理
                 If currentMode <> PageMode.Reference Then
                     ' Both steps cast to OptionStyleInvoice. For any other invoice the cast fails
-                    ' and the catch ignores it. Exceptions from the two updates are ignored the
-                    ' same way.
+                    ' and the catch ignores it. Exceptions from the two updates stop the move to
+                    ' the next page.
                     Try
                         Dim optionInvoice As OptionStyleInvoice = DirectCast(styleInvoice, OptionStyleInvoice)
 
@@ -2080,6 +2080,7 @@ Partial Public Class MeisaiControl
                         End If
                     Catch ex As Exception
                         '例外時はなにもしない
+                        If TypeOf styleInvoice Is OptionStyleInvoice Then Throw
                     End Try
                 End If
 
@@ -2120,8 +2121,8 @@ Partial Public Class MeisaiControl
                     ' ※症特・特定診療・社福特減は公費からの値を他の費用と合算処理
                     Dim totalInfoList As IList = styleInvoice.CreateTotalInfo()
                     If Me.currentMode <> PageMode.Reference Then
-                        ' Same rule as before: a non-OptionStyleInvoice, or any failure in the
-                        ' three Calc calls, is ignored, and the totals are still recalculated.
+                        ' Same rule as before: a non-OptionStyleInvoice is ignored, and the totals
+                        ' are still recalculated; a failure in the three Calc calls stops the move.
                         Try
                             Dim newOptionInvoice As OptionStyleInvoice = DirectCast(styleInvoice, OptionStyleInvoice)
                             newOptionInvoice.CalcSyoguksn(totalInfoList)
@@ -2129,6 +2130,7 @@ Partial Public Class MeisaiControl
                             newOptionInvoice.CalcBaseUpksn(totalInfoList)
                         Catch ex As Exception
                             'オプションスタイルインボイスでない時は何もしない
+                            If TypeOf styleInvoice Is OptionStyleInvoice Then Throw
                         End Try
                     End If
 

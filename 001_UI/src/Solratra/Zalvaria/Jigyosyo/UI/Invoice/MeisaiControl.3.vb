@@ -510,9 +510,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                     '03-01-08 回復期包括対応
                     If currentMode <> PageMode.Reference Then
                         Try
-                            ' Any failure here, including styleInvoice not being an
-                            ' OptionStyleInvoice, is discarded and the move to the next page still
-                            ' goes ahead.
+                            ' An invoice that is not an OptionStyleInvoice skips this step; any
+                            ' other failure stops the move to the next page.
                             If CType(Me.styleInvoice, OptionStyleInvoice).ExistsrecuperationEmergency() = True Then
 
                                 CType(Me.styleInvoice, OptionStyleInvoice).UpdateRecuperationEmergency()
@@ -523,6 +522,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                                 CType(Me.styleInvoice, OptionStyleInvoice).UpdateRecuperationEmergencySyotei()
                             End If
                         Catch ex As Exception
+                            If TypeOf Me.styleInvoice Is OptionStyleInvoice Then Throw
 
                         End Try
                     End If
@@ -562,6 +562,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                                 '03-02-13 ここでは計算するようにするのみ
                                 CType(Me.styleInvoice, OptionStyleInvoice).CalcSyoguksn(bTotalInfoList)
                             Catch ex As Exception
+                                If TypeOf Me.styleInvoice Is OptionStyleInvoice Then Throw
 
                             End Try
                         End If
