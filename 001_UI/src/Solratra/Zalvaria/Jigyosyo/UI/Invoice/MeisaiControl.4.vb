@@ -158,6 +158,7 @@ Partial Public Class MeisaiControl
 
         'フラグ
         Dim flg As Boolean = False
+        Dim flgUnit As Boolean = False
 
         Dim publicServiceCount As Long = 0
         Dim publicServiceUnitage As Long = 0
@@ -187,10 +188,11 @@ Partial Public Class MeisaiControl
                     Or careService.GetSearchConfiguration.GetAreaivision() = "2" Then
                     publicServiceCount = CLng(Me.inm_ServiceCount.Value)
                     publicServiceUnitage = CLng(Me.inm_UnitAge.Value)
+                    flgUnit = True
                     flg = True
                 Else
-                    ' publicServiceUnitage stays 0 here, so a visible unit field of the chosen
-                    ' slot is overwritten with 0.
+                    ' Only the count is copied here, so the unit field of the chosen slot keeps
+                    ' its value.
                     publicServiceCount = CLng(Me.inm_ServiceCount.Value)
                     flg = True
                 End If
@@ -207,21 +209,21 @@ Partial Public Class MeisaiControl
 
                 ' The unit field is written only while it is visible. A hidden field keeps its
                 ' value.
-                If Me.inm_PublicExpenseServiceUnitage1.Visible Then
+                If flgUnit AndAlso Me.inm_PublicExpenseServiceUnitage1.Visible Then
                     Me.inm_PublicExpenseServiceUnitage1.Value = publicServiceUnitage
                 End If
             ElseIf Me.styleInvoice.GetBasicInfo.GetBasicPublicExpense(2) IsNot Nothing _
                 AndAlso Me.styleInvoice.GetBasicInfo.GetBasicPublicExpense(2).GetLawNo() = "12" Then
                 Me.inm_PublicExpenseCount2.Value = publicServiceCount
 
-                If Me.inm_PublicExpenseServiceUnitage2.Visible Then
+                If flgUnit AndAlso Me.inm_PublicExpenseServiceUnitage2.Visible Then
                     Me.inm_PublicExpenseServiceUnitage2.Value = publicServiceUnitage
                 End If
             ElseIf Me.styleInvoice.GetBasicInfo.GetBasicPublicExpense(3) IsNot Nothing _
                 AndAlso Me.styleInvoice.GetBasicInfo.GetBasicPublicExpense(3).GetLawNo() = "12" Then
                 Me.inm_PublicExpenseCount3.Value = publicServiceCount
 
-                If Me.inm_PublicExpenseServiceUnitage3.Visible Then
+                If flgUnit AndAlso Me.inm_PublicExpenseServiceUnitage3.Visible Then
                     Me.inm_PublicExpenseServiceUnitage3.Value = publicServiceUnitage
                 End If
             End If
