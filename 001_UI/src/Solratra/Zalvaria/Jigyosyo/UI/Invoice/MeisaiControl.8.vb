@@ -140,13 +140,13 @@ Partial Public Class MeisaiControl
             InvoiceDataValidator.CheckPublicExpenseCountWithServiceUnitage(Me.inm_PublicExpenseCount1, Me.inm_PublicExpenseServiceUnitage1)
         End If
         'ADD
-        If (inm_PublicExpenseServiceUnitage1.Visible) Then
+        If (inm_PublicExpenseServiceUnitage2.Visible) Then
             '公費単価＆公費回数が「1回目かつ単価10以下」の場合単位数なしとなる
             InvoiceDataValidator.CheckPublicExpenseCountWithServiceUnitage(Me.inm_PublicExpenseCount2, Me.inm_PublicExpenseServiceUnitage2)
         End If
 
         'ADD
-        If (inm_PublicExpenseServiceUnitage1.Visible) Then
+        If (inm_PublicExpenseServiceUnitage3.Visible) Then
             '公費単価＆公費回数が「1回目かつ単価10以下」の場合単位数なしとなる
             InvoiceDataValidator.CheckPublicExpenseCountWithServiceUnitage(Me.inm_PublicExpenseCount3, Me.inm_PublicExpenseServiceUnitage3)
         End If
