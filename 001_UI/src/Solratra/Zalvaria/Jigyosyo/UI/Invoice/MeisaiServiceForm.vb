@@ -118,7 +118,7 @@ Public Class MeisaiServiceForm
                 End Select
                 '生保単独以外
             Else
-                If DirectCast(careStateList(i), Business.ControlMaster.TO.CodeName).GetCode <> "06 " Then
+                If DirectCast(careStateList(i), Business.ControlMaster.TO.CodeName).GetCode <> "06" Then
                     Dim j As Integer = icmb_State.Items.Add(DirectCast(careStateList(i), Business.ControlMaster.TO.CodeName).GetName)
                     icmb_State.Items(j).SubItems.Add(DirectCast(careStateList(i), Business.ControlMaster.TO.CodeName).GetCode)
                 End If
