@@ -707,6 +707,7 @@ Public Class RiyousyaControl
             model.RowCount = currentUsers.Count
         Catch ex As Solratra.Zalvaria.Jigyosyo.Business.BusinessException
                 MessageBoxViewer.ShowErrorDialog(ex)
+                currentUsers = New ArrayList()
         End Try
     End Sub
 
@@ -1039,6 +1040,7 @@ Public Class RiyousyaControl
     Private Sub SetSheetViewAddSelection(ByVal spread As FarPoint.Win.Spread.SheetView, ByVal row As Integer)
         ' Nothing is selected on an empty sheet.
         If Not spread.RowCount = 0 Then
+            If row >= spread.RowCount Then row = spread.RowCount - 1
             spread.ActiveRowIndex = row
             spread.AddSelection(row, 0, 1, 1)
             ' Restores the scroll position saved before the last row action, so the list does not
