@@ -462,10 +462,11 @@ Public Class SyafukuKeigenControl
             btn_Up.Enabled = False
             btn_Delete.Enabled = False
         End If
-        ' Reference mode disables Up and Delete even when rows exist.
+        ' Reference mode disables Delete even when rows exist. Up stays available so a row can be
+        ' viewed.
         If currentMode = PageMode.Reference Then
             btn_Delete.Enabled = False
-            btn_Up.Enabled = False
+            btn_Up.Enabled = (sheetData.RowCount > 0)
         End If
 
     End Sub
