@@ -458,9 +458,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             spr_List_Sheet1.RowCount = 15
 
             For idx As Integer = 0 To totalInfoList.Count - 1
-                ' The sheet starts at 15 rows (0 to 14). From idx 16 on, each pass appends two
-                ' rows at the end. For example, 18 entries leave 15 + 2 + 2 = 19 rows.
-                If idx > 15 Then
+                ' The sheet starts at 15 rows (0 to 14). From idx 15 on, each pass appends two
+                ' rows at the end. For example, 18 entries leave 15 + 2 + 2 + 2 = 21 rows.
+                If idx > 14 Then
                     spr_List.Sheets(0).AddRows(spr_List.Sheets(0).RowCount, 2)
                 End If
 
