@@ -460,8 +460,7 @@ Partial Public Class SyukeiGaibuRiyouGataControl
         ' Rows of the detail list and the total list are matched by index. The add branch adds the
         ' row's units to the total and to each public payer sum, and the other branch takes them
         ' off. With total 1,000 and detail 120, the total becomes 1,120 and a subtract returns it
-        ' to 1,000. The amount outside limit management is raised only in the add branch, so an
-        ' add followed by a subtract does not restore it.
+        ' to 1,000. The amount outside limit management is raised and lowered the same way.
         Dim index As Integer = 0
         For index = 0 To detailInfoList.Count - 1
             Dim detailInfo As Business.Invoice.TO.DetailInfo = DirectCast(detailInfoList(index), Business.Invoice.TO.DetailInfo)
@@ -477,6 +476,10 @@ Partial Public Class SyukeiGaibuRiyouGataControl
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)) + detailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short))
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short)) + detailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short))
                 Else
+                    '当月限度額管理対象外額
+                    If Me.styleInvoice.ExistsExternalServiceDetail() Then
+                        totalInfo.SetUnitsLimitAmountManagementOff(totalInfo.GetUnitsLimitAmountManagementOff - detailInfo.GetServiceUnitage)
+                    End If
                     totalInfo.SetTotalUnitage(totalInfo.GetTotalUnitage - detailInfo.GetServiceUnitage) 'サービス単位の集計（全ての枠）
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short)) - detailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short))
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)) - detailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short))
@@ -507,6 +510,10 @@ Partial Public Class SyukeiGaibuRiyouGataControl
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)) + tktDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short))
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short)) + tktDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short))
                 Else
+                    '当月限度額管理対象外額
+                    If Me.styleInvoice.ExistsExternalServiceDetail() Then
+                        totalInfo.SetUnitsLimitAmountManagementOff(totalInfo.GetUnitsLimitAmountManagementOff - tktDetailInfo.GetServiceUnitage)
+                    End If
                     totalInfo.SetTotalUnitage(totalInfo.GetTotalUnitage - tktDetailInfo.GetServiceUnitage) 'サービス単位の集計（全ての枠）
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short)) - tktDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short))
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)) - tktDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short))
@@ -535,6 +542,10 @@ Partial Public Class SyukeiGaibuRiyouGataControl
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)) + baseUpDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short))
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short)) + baseUpDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense3, Short))
                 Else
+                    '当月限度額管理対象外額
+                    If Me.styleInvoice.ExistsExternalServiceDetail() Then
+                        totalInfo.SetUnitsLimitAmountManagementOff(totalInfo.GetUnitsLimitAmountManagementOff - baseUpDetailInfo.GetServiceUnitage)
+                    End If
                     totalInfo.SetTotalUnitage(totalInfo.GetTotalUnitage - baseUpDetailInfo.GetServiceUnitage) 'サービス単位の集計（全ての枠）
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short)) - baseUpDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense1, Short))
                     totalInfo.SetPublicExpenseUnitPrice(totalInfo.GetPublicExpenseUnitPrice(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)) - baseUpDetailInfo.GetPublicExpenseServiceUnitage(CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short)), CType(Business.Invoice.PublicExpenseNoValue.PublicExpense2, Short))

@@ -289,6 +289,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                         total.SetPublicExpenseUnitPrice(total.GetPublicExpenseUnitPrice(3) + detail.GetPublicExpenseServiceUnitage(3), 3)
 
                     Else
+                        If styleInvoice.ExistsExternalServiceDetail Then
+                            total.SetUnitsLimitAmountManagementOff(total.GetUnitsLimitAmountManagementOff() - detail.GetServiceUnitage())
+                        End If
+
                         total.SetTotalUnitage(total.GetTotalUnitage - detail.GetServiceUnitage)
                         total.SetPublicExpenseUnitPrice(total.GetPublicExpenseUnitPrice(1) - detail.GetPublicExpenseServiceUnitage(1), 1)
                         total.SetPublicExpenseUnitPrice(total.GetPublicExpenseUnitPrice(2) - detail.GetPublicExpenseServiceUnitage(2), 2)
