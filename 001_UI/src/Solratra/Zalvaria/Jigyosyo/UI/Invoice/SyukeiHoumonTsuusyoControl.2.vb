@@ -485,7 +485,7 @@ Partial Public Class SyukeiHoumonTsuusyoControl
         Dim total As IList = (From p In totalInfoList Select CType(p, TotalInfo).GetServiceKindCode()).Distinct.ToList
         For index = 0 To total.Count - 1
             'スプレッドシート
-            If index > 15 Then spr_List.Sheets(0).AddRows(spr_List.Sheets(0).RowCount, 2)
+            If index >= spr_List.Sheets(0).RowCount Then spr_List.Sheets(0).AddRows(spr_List.Sheets(0).RowCount, 2)
             spr_List.Sheets(0).Cells(index, 0).Value = total(index).ToString()
             If Me.currentMode = PageMode.Reference Then
                 ' In reference mode every kind is marked as already done.
