@@ -128,12 +128,13 @@ Partial Public Class SyukeiHoumonTsuusyoControl
         'サービス種類コード
         serviceCode = icmb_Code.SelectedItem.SubItems(1).Value
         detailInfo = New DetailInfo
-        ' There is no Exit For here, so when several entries share the service code, the last one
-        ' receives the values.
+        ' When several entries share the service code, the first one receives the values, which
+        ' is the one the screen reads.
         For index As Integer = 0 To detailInfoList.Count - 1
             If Not IsNothing(CType(detailInfoList(index), DetailInfo)) Then
                 If (serviceCode = CType(detailInfoList(index), DetailInfo).GetServiceKindCode) Then
                     detailInfo = detailInfoList(index)
+                    Exit For
                 End If
             End If
         Next
