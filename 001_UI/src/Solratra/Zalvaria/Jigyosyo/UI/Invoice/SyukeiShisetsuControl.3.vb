@@ -645,8 +645,8 @@ Partial Public Class SyukeiShisetsuControl
         Dim loopCount As Integer
         For loopCount = 0 To totalInfoList.Count - 1
             'スプレッドに項目追加
-            If loopCount > 15 Then
-                Me.spr_List.Sheets(0).AddRows(Me.spr_List.Sheets(0).RowCount, 2)
+            If loopCount >= 15 Then
+                Me.spr_List.Sheets(0).AddRows(Me.spr_List.Sheets(0).RowCount, 1)
             End If
 
             ' The sheet row, the combo item and the totalInfoList entry share one index. Code
