@@ -184,6 +184,7 @@ Partial Public Class SyukeiShisetsuControl
                         btn_FReviseButton.Enabled = True
                     End If
                     inm_InsuranceAmountClaimed.Enabled = True
+                    inm_insuranceTradingVolumeAmountClaimed.Enabled = True
                     '処理プロセスをコントロールに持たせる
                     tableProcessTotal(i).process = 1
                 End If
