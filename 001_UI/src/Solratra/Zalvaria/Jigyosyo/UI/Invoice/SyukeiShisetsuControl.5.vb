@@ -166,19 +166,25 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             ' A public-expense slot whose trading-volume unit price is zero stays blank from the
             ' reset at the top of this method.
             If totalInfo.GetPublicExpenseTradingVolumeUnitPrice(1) <> 0 Then
-                lbl_TokuteiGRituKh1.Text() = (StyleInvoice.GetBasicInfo.GetBasicPublicExpense(1).GetBenefitRate).ToString()
+                If Not StyleInvoice.GetBasicInfo.GetBasicPublicExpense(1) Is Nothing Then
+                    lbl_TokuteiGRituKh1.Text() = (StyleInvoice.GetBasicInfo.GetBasicPublicExpense(1).GetBenefitRate).ToString()
+                End If
                 lbl_publicExpenseTradingVolumeUnitPrice1.Text() = Format(totalInfo.GetPublicExpenseTradingVolumeUnitPrice(1), "#,0")
                 inm_publicExpenseTradingVolumeAmountClaimed1.Value = totalInfo.GetPublicExpenseTradingVolumeAmountClaimed(1)
                 inm_publicExpenseTradingVolumeUserWeightedAmount1.Value = totalInfo.GetPublicExpenseTradingVolumeUserWeightedAmount(1)
             End If
             If totalInfo.GetPublicExpenseTradingVolumeUnitPrice(2) <> 0 Then
-                lbl_TokuteiGRituKh2.Text() = (StyleInvoice.GetBasicInfo.GetBasicPublicExpense(2).GetBenefitRate).ToString()
+                If Not StyleInvoice.GetBasicInfo.GetBasicPublicExpense(2) Is Nothing Then
+                    lbl_TokuteiGRituKh2.Text() = (StyleInvoice.GetBasicInfo.GetBasicPublicExpense(2).GetBenefitRate).ToString()
+                End If
                 lbl_publicExpenseTradingVolumeUnitPrice2.Text() = Format(totalInfo.GetPublicExpenseTradingVolumeUnitPrice(2), "#,0")
                 inm_publicExpenseTradingVolumeAmountClaimed2.Value = totalInfo.GetPublicExpenseTradingVolumeAmountClaimed(2)
                 inm_publicExpenseTradingVolumeUserWeightedAmount2.Value = totalInfo.GetPublicExpenseTradingVolumeUserWeightedAmount(2)
             End If
             If totalInfo.GetPublicExpenseTradingVolumeUnitPrice(3) <> 0 Then
-                lbl_TokuteiGRituKh3.Text() = (StyleInvoice.GetBasicInfo.GetBasicPublicExpense(3).GetBenefitRate).ToString()
+                If Not StyleInvoice.GetBasicInfo.GetBasicPublicExpense(3) Is Nothing Then
+                    lbl_TokuteiGRituKh3.Text() = (StyleInvoice.GetBasicInfo.GetBasicPublicExpense(3).GetBenefitRate).ToString()
+                End If
                 lbl_publicExpenseTradingVolumeUnitPrice3.Text() = Format(totalInfo.GetPublicExpenseTradingVolumeUnitPrice(3), "#,0")
                 inm_publicExpenseTradingVolumeAmountClaimed3.Value = totalInfo.GetPublicExpenseTradingVolumeAmountClaimed(3)
                 inm_publicExpenseTradingVolumeUserWeightedAmount3.Value = totalInfo.GetPublicExpenseTradingVolumeUserWeightedAmount(3)

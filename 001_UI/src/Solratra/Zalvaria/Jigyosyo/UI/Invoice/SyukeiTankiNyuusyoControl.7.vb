@@ -430,7 +430,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             '公費１
             If totalInfo.GetPublicExpenseTradingVolumeUnitPrice(1) <> 0 Then
                 '特定の割合（取引高）
-                lbl_TokuteiGRituKh1.Text = StyleInvoice.GetBasicInfo().GetBasicPublicExpense(1).GetBenefitRate().ToString()
+                If Not StyleInvoice.GetBasicInfo().GetBasicPublicExpense(1) Is Nothing Then
+                    lbl_TokuteiGRituKh1.Text = StyleInvoice.GetBasicInfo().GetBasicPublicExpense(1).GetBenefitRate().ToString()
+                End If
 
                 '公費単価１（取引高）
                 lbl_publicExpenseTradingVolumeUnitPrice1.Text = CType(Format(totalInfo.GetPublicExpenseTradingVolumeUnitPrice(1), "#,0"), String)
@@ -446,7 +448,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             '公費２
             If totalInfo.GetPublicExpenseTradingVolumeUnitPrice(2) <> 0 Then
                 '特定の割合（取引高）
-                lbl_TokuteiGRituKh2.Text = StyleInvoice.GetBasicInfo().GetBasicPublicExpense(2).GetBenefitRate().ToString()
+                If Not StyleInvoice.GetBasicInfo().GetBasicPublicExpense(2) Is Nothing Then
+                    lbl_TokuteiGRituKh2.Text = StyleInvoice.GetBasicInfo().GetBasicPublicExpense(2).GetBenefitRate().ToString()
+                End If
 
                 '公費単価２（取引高）
                 lbl_publicExpenseTradingVolumeUnitPrice2.Text = CType(Format(totalInfo.GetPublicExpenseTradingVolumeUnitPrice(2), "#,0"), String)
@@ -461,7 +465,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             '公費３
             If totalInfo.GetPublicExpenseTradingVolumeUnitPrice(3) <> 0 Then
                 '特定の割合（取引高）
-                lbl_TokuteiGRituKh3.Text = StyleInvoice.GetBasicInfo().GetBasicPublicExpense(3).GetBenefitRate().ToString()
+                If Not StyleInvoice.GetBasicInfo().GetBasicPublicExpense(3) Is Nothing Then
+                    lbl_TokuteiGRituKh3.Text = StyleInvoice.GetBasicInfo().GetBasicPublicExpense(3).GetBenefitRate().ToString()
+                End If
 
                 '公費単価３（取引高）
                 lbl_publicExpenseTradingVolumeUnitPrice3.Text = CType(Format(totalInfo.GetPublicExpenseTradingVolumeUnitPrice(3), "#,0"), String)
