@@ -771,6 +771,9 @@ Partial Public Class SyukeiShisetsuControl
 
             Catch ex As Exception
 
+                Me.StyleInvoice.RemoveDetailInfo(targetDetailInfo)
+                Throw
+
             End Try
 
         Else
