@@ -153,7 +153,7 @@ Partial Public Class SyukeiShisetsuControl
             cnt += 1
 
             '既に取得対象が存在すれば名称リストを取得
-            If facilityTypeSyoguksnList.Count >= cnt + 1 Then
+            If facilityTypeSyoguksnList.Count >= cnt + 1 AndAlso Me.GetSyoguksnSubName(serviceKindCode, facilityTypeSyoguksnList.Item(cnt)).Count > 0 Then
 
                 subName = Me.GetSyoguksnSubName(serviceKindCode, facilityTypeSyoguksnList.Item(cnt))
 

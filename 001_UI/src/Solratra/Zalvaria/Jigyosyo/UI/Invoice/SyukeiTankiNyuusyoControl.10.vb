@@ -106,7 +106,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
 
             '１件目
             nou += 1
-            If facilityTypeList.Count >= nou + 1 Then
+            If facilityTypeList.Count >= nou + 1 AndAlso GetSyoguksnSubName(kindCode, CStr(facilityTypeList(nou))).Count > 0 Then
                 Dim coulist2 As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(nou)))
                 Dim wklist2 As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(nou)))
                 If Not IsNothing(coulist2) Then
@@ -543,6 +543,8 @@ Partial Public Class SyukeiTankiNyuusyoControl
                 optStyleInvoice = CType(StyleInvoice, OptionStyleInvoice)
                 detailInfoList(no)(i) = optStyleInvoice.CalcSyoguksn(curTotalInfo, curDetailInfo)
             Catch ex As System.Exception
+                StyleInvoice.RemoveDetailInfo(curDetailInfo)
+                Throw
             End Try
         End If
         '処遇改善加算の組み合わせチェック
