@@ -64,8 +64,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             ' SetDataToControl2(i).
             For i As Integer = 0 To totalInfoList.Count - 1
 
-                If i > 15 Then
-                    spr_List.Sheets(0).AddRows(spr_List.Sheets(0).RowCount, 2)
+                If i > 14 Then
+                    spr_List.Sheets(0).AddRows(spr_List.Sheets(0).RowCount, 1)
                 End If
 
                 '総合事業：一覧の設定
