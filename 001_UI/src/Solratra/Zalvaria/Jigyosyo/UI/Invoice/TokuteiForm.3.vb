@@ -409,11 +409,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                 Exit Sub
             End If
 
-            ' 医療品目プレビューの行数が０でない場合処理を継続
-            If Me.spr_ServiceList_Sheet1.RowCount >= 1 Then
+            ' 特定請求リストの行数が０でない場合処理を継続
+            If Me.spr_TokuteiList_Sheet1.RowCount >= 1 Then
 
                 ' 選択行がなければ終了
-                If Me.spr_ServiceList_Sheet1.ActiveRowIndex < 0 Then
+                If Me.spr_TokuteiList_Sheet1.ActiveRowIndex < 0 Then
                     Exit Sub
                 End If
 
