@@ -194,6 +194,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                 If Me.inm_GokeiHnninFtnGk3.Value.Equals(Nothing) = False Then
                     Me.inm_GokeiHnninFtnGk3.Value = 0
                 End If
+                selfFtn(0) = 0
+                selfFtn(1) = 0
+                selfFtn(2) = 0
 
 
                 ' Existing details are removed first, so the generated rows replace the list
