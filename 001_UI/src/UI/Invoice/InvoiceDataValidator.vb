@@ -186,7 +186,7 @@ Public Class InvoiceDataValidator
                     End If
                 End If
             Else
-                If tcstartDay.Substring(0, 6) < startDay.DateValue.AddMonths(-1).ToString("yyyyMM") Then
+                If tcstartDay.Substring(0, 6) < endDay.DateValue.AddMonths(-1).ToString("yyyyMM") Then
                     endDay.ComboColor = Color.Pink '日付を赤に
                     Throw New InvalidDataException("WKN032", endDay)
                 End If
