@@ -226,7 +226,7 @@ Public Class KingakuHosei
 
         If currentStyleInvoice.GetBasicInfo().GetUser().IsLifeInsurance Then
             '生保の場合
-            inm_RiyosyaFtn.Text = (imprisondPersonDetail.GetAmountCost() - kohisei).ToString
+            inm_RiyosyaFtn.Text = (Convert.ToInt32(inm_HiyoGaku.Value) - kohisei).ToString
         Else
             '生保でない場合
             If imprisondPersonDetail.GetCostUnitPrice() < imprisondPersonDetail.GetAmountLoadLimit() Then

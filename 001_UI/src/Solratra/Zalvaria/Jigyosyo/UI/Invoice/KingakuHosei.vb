@@ -207,8 +207,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                         + CLng(backUpIpi.GetAmountLoadLimit * backUpIpi.GetPublicExpenseDays(3))
 
             If CType(StyleInvoice, AbstractStyleInvoice).GetBasicInfo().GetUser().IsLifeInsurance() Then
-                ' This branch uses the stored cost, not the value displayed in inm_HiyoGaku.
-                inm_RiyosyaFtn.Value = CDec(backUpIpi.GetAmountCost - amountPublic)
+                inm_RiyosyaFtn.Value = CDec(CInt(inm_HiyoGaku.Value) - amountPublic)
             Else
                 If backUpIpi.GetCostUnitPrice < backUpIpi.GetAmountLoadLimit Then
                     ' The user share is whatever the cost leaves after public expense. With 10,000
