@@ -105,10 +105,10 @@ Partial Public Class KinkyuForm
                 SetPageBottonMode()
 
                 ied_Tekiyo1.Focus()
+            Else
+                ' Runs only when the user declines the add.
+                ied_Syoubyou1.Focus()
             End If
-
-            ' Runs whether or not the user confirmed the add.
-            ied_Syoubyou1.Focus()
         Catch ex As InvalidDataException
             MessageBoxViewer.ShowDialog(ex.GetCode)
             If Not ex.GetControl Is Nothing Then

@@ -48,10 +48,10 @@ Partial Public Class KinkyuForm
                 '前後のページボタンのMODEを決める
                 SetPageBottonMode()
                 Me.ied_Tekiyo1.Focus()
+            Else
+                ' Runs only when the user declines the add.
+                Me.ied_Syoubyou1.Focus()
             End If
-            ' This runs whichever answer was given, so focus ends here, after the move to the
-            ' first summary line above.
-            Me.ied_Syoubyou1.Focus()
         Catch ex As InvalidDataException
             MessageBoxViewer.ShowDialog(ex.GetCode())
             ' An InvalidDataException may carry no control, so focus moves only when one was

@@ -135,9 +135,9 @@ Partial Public Class KinkyuSyoteiForm
 
                 SetPageBottonMode()
                 ied_Tekiyo1.Focus()
+            Else
+                ied_ShoteSyoubyou1.Focus()
             End If
-
-            ied_ShoteSyoubyou1.Focus()
 
         Catch ex As InvalidDataException
             MessageBoxViewer.ShowDialog(ex.GetCode)
