@@ -474,11 +474,10 @@ Namespace UI.Invoice
         End Sub
 
         Private Sub inm_Tokutei1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei1.TextChanged
-            ' Empty text does not trigger a recompute, so clearing one item field leaves the
-            ' public field holding the previous total. For example, items 100, 50 and 20 put "170"
-            ' in the public field; clearing the 50 still leaves "170" until another item field
-            ' gets a value.
-            If Not String.IsNullOrEmpty(inm_Tokutei1.Text) Then
+            ' Empty text set from code does not trigger a recompute, but a field the user clears
+            ' does. For example, items 100, 50 and 20 put "170" in the public field; clearing the
+            ' 50 changes it to "120".
+            If inm_Tokutei1.ContainsFocus OrElse Not String.IsNullOrEmpty(inm_Tokutei1.Text) Then
                 ' Copying happens only when exactly one 12 or 54 law number exists. The value is
                 ' written whether or not the public field is enabled, which is how the locked
                 ' field is filled. With two or more, nothing is copied and the public fields keep
@@ -515,7 +514,7 @@ Namespace UI.Invoice
         ''' </summary>
         Private Sub inm_Tokutei2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei2.TextChanged
 
-            If Not String.IsNullOrEmpty(inm_Tokutei2.Text) Then
+            If inm_Tokutei2.ContainsFocus OrElse Not String.IsNullOrEmpty(inm_Tokutei2.Text) Then
 
                 If IsOnlyLifePublicExpense() = True Then
                     If Not String.IsNullOrEmpty(lbl_Kouhi1.Text) Then
@@ -546,7 +545,7 @@ Namespace UI.Invoice
 
         Private Sub inm_Tokutei3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei3.TextChanged
 
-            If Not String.IsNullOrEmpty(inm_Tokutei3.Text) Then
+            If inm_Tokutei3.ContainsFocus OrElse Not String.IsNullOrEmpty(inm_Tokutei3.Text) Then
 
                 If IsOnlyLifePublicExpense() = True Then
                     If Not String.IsNullOrEmpty(lbl_Kouhi1.Text) Then
@@ -577,7 +576,7 @@ Namespace UI.Invoice
 
         Private Sub inm_Tokutei4_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei4.TextChanged
 
-            If Not String.IsNullOrEmpty(inm_Tokutei4.Text) Then
+            If inm_Tokutei4.ContainsFocus OrElse Not String.IsNullOrEmpty(inm_Tokutei4.Text) Then
 
                 If IsOnlyLifePublicExpense() = True Then
                     If Not String.IsNullOrEmpty(lbl_Kouhi1.Text) Then
@@ -610,7 +609,7 @@ Namespace UI.Invoice
 
         Private Sub inm_Tokutei5_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_Tokutei5.TextChanged
 
-            If Not String.IsNullOrEmpty(inm_Tokutei5.Text) Then
+            If inm_Tokutei5.ContainsFocus OrElse Not String.IsNullOrEmpty(inm_Tokutei5.Text) Then
 
                 If IsOnlyLifePublicExpense() = True Then
                     If Not String.IsNullOrEmpty(lbl_Kouhi1.Text) Then
