@@ -106,12 +106,17 @@ Partial Public Class MeisaiControl
                 End If
             End If
         Else
-            ' Other styles look up the regular care-service master by the service month. This
-            ' result is used below without the Nothing check the style "27" branch has.
+            ' Other styles look up the regular care-service master by the service month. A code
+            ' that is not found raises WKW071, as in the style "27" branch.
             objService = dc.GetCareService(Me.imsk_ServiceCode.Text.Substring(0, 2), _
                                            Me.imsk_ServiceCode.Text.Substring(3, 4), _
                                            Util.DateUtil.ToDominicalDate(Util.DateUtil.ToJapaneseMonth( _
                                                styleInvoice.GetBasicInfo.GetServiceYmm), True))
+            If objService Is Nothing Then
+                Dim argumentKey(0) As String
+                argumentKey(0) = Me.imsk_ServiceCode.Text
+                Throw New InvalidDataException("WKW071", argumentKey)
+            End If
         End If
 
 
@@ -530,16 +535,16 @@ Partial Public Class MeisaiControl
                     AndAlso objService.GetSearchConfiguration().GetAreaivision() <> "2" _
                     AndAlso objService.GetSearchConfiguration().GetSybsgsn() <> "2" _
                     AndAlso objService.GetSearchConfiguration().GetSmbldgsn() <> "2") _
-                    OrElse (objService.GetSearchConfiguration().GetKansenTiaou() <> "2" _
-                    OrElse objService.GetSearchConfiguration().GetTokuteiV() <> "2" _
-                    OrElse objService.GetSearchConfiguration().GetKaigoKansenTokurei() <> "2" _
-                    OrElse objService.GetSearchConfiguration().GetIkouMitei() <> "1" _
-                    OrElse objService.GetSearchConfiguration().GetSeikatuRiha() <> "2" _
-                    OrElse objService.GetSearchConfiguration().GetKaigoKsyouService() <> "2" _
-                    OrElse objService.GetSearchConfiguration().GetKaigoSatelliteTaisei() <> "2" _
-                    OrElse (objService.GetSearchConfiguration().GetKaigoGyomuKeikakuMisakutei() <> "2" _
-                    AndAlso (CType(objService, Business.Master.TO.Service).GetServiceKindCode() <> "17" _
-                    OrElse CType(objService, Business.Master.TO.Service).GetServiceKindCode() <> "67"))) Then
+                    AndAlso (objService.GetSearchConfiguration().GetKansenTiaou() <> "2" _
+                    AndAlso objService.GetSearchConfiguration().GetTokuteiV() <> "2" _
+                    AndAlso objService.GetSearchConfiguration().GetKaigoKansenTokurei() <> "2" _
+                    AndAlso objService.GetSearchConfiguration().GetIkouMitei() <> "1" _
+                    AndAlso objService.GetSearchConfiguration().GetSeikatuRiha() <> "2" _
+                    AndAlso objService.GetSearchConfiguration().GetKaigoKsyouService() <> "2" _
+                    AndAlso objService.GetSearchConfiguration().GetKaigoSatelliteTaisei() <> "2" _
+                    AndAlso (objService.GetSearchConfiguration().GetKaigoGyomuKeikakuMisakutei() <> "2" _
+                    OrElse (CType(objService, Business.Master.TO.Service).GetServiceKindCode() <> "17" _
+                    AndAlso CType(objService, Business.Master.TO.Service).GetServiceKindCode() <> "67"))) Then
                     '単位数(公費1) + 単位数(公費2) + 単位数(公費3) <= サービス提供件数
                     InvoiceDataValidator.CheckPublicExpenseCountWithLifeInsurance( _
                                         Me.inm_PublicExpenseCount1, Me.inm_PublicExpenseCount2, _

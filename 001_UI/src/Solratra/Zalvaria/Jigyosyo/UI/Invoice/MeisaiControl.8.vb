@@ -94,11 +94,15 @@ Partial Public Class MeisaiControl
             End If
         Else
             ' Styles other than "27" look up the care service by the service month converted
-            ' through DateUtil, with no insurer-specific fallback.
+            ' through DateUtil, with no insurer-specific fallback. A code that is not found raises
+            ' W071, as in the style "27" branch.
             loginOffice = dc.GetCareService(Me.imsk_ServiceCode.Text.Substring(0, 2),
                                                                       Me.imsk_ServiceCode.Text.Substring(3, 4),
                                                                       DateUtil.ToDominicalDate(DateUtil.ToJapaneseMonth(styleInvoice.GetBasicInfo().GetServiceYmm), True))
-
+            If loginOffice Is Nothing Then
+                args(0) = Me.imsk_ServiceCode.Text
+                Throw New InvalidDataException("W071", args)
+            End If
 
         End If
 
