@@ -477,10 +477,9 @@ Partial Public Class MeisaiControl
 
         For index As Integer = 0 To Me.spr_MeisaiList.RowCount - 1
 
-            ' Counting stops at the first hidden row, so any visible row placed after a hidden one
-            ' is not counted.
+            ' Hidden rows are skipped, so every visible row is counted wherever it is placed.
             If Me.spr_MeisaiList.Rows(index).Visible = False Then
-                Exit For
+                Continue For
             Else
                 currentRowCount += 1
             End If

@@ -563,11 +563,10 @@ DO_NOTHING3:
     Private Sub SetRowCount()
         Dim rowCount As Integer = 0
 
-        ' Counting stops at the first hidden row, so the count is only the run of visible rows
-        ' from the top of the grid; visible rows after a hidden one are not counted.
+        ' Hidden rows are skipped, so every visible row is counted wherever it is placed.
         For index As Integer = 0 To Me.spr_MeisaiList_Sheet1.RowCount - 1
             If Not spr_MeisaiList_Sheet1.Rows(index).Visible Then
-                Exit For
+                Continue For
             End If
             rowCount += 1
         Next
