@@ -56,7 +56,7 @@ Partial Public Class MeisaiControl
         End If
 
         'サービス項目
-        If careService.GetSearchConfiguration.GetSpecialAreaAdder.Equals("2") = False AndAlso _
+        If Not IsNothing(careService) AndAlso (careService.GetSearchConfiguration.GetSpecialAreaAdder.Equals("2") = False AndAlso _
            careService.GetSearchConfiguration.GetOfficedivision.Equals("2") = False AndAlso _
            careService.GetSearchConfiguration.GetScaledivision.Equals("2") = False AndAlso _
            careService.GetSearchConfiguration.GetAreaivision.Equals("2") = False AndAlso _
@@ -70,7 +70,7 @@ Partial Public Class MeisaiControl
            careService.GetSearchConfiguration.GetKaigoKsyouService.Equals("2") = False AndAlso _
            careService.GetSearchConfiguration.GetKaigoSatelliteTaisei.Equals("2") = False OrElse _
            (careService.GetServiceKindCode.Equals("17") = True AndAlso careService.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") = False) OrElse _
-           (careService.GetServiceKindCode.Equals("67") = True AndAlso careService.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") = False) Then
+           (careService.GetServiceKindCode.Equals("67") = True AndAlso careService.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") = False)) Then
 
             Me.lbl_IHeader1.BackColor = Color.Lime
             Me.lbl_IHeader1.Font = New Font("ＭＳ ゴシック", 9.75, FontStyle.Bold)
@@ -128,6 +128,7 @@ Partial Public Class MeisaiControl
 
         '明細日付
         If Me.imsk_RecapitulationDate.Enabled = True AndAlso Not Me.styleInvoice.GetBasicInfo.GetStyleNo.Equals("27") _
+            AndAlso Not IsNothing(careService) _
             AndAlso (Not ("23".Equals(careService.GetServiceKindCode) AndAlso Me.styleInvoice.GetBasicInfo.GetStyleNo.Equals("06")) _
                 AndAlso Not ("26".Equals(careService.GetServiceKindCode) AndAlso Me.styleInvoice.GetBasicInfo.GetStyleNo.Equals("17")) _
                 OrElse Not String.Empty.Equals(careService.GetRemarksCondition)) _
@@ -145,7 +146,7 @@ Partial Public Class MeisaiControl
         If Me.icmb_TasyoSitsuReason.Enabled = True = True Then
             ' When the remarks condition is "19", the label stays plain even when the combo box is
             ' enabled.
-            If "19".Equals(careService.GetRemarksCondition) = False Then
+            If IsNothing(careService) OrElse "19".Equals(careService.GetRemarksCondition) = False Then
                 Me.lbl_TasyoSitsuReason.BackColor = Color.Lime
                 Me.lbl_TasyoSitsuReason.Font = New Font("ＭＳ ゴシック", 9.75, FontStyle.Bold)
             Else
@@ -224,7 +225,7 @@ Partial Public Class MeisaiControl
             End If
             ' Same highlight rule as in SetLabelColor, including the AndAlso/OrElse grouping; both
             ' copies must change together.
-            If careService.GetSearchConfiguration.GetSpecialAreaAdder.Equals("2") = False AndAlso _
+            If Not IsNothing(careService) AndAlso (careService.GetSearchConfiguration.GetSpecialAreaAdder.Equals("2") = False AndAlso _
                careService.GetSearchConfiguration.GetOfficedivision.Equals("2") = False AndAlso _
                careService.GetSearchConfiguration.GetScaledivision.Equals("2") = False AndAlso _
                careService.GetSearchConfiguration.GetAreaivision.Equals("2") = False AndAlso _
@@ -238,7 +239,7 @@ Partial Public Class MeisaiControl
                careService.GetSearchConfiguration.GetKaigoKsyouService.Equals("2") = False AndAlso _
                careService.GetSearchConfiguration.GetKaigoSatelliteTaisei.Equals("2") = False OrElse _
                (careService.GetServiceKindCode.Equals("17") = True AndAlso careService.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") = False) OrElse _
-               (careService.GetServiceKindCode.Equals("67") = True AndAlso careService.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") = False) Then
+               (careService.GetServiceKindCode.Equals("67") = True AndAlso careService.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") = False)) Then
 
                 Me.lbl_IHeader1.BackColor = Color.Lime
                 Me.lbl_IHeader1.Font = New Font("ＭＳ ゴシック", 9.75, FontStyle.Bold)
