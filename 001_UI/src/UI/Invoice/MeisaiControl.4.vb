@@ -424,10 +424,11 @@ Partial Public Class MeisaiControl
                          AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetSeikatuRiha.Equals("0") _
                          AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoKsyouService.Equals("0") _
                          AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoSatelliteTaisei.Equals("0") _
-                         AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("0") _
-                         AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") Then
+                         AndAlso (DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("0") _
+                         OrElse DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2")) Then
                         'Fix 暴発対応
-                        If "17".Equals(mei.GetServiceKindCode) = False OrElse "67".Equals(mei.GetServiceKindCode) = False Then
+                        If DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("0") _
+                            OrElse ("17".Equals(mei.GetCareService().GetServiceKindCode()) = False AndAlso "67".Equals(mei.GetCareService().GetServiceKindCode()) = False) Then
                             strKey.Append("E")
                         End If
                     End If
