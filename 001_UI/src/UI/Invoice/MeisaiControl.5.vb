@@ -94,6 +94,9 @@ Partial Public Class MeisaiControl
     ''' ﾌｫｰｶｽ脱落イベント
     ''' </summary>
     Private Sub inm_UnitAge_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles inm_UnitAge.LostFocus
+        If imsk_ServiceCode.Text.Length < 7 Then
+            Exit Sub
+        End If
         Dim dataController As New Controller.Invoice.DataController
         Dim fieldErrors(0) As String
 
@@ -104,9 +107,8 @@ Partial Public Class MeisaiControl
             Dim hokensyaCD As String = String.Empty
             hokensyaCD = GetSSHokensyaCD()
             ' The service code text is read as two characters, one skipped position, then four
-            ' characters. With fewer than seven characters Substring throws
-            ' ArgumentOutOfRangeException, so the mask must be complete before focus leaves the
-            ' field.
+            ' characters. With fewer than seven characters the handler returns before this
+            ' lookup.
             careService = CType(dataController.GetEnterpriseService(imsk_ServiceCode.Text.Substring(0, 2), imsk_ServiceCode.Text.Substring(3, 4), styleInvoice.GetBasicInfo.GetServiceYmm, hokensyaCD), Business.Master.TO.EnterpriseService)
             If IsNothing(careService) Then
                 ' When nothing is found for the code from GetSSHokensyaCD, the lookup is retried
@@ -446,13 +448,13 @@ Partial Public Class MeisaiControl
                         ' casts throw InvalidCastException.
                         If IsWelfareTool(CType(CType(careService, Service).GetServiceKindCode, String), CType(CType(careService, Service).GetServiceItemCode(), String), styleInvoice.GetBasicInfo.GetServiceYmm) Then
                             If inm_PublicExpenseServiceUnitage1.Enabled Then
-                                ' Math.Round with no mode argument rounds a half to the nearest
-                                ' even number, so a quotient of 2.5 becomes 2 and 3.5 becomes 4.
+                                ' Math.Round with MidpointRounding.AwayFromZero rounds a half up,
+                                ' so a quotient of 2.5 becomes 3 and 3.5 becomes 4.
                                 ' The / operator on the two integers yields a Double, so the
                                 ' division is not truncated before the multiplication. Example:
                                 ' unit amount 1000, service count 4 and public count 3 give 1000 /
                                 ' 4 × 3 = 750.
-                                inm_PublicExpenseServiceUnitage1.Text = Math.Round(CType(Convert.ToInt32(inm_UnitAge.Value) / Convert.ToInt32(inm_ServiceCount.Value) * Convert.ToInt32(inm_PublicExpenseCount1.Value), Double))
+                                inm_PublicExpenseServiceUnitage1.Text = Math.Round(CType(Convert.ToInt32(inm_UnitAge.Value) / Convert.ToInt32(inm_ServiceCount.Value) * Convert.ToInt32(inm_PublicExpenseCount1.Value), Double), MidpointRounding.AwayFromZero)
                             End If
                         End If
                     End If
@@ -499,7 +501,7 @@ Partial Public Class MeisaiControl
                                 ' The value is recomputed on every key release, so it follows each
                                 ' digit as it is typed. Typing 1 and then 2 writes the result for
                                 ' 1 first and then the result for 12.
-                                inm_PublicExpenseServiceUnitage2.Text = Math.Round(CType(Convert.ToInt32(inm_UnitAge.Value) / Convert.ToInt32(inm_ServiceCount.Value) * Convert.ToInt32(inm_PublicExpenseCount2.Value), Double))
+                                inm_PublicExpenseServiceUnitage2.Text = Math.Round(CType(Convert.ToInt32(inm_UnitAge.Value) / Convert.ToInt32(inm_ServiceCount.Value) * Convert.ToInt32(inm_PublicExpenseCount2.Value), Double), MidpointRounding.AwayFromZero)
                             End If
                         End If
                     End If

@@ -75,8 +75,8 @@ Namespace UI.Invoice
                inm_PublicExpenseServiceUnitage3.Enabled Then
                 ' Units per service times public count, rounded. For example, 1000 units over 3
                 ' services with 2 public gives 1000 / 3 * 2 = 666.67, shown as 667. Math.Round
-                ' rounds halves to even, so 5 / 2 * 1 = 2.5 becomes 2.
-                inm_PublicExpenseServiceUnitage3.Text = CStr(Math.Round(CInt(inm_UnitAge.Value) / CInt(inm_ServiceCount.Value) * CInt(inm_PublicExpenseCount3.Value)))
+                ' rounds halves up, so 5 / 2 * 1 = 2.5 becomes 3.
+                inm_PublicExpenseServiceUnitage3.Text = CStr(Math.Round(CInt(inm_UnitAge.Value) / CInt(inm_ServiceCount.Value) * CInt(inm_PublicExpenseCount3.Value), MidpointRounding.AwayFromZero))
             End If
         End Sub
 

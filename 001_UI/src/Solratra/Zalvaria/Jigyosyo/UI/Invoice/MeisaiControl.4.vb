@@ -44,15 +44,17 @@ Partial Public Class MeisaiControl
     End Sub
 
     Private Sub inm_UnitAge_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles inm_UnitAge.LostFocus
+        If Me.imsk_ServiceCode.Text.Length < 7 Then
+            Exit Sub
+        End If
         Dim controller As DataController = New DataController
         Dim careService As CareService
 
         If "27" = Me.styleInvoice.GetBasicInfo.GetStyleNo() Then
             Dim SSHokensyaCD As String = String.Empty
             SSHokensyaCD = GetSSHokensyaCD()
-            ' The service code text must hold at least 7 characters. Two characters are read,
-            ' index 2 is skipped, then four are read, and shorter text throws
-            ' ArgumentOutOfRangeException. Style 27 looks up by the insurer code first.
+            ' Two characters of the service code are read, index 2 is skipped, then four are
+            ' read; shorter text returns above. Style 27 looks up by the insurer code first.
             careService = CType(controller.GetEnterpriseService( _
                                     Me.imsk_ServiceCode.Text.Substring(0, 2), _
                                     Me.imsk_ServiceCode.Text.Substring(3, 4), _
@@ -281,9 +283,9 @@ Partial Public Class MeisaiControl
             If IsWelfareTool(careService.GetServiceKindCode(), careService.GetServiceItemCode(), Me.styleInvoice.GetBasicInfo.GetServiceYmm()) _
                 AndAlso Me.inm_PublicExpenseServiceUnitage1.Enabled Then
                 ' The units are split in proportion to the public-expense days, and Math.Round
-                ' rounds half to even. For example 1200 / 30 * 10 = 400, and 5 / 2 * 1 = 2.5
-                ' rounds to 2.
-                Me.inm_PublicExpenseServiceUnitage1.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount1.Value))
+                ' rounds half up. For example 1200 / 30 * 10 = 400, and 5 / 2 * 1 = 2.5
+                ' rounds to 3.
+                Me.inm_PublicExpenseServiceUnitage1.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount1.Value), MidpointRounding.AwayFromZero)
             End If
         End If
     End Sub
@@ -337,8 +339,8 @@ Partial Public Class MeisaiControl
             If IsWelfareTool(careService.GetServiceKindCode(), careService.GetServiceItemCode(), Me.styleInvoice.GetBasicInfo.GetServiceYmm()) _
                 AndAlso Me.inm_PublicExpenseServiceUnitage2.Enabled Then
                 ' The units are split in proportion to the days, for example 1200 / 30 * 10 = 400.
-                ' Math.Round rounds half to even.
-                Me.inm_PublicExpenseServiceUnitage2.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount2.Value))
+                ' Math.Round rounds half up.
+                Me.inm_PublicExpenseServiceUnitage2.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount2.Value), MidpointRounding.AwayFromZero)
             End If
         End If
     End Sub
@@ -392,8 +394,8 @@ Partial Public Class MeisaiControl
             If IsWelfareTool(careService.GetServiceKindCode(), careService.GetServiceItemCode(), Me.styleInvoice.GetBasicInfo.GetServiceYmm()) _
                 AndAlso Me.inm_PublicExpenseServiceUnitage3.Enabled Then
                 ' The units are split in proportion to the days, for example 1200 / 30 * 10 = 400.
-                ' Math.Round rounds half to even.
-                Me.inm_PublicExpenseServiceUnitage3.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount3.Value))
+                ' Math.Round rounds half up.
+                Me.inm_PublicExpenseServiceUnitage3.Value = Math.Round(CDec(Me.inm_UnitAge.Value / Me.inm_ServiceCount.Value * Me.inm_PublicExpenseCount3.Value), MidpointRounding.AwayFromZero)
             End If
         End If
     End Sub
