@@ -160,8 +160,8 @@ Namespace UI.Invoice
                 For i As Integer = 0 To list.Count - 1
                     Dim juki As UserJusyochi = CType(list.Item(i), UserJusyochi)
                     Dim name As String = juki.GetSSHokensyaCD & "：" & juki.GetHokensyaName
-                    Me.cmb_ShisetsuInsurance.Items.Add(name)
-                    Me.cmb_ShisetsuInsurance.SubItems.Add(i + 1, juki.GetSSHokensyaCD)
+                    Dim itemKey As Integer = Me.cmb_ShisetsuInsurance.Items.Add(name)
+                    Me.cmb_ShisetsuInsurance.SubItems.Add(itemKey, juki.GetSSHokensyaCD)
                 Next
 
                 ' 参照モード、或いは住所地特例に設定保険者情報が設定されていない場合、使用不可にする
@@ -337,7 +337,7 @@ Namespace UI.Invoice
                 Me.cmb_ShisetsuInsurance.Enabled = addressInsuranceNoFlag
                 Me.btn_RetrievalButton.Enabled = True
                 Me.chk_Jyushothi.Enabled = addressInsuranceNoFlag
-                If Me.chk_Jyushothi.Checked Then
+                If addressInsuranceNoFlag AndAlso Me.chk_Jyushothi.Checked Then
                     Me.cmb_ShisetsuInsurance.Enabled = True
                 Else
                     Me.cmb_ShisetsuInsurance.Enabled = False
