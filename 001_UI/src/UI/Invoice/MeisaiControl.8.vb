@@ -407,7 +407,7 @@ Namespace UI.Invoice
 
                 Dim officeNo As String = GetOffice.GetOfficeNo
 
-                Dim serviceForm As New MeisaiServiceForm()
+                Using serviceForm As New MeisaiServiceForm()
 
                 ' A fresh empty condition is used only while serviceFirstFlg is True. Otherwise
                 ' the saved condition for this office is loaded.
@@ -420,9 +420,8 @@ Namespace UI.Invoice
 
                 If Me.chk_Jyushothi.Enabled Then
                     Dim itmShisetsuInsurance As String = cmb_ShisetsuInsurance.Text
-                    ' The flag is taken from whether the box is enabled, not whether it is
-                    ' checked.
-                    Me.optionCondition.SetJyushothiCheck(Me.chk_Jyushothi.Enabled)
+                    ' The flag is taken from whether the box is checked.
+                    Me.optionCondition.SetJyushothiCheck(Me.chk_Jyushothi.Checked)
 
 
                     If cmb_ShisetsuInsurance.SelectedItem IsNot Nothing AndAlso _
@@ -494,6 +493,7 @@ Namespace UI.Invoice
                     Me.serviceFirstFlg = False
                     Me.imsk_ServiceCode.Focus()
                 End If
+                End Using
 
             Catch ive As InvalidDataException
                 ' Shows the message for the code and its parameters. Focus moves only when the

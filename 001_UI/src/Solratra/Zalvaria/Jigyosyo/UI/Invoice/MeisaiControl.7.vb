@@ -346,11 +346,12 @@ Partial Public Class MeisaiControl
         searchCondition = LoadServiceMasterSearchCondition(ofcNo, selectedServiceKind.GetServiceKindCode(), styleInvoice.GetBasicInfo().GetServiceYmm())
 
 
-        Dim serviceForm As New MeisaiServiceForm
         Dim ret As DialogResult
 
         'サービスフォームモーダル
-        ret = serviceForm.ShowDialog(Me, styleInvoice.GetBasicInfo(), GetSelectedServiceKind(), optionCondition, searchCondition)
+        Using serviceForm As New MeisaiServiceForm
+            ret = serviceForm.ShowDialog(Me, styleInvoice.GetBasicInfo(), GetSelectedServiceKind(), optionCondition, searchCondition)
+        End Using
 
         If ret = DialogResult.OK Then
             'マスタの主コードをリストにセットする
