@@ -111,7 +111,7 @@ Partial Public Class MeisaiControl
 
             If imsk_ServiceCode.Enabled = True Then
                 ' Service codes starting "17" or "67" label the column "単位数". All others use "単位".
-                Select Case imsk_ServiceCode.Text.Substring(0, 2)
+                Select Case Microsoft.VisualBasic.Strings.Left(imsk_ServiceCode.Text, 2)
                     Case "17", "67"
                         lbl_IHeader1.Text = "単位数"
                     Case Else
