@@ -197,6 +197,7 @@ Partial Public Class MeisaiControl
                     lbl_sumksijkn.Text = String.Empty
                 Else
                     '取得した一覧よりレセプト上に表示したい摘要を取得する
+                    lbl_sumksijkn.Text = String.Empty
                     For Each aryService As Business.ControlMaster.TO.CodeName In sumteki
 
                         '摘要区分が一致する場合にセットした値を取得
