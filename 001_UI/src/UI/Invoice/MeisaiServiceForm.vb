@@ -140,14 +140,14 @@ Namespace UI.Invoice
                 If Me.basicInfo.GetStyleNo().Equals("27") Then
                     Select Case DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetCode()
                         Case "06", "12", "13", "21", "22", "23", "24", "25"
-                            Me.icmb_State.Items.Add(DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetName())
-                            Me.icmb_State.SubItems.Add(CInt(i + 1), DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetCode())
+                            Dim iState = Me.icmb_State.Items.Add(DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetName())
+                            Me.icmb_State.SubItems.Add(iState, DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetCode())
                     End Select
                 Else
                     If Not DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetCode().Equals("06") Then
                         '要介護度「委託」がある場合、サービスマスタには委託のレコードはないため、ドロップダウンに追加しない
-                        Me.icmb_State.Items.Add(DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetName())
-                        Me.icmb_State.SubItems.Add(i, DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetCode())
+                        Dim iState = Me.icmb_State.Items.Add(DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetName())
+                        Me.icmb_State.SubItems.Add(iState, DirectCast(careStates(i), Business.ControlMaster.TO.CodeName).GetCode())
                     End If
                 End If
             Next
@@ -726,6 +726,7 @@ Namespace UI.Invoice
             Me.spr_List.AutoResizeColumn(9, DataGridViewAutoSizeColumnMode.AllCells)
 
             ' The count is the number of filled rows, which excludes skipped flagged services.
+            spr_List.RowCount = num
             Me.lbl_Kensu.Text = Format(num, "#,##0") & "件"
         End Sub
 
@@ -745,7 +746,7 @@ Namespace UI.Invoice
                 calcUnit = CStr(icmb_Tani.SubItems.Item(icmb_Tani.SelectedIndex))
             End If
             Dim externalServiceKindCode As String = String.Empty
-            If icmb_ExternalService.Items.Count > 1 AndAlso icmb_ExternalService.SelectedIndex <> -1 Then
+            If icmb_ExternalService.Items.Count > 1 AndAlso icmb_ExternalService.SelectedIndex <> -1 AndAlso Not icmb_ExternalService.SubItems.Item(icmb_ExternalService.SelectedIndex).Equals(String.Empty) Then
                 externalServiceKindCode = DirectCast(icmb_ExternalService.SubItems.Item(icmb_ExternalService.SelectedIndex), Business.Master.TO.ServiceKind).GetServiceKindCode
             End If
             Dim onlyKagensan As Boolean = Me.chk_Kagensan.Checked
