@@ -131,9 +131,9 @@ Partial Public Class RiyousyaControl
             '選択可能な様式が１つの時は、表示のみ
             'それ以上の場合、コンボボックス表示して選択可能とする
             If to_List.Count = 0 Then
-                ' With no usable style for the month, this exception is caught below without a
-                ' message. The care level list, the insurer list, SetInfo and SetControl are then
-                ' skipped.
+                ' With no usable style for the month, this exception is caught below and its
+                ' message is shown. The care level list, the insurer list, SetInfo and SetControl
+                ' are then skipped.
                 Throw New InvalidDataException("WKW085")
             ElseIf to_List.Count > 1 Then
 
@@ -216,7 +216,12 @@ Partial Public Class RiyousyaControl
             End If
 
         Catch ex As InvalidDataException
+            MessageBoxViewer.ShowDialog(ex.GetCode())
+            If Not (ex.GetControl Is Nothing) Then
+                ex.GetControl.Focus()
+            End If
         Catch ex As Business.BusinessException
+            MessageBoxViewer.ShowErrorDialog(ex)
             '実行時エラーだった場合
         Finally
             waitDialog.Close()
