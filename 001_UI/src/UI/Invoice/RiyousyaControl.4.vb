@@ -448,10 +448,12 @@ Partial Public Class RiyousyaControl
             If e1.GetControl() IsNot Nothing Then
                 e1.GetControl().Focus()
             End If
+            eventCtl = True
             Return
 
         Catch ex As BusinessException
             MessageBoxViewer.ShowErrorDialog(ex)
+            eventCtl = True
             Return
 
         Finally
