@@ -214,12 +214,12 @@ Partial Public Class RiyousyaControl
 
             ' Clears the old list only when it is a separate filtered copy. Clearing it while it
             ' is searchUsers would empty the cached list as well.
-            If Me.currentUsers IsNot Me.searchUsers Then
+            If Me.currentUsers IsNot Nothing AndAlso Me.currentUsers IsNot Me.searchUsers Then
                 Me.currentUsers.Clear()
             End If
             Me.currentUsers = creationUserList
         Else
-            If Me.currentUsers IsNot Me.searchUsers Then
+            If Me.currentUsers IsNot Nothing AndAlso Me.currentUsers IsNot Me.searchUsers Then
                 Me.currentUsers.Clear()
             End If
             Me.currentUsers = Me.searchUsers
