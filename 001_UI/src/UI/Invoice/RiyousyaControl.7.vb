@@ -99,12 +99,12 @@ Partial Public Class RiyousyaControl
             Diaperlist = styleInvoice.GetResidenceDetailInfoList()
 
             ' Only OptionStyleInvoice supplies inpatient rows; for other types the cast throws,
-            ' the exception is swallowed and Inpatientlist keeps its current contents.
+            ' the exception is swallowed and Inpatientlist is left empty.
             Try
                 'スタイル３のみ呼ばれる（入院患者取得）
                 Inpatientlist = DirectCast(styleInvoice, Business.Invoice.OptionStyleInvoice).GetImprisonedPersonDetailList()
             Catch ex As Exception
-
+                Inpatientlist = New ArrayList()
             End Try
 
             ' The first 14 detail rows, 5 diaper rows and 6 inpatient rows fit on the base sheet;

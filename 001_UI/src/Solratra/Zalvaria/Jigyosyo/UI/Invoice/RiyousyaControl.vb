@@ -1252,7 +1252,7 @@ Public Class RiyousyaControl
                 optionStyle = CType(invoice, OptionStyleInvoice)
                 imprisonedPersonInfoList = optionStyle.GetImprisonedPersonDetailList()
             Catch ex As Exception
-
+                imprisonedPersonInfoList = New ArrayList()
             End Try
 
 
