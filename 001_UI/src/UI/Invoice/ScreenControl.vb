@@ -298,6 +298,7 @@ Implements IMenuClosingHandler
         Next
 
         CType(screens(currentIndex), RiyousyaControl).Show()
+        cancelFlag = True
     End Sub
 
     Private officeNo As String
