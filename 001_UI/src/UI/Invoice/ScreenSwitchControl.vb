@@ -342,6 +342,7 @@ Public Class ScreenSwitchControl
                 Me.btn_End.Visible = False
 
                 '次ページ活性にする
+                Me.btn_Next.Visible = True
                 Me.btn_Next.Enabled = True
 
                 '次ページ名
@@ -384,6 +385,7 @@ Public Class ScreenSwitchControl
                 Me.btn_End.Visible = False
 
                 '次ページ
+                Me.btn_Next.Visible = True
                 Me.btn_Next.Enabled = True
                 Me.btn_Next.Text = "   集計情報へ進む"
 
@@ -446,6 +448,7 @@ Public Class ScreenSwitchControl
                         'カスタムボタン（緊急時・特別療養ボタン）の表示は基本は緊急時、特別療養の表示があり、個別で表示制御を行う
                         Me.btn_Kinkyu.Visible = True           '緊急時情報
                         Me.btn_Kinkyu.Enabled = True           '緊急時情報にEnable制御はない
+                        Me.btn_Kinkyu.Text = "緊急時情報"
                         Me.btn_Tokutei.Visible = True          '特別療養費
                         Me.btn_Tokutei.Enabled = True          '特別療養費にEnable制御はない
                         Me.btn_Tokutei.Text = "特別療養情報"   '特別療養費に名称表示は特別療養情報にする
@@ -464,6 +467,7 @@ Public Class ScreenSwitchControl
                         'カスタムボタン（緊急時・特別療養ボタン）の表示は基本は緊急時、特別療養の表示があり、個別で表示制御を行う
                         Me.btn_Kinkyu.Visible = True           '緊急時情報
                         Me.btn_Kinkyu.Enabled = True           '緊急時情報にEnable制御はない
+                        Me.btn_Kinkyu.Text = "緊急時情報"
                         Me.btn_Tokutei.Visible = True          '特別療養費
                         Me.btn_Tokutei.Enabled = True          '特別療養費にEnable制御はない
                         Me.btn_Tokutei.Text = "特別診療情報"   '特別療養費に名称表示は特別診療情報にする
@@ -479,8 +483,8 @@ Public Class ScreenSwitchControl
                         'カスタムボタン（緊急時・特別療養ボタン）の表示は基本は緊急時、特別療養の表示があり、個別で表示制御を行う
                         Me.btn_Kinkyu.Visible = True            '緊急時情報
                         Me.btn_Kinkyu.Enabled = True            '緊急時情報にEnable制御はない
-                        ' btn_Kinkyu.Text is only assigned for forms "09", "31" and "10". For "05"
-                        ' and "29" the button shows whatever text it last had.
+                        ' btn_Kinkyu.Text is assigned in every case that shows the button, so it
+                        ' never keeps text from an earlier form.
                         Me.btn_Kinkyu.Text = "所定疾患等情報"   '緊急時情報に名称表示は所定疾患等情報にする
                         Me.btn_Tokutei.Visible = True           '特別療養費
                         Me.btn_Tokutei.Enabled = True           '特別療養費にEnable制御はない
