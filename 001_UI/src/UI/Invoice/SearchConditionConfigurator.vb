@@ -21,6 +21,15 @@ Namespace UI.Invoice
             Return targetNode.InnerText
         End Function
 
+        Private Function GetOrCreateChild(serviceKindNode As Xml.XmlNode, childName As String) As Xml.XmlElement
+            Dim child As Xml.XmlElement = serviceKindNode.Item(childName)
+            If child Is Nothing Then
+                child = serviceKindNode.OwnerDocument.CreateElement(childName)
+                serviceKindNode.AppendChild(child)
+            End If
+            Return child
+        End Function
+
         Private Sub CreateSaveDirectory()
             Util.IO.FileManipulator.CreateFolder(savingDirectoryPath)
         End Sub
@@ -60,7 +69,7 @@ Namespace UI.Invoice
             Dim newServiceKindElement As Xml.XmlElement = document.CreateElement("office-no")
             newServiceKindElement.SetAttribute("code", officeNo)
 
-            ' Saving sets each of these nine children by name and expects every one to exist, so
+            ' Saving sets each of these nine children by name and adds any that are missing, so
             ' the names here must match SetSearchCondition exactly, including case.
             Dim serviceCode = document.CreateElement("service-Code")
             Dim serviceKindCode As Xml.XmlElement = document.CreateElement("service-kindCode")
@@ -106,20 +115,20 @@ Namespace UI.Invoice
 
 
         Private Sub SetSearchCondition(serviceKindNode As Xml.XmlNode, optionSearchCondition As Business.Master.TO.ServiceMasterOptionSearchCondition)
-            serviceKindNode.Item("service-Code").InnerText = optionSearchCondition.GetServiceCode
-            serviceKindNode.Item("service-kindCode").InnerText = optionSearchCondition.GetServiceKindCode()
-            serviceKindNode.Item("shisetsu-insurance").InnerText = optionSearchCondition.GetShisetsuInsurance()
-            serviceKindNode.Item("careState-code").InnerText = optionSearchCondition.GetCareStateCode()
-            serviceKindNode.Item("service-name").InnerText = optionSearchCondition.GetServiceName()
-            serviceKindNode.Item("unitage").InnerText = optionSearchCondition.GetUnitage()
-            serviceKindNode.Item("calcUnit").InnerText = optionSearchCondition.GetCalcUnit()
-            serviceKindNode.Item("external-serviceKindCode").InnerText = optionSearchCondition.GetExternalServiceKindCode()
+            GetOrCreateChild(serviceKindNode, "service-Code").InnerText = optionSearchCondition.GetServiceCode
+            GetOrCreateChild(serviceKindNode, "service-kindCode").InnerText = optionSearchCondition.GetServiceKindCode()
+            GetOrCreateChild(serviceKindNode, "shisetsu-insurance").InnerText = optionSearchCondition.GetShisetsuInsurance()
+            GetOrCreateChild(serviceKindNode, "careState-code").InnerText = optionSearchCondition.GetCareStateCode()
+            GetOrCreateChild(serviceKindNode, "service-name").InnerText = optionSearchCondition.GetServiceName()
+            GetOrCreateChild(serviceKindNode, "unitage").InnerText = optionSearchCondition.GetUnitage()
+            GetOrCreateChild(serviceKindNode, "calcUnit").InnerText = optionSearchCondition.GetCalcUnit()
+            GetOrCreateChild(serviceKindNode, "external-serviceKindCode").InnerText = optionSearchCondition.GetExternalServiceKindCode()
 
             ' Stored as "1" or "0". Loading treats only an exact "1" as true.
             If optionSearchCondition.IsOnlyKagensan() Then
-                serviceKindNode.Item("only-kagensan").InnerText = "1"
+                GetOrCreateChild(serviceKindNode, "only-kagensan").InnerText = "1"
             Else
-                serviceKindNode.Item("only-kagensan").InnerText = "0"
+                GetOrCreateChild(serviceKindNode, "only-kagensan").InnerText = "0"
             End If
         End Sub
 
@@ -167,7 +176,11 @@ Namespace UI.Invoice
             Dim servingOfficeNo As String = dataController.GetLoginOffice().GetOfficeNo
             ' File.Delete does nothing when the file is missing, but it throws when the directory
             ' is missing.
-            System.IO.File.Delete(GetSavePath(servingOfficeNo))
+            Try
+                System.IO.File.Delete(GetSavePath(servingOfficeNo))
+            Catch ex As System.IO.DirectoryNotFoundException
+                ' Nothing has been saved yet, so there is nothing to delete.
+            End Try
         End Sub
 
 

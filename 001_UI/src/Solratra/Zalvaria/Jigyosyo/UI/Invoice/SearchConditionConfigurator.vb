@@ -187,13 +187,19 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
         End Function
 
         Private Sub SetSearchCondition(ByVal serviceKindNode As XmlNode, ByVal searchCondition As ServiceMasterSearchCondition)
-            ' All three children must exist, because a missing child gives Nothing here.
-            ' CreateServiceKindElement always adds them, but a file edited by hand might not have
-            ' them.
-            serviceKindNode("office-type").InnerText = searchCondition.GetOfficeType
-            serviceKindNode("allocation-type").InnerText = searchCondition.GetAllocationType
-            serviceKindNode("night-work-base").InnerText = searchCondition.GetNightWorkBase
+            ' CreateServiceKindElement always adds the three children, but a file edited by hand
+            ' might not have them, so a missing one is added here.
+            Me.GetOrCreateChild(serviceKindNode, "office-type").InnerText = searchCondition.GetOfficeType
+            Me.GetOrCreateChild(serviceKindNode, "allocation-type").InnerText = searchCondition.GetAllocationType
+            Me.GetOrCreateChild(serviceKindNode, "night-work-base").InnerText = searchCondition.GetNightWorkBase
         End Sub
+
+        Private Function GetOrCreateChild(ByVal serviceKindNode As XmlNode, ByVal childName As String) As XmlElement
+            If serviceKindNode(childName) Is Nothing Then
+                serviceKindNode.AppendChild(serviceKindNode.OwnerDocument.CreateElement(childName))
+            End If
+            Return serviceKindNode(childName)
+        End Function
 
         Private Function GetSavePath(ByVal officeNo As String) As String
             ' No separator is added, so the config directory path must already end with one. For
