@@ -579,7 +579,7 @@ Partial Public Class SyukeiGaibuRiyouGataControl
             Return
         End If
 
-        styleInvoice = StyleInvoice
+        Me.styleInvoice = StyleInvoice
         Me.maxPage = maxPage
         Me.ctrl_ScreenSwitchControl.lab_gamenInfoVisible = False
 
