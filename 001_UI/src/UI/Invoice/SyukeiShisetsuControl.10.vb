@@ -562,11 +562,13 @@ Namespace UI.Invoice
                                                     '抽出キー値．処遇改善段階 <> {（２）または（３）}の場合加算金の抑え込みの計算も行う
                                                     Me.tktDetailInfoList(no)(idx) = DirectCast(StyleInvoice, OptionStyleInvoice).CalcTktSyoguksn(totalInfo, detailSyo)
                                                 Catch ex As Exception
+                                                    Me.tktDetailInfoList(no)(idx) = detailSyo
+                                                    Throw
                                                 End Try
                                                 ' Any exception from CalcTktSyoguksn, or from the
-                                                ' cast to OptionStyleInvoice, is discarded. The slot
-                                                ' then stays Nothing, because it was cleared when
-                                                ' the old line was withdrawn or was already empty.
+                                                ' cast to OptionStyleInvoice, leaves the slot on
+                                                ' detailSyo, which is already on the invoice, and is
+                                                ' passed on to the caller.
                                                 ' On success the slot holds whatever CalcTktSyoguksn
                                                 ' returns, which is not necessarily detailSyo
                                                 ' itself.
@@ -730,12 +732,14 @@ Namespace UI.Invoice
                                                 ' CalcTktSyoguksn runs on it.
                                                 StyleInvoice.AddDetailInfo(detailSyo2, True)
 
-                                                ' A failure in the calculation is discarded, and row
-                                                ' 2's slot is then left Nothing.
+                                                ' A failure in the calculation leaves row 2's slot on
+                                                ' detailSyo2 and is passed on to the caller.
                                                 Try
                                                     '抽出キー値．処遇改善段階 <> {（２）または（３）}の場合加算金の抑え込みの計算も行う
                                                     Me.tktDetailInfoList(no)(idx) = DirectCast(StyleInvoice, OptionStyleInvoice).CalcTktSyoguksn(totalInfo, detailSyo2)
                                                 Catch ex As Exception
+                                                    Me.tktDetailInfoList(no)(idx) = detailSyo2
+                                                    Throw
                                                 End Try
                                                 ' The slot holds the line CalcTktSyoguksn returned,
                                                 ' not necessarily detailSyo2.
@@ -901,12 +905,14 @@ Namespace UI.Invoice
                                                 ' CalcTktSyoguksn runs on it.
                                                 StyleInvoice.AddDetailInfo(detailSyo3, True)
 
-                                                ' A failure in the calculation is discarded, and row
-                                                ' 3's slot is then left Nothing.
+                                                ' A failure in the calculation leaves row 3's slot on
+                                                ' detailSyo3 and is passed on to the caller.
                                                 Try
                                                     '抽出キー値．処遇改善段階 <> {（２）または（３）}の場合加算金の抑え込みの計算も行う
                                                     Me.tktDetailInfoList(no)(idx) = DirectCast(StyleInvoice, OptionStyleInvoice).CalcTktSyoguksn(totalInfo, detailSyo3)
                                                 Catch ex As Exception
+                                                    Me.tktDetailInfoList(no)(idx) = detailSyo3
+                                                    Throw
                                                 End Try
                                                 ' The slot holds the line CalcTktSyoguksn returned,
                                                 ' not necessarily detailSyo3.
