@@ -240,7 +240,7 @@ Partial Public Class SyukeiShisetsuControl
                     Me.icmb_TktKasan_m1.SelectedIndex = index1
                 Else
                     '事業所加算が加算Ⅳ又はⅤの場合プルダウンに加算なしを設定して選択する
-                    Dim Kasan As String = CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex))
+                    Dim Kasan As String = If(Me.icmb_Kasan_m1.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)), "")
                     Select Case Kasan
                         Case "加算Ⅳ", "加算Ⅴ"
                             Me.icmb_TktKasan_m1.Items.Add("加算なし")
@@ -319,7 +319,7 @@ Partial Public Class SyukeiShisetsuControl
                     Me.icmb_TktKasan_m2.SelectedIndex = index1
                 Else
                     '事業所加算が加算Ⅳ又はⅤの場合プルダウンに加算なしを設定して選択する
-                    Dim Kasan As String = CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex))
+                    Dim Kasan As String = If(Me.icmb_Kasan_m2.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)), "")
                     Select Case Kasan
                         Case "加算Ⅳ", "加算Ⅴ"
                             Me.icmb_TktKasan_m2.Items.Add("加算なし")
@@ -394,7 +394,7 @@ Partial Public Class SyukeiShisetsuControl
                     Me.icmb_TktKasan_m3.SelectedIndex = index1
                 Else
                     '事業所加算が加算Ⅳ又はⅤの場合プルダウンに加算なしを設定して選択する
-                    Dim Kasan As String = CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex))
+                    Dim Kasan As String = If(Me.icmb_Kasan_m3.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)), "")
                     Select Case Kasan
                         Case "加算Ⅳ", "加算Ⅴ"
                             Me.icmb_TktKasan_m3.Items.Add("加算なし")

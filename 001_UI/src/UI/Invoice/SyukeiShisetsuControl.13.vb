@@ -206,10 +206,9 @@ Partial Public Class SyukeiShisetsuControl
                     If svrs = "2" Then willSelectIndex = 0
                     Me.icmb_BaseKasan_m1.SelectedIndex = willSelectIndex
                 Else
-                    ' Reading Items(SelectedIndex) throws when no main surcharge is selected
-                    ' (index -1), so this branch needs the matching icmb_Kasan selector to have a
-                    ' selection.
-                    Dim strSelect As String = CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex))
+                    ' When no main surcharge is selected (index -1) the text is empty, so the
+                    ' office setting decides the preset.
+                    Dim strSelect As String = If(Me.icmb_Kasan_m1.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)), "")
                     If strSelect = "加算Ⅳ" OrElse
                        strSelect = "加算Ⅴ" Then
                         Me.icmb_BaseKasan_m1.Items.Add("加算なし")
@@ -254,7 +253,7 @@ Partial Public Class SyukeiShisetsuControl
                     If svrs = "2" Then willSelectIndex = 0
                     Me.icmb_BaseKasan_m2.SelectedIndex = willSelectIndex
                 Else
-                    Dim strSelect As String = CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex))
+                    Dim strSelect As String = If(Me.icmb_Kasan_m2.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)), "")
                     If strSelect = "加算Ⅳ" OrElse
                        strSelect = "加算Ⅴ" Then
                         Me.icmb_BaseKasan_m2.Items.Add("加算なし")
@@ -294,7 +293,7 @@ Partial Public Class SyukeiShisetsuControl
                     If svrs = "2" Then willSelectIndex = 0
                     Me.icmb_BaseKasan_m3.SelectedIndex = willSelectIndex
                 Else
-                    Dim strSelect As String = CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex))
+                    Dim strSelect As String = If(Me.icmb_Kasan_m3.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)), "")
                     If strSelect = "加算Ⅳ" OrElse
                        strSelect = "加算Ⅴ" Then
                         Me.icmb_BaseKasan_m3.Items.Add("加算なし")
