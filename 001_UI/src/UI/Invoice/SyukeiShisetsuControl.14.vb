@@ -323,7 +323,7 @@ Partial Public Class SyukeiShisetsuControl
                             End If
 
                             '選択された加算内容に空欄を設定する。
-                            Me.icmb_BaseKasan_m3.SelectedIndex = 2
+                            Me.icmb_BaseKasan_m3.SelectedIndex = 1
                             Me.inm_Hoken_BaseKasanTani_m3.Text = ""
                             Me.inm_Kouhi1_BaseKasanTani_m3.Text = ""
                             Me.inm_Kouhi2_BaseKasanTani_m3.Text = ""
