@@ -472,7 +472,7 @@ Namespace UI.Invoice
                                 Me.lbl_Kasan_2.Text = "認知症型 処遇改善"
                         End Select
                     Else
-                        Me.lbl_Kasan_1.Text = "処遇改善"
+                        Me.lbl_Kasan_2.Text = "処遇改善"
                     End If
 
                     'サブ名称をコンボボックスにセットする
@@ -736,7 +736,7 @@ Namespace UI.Invoice
                                 Me.lbl_Kasan_3.Text = "認知症型 処遇改善"
                         End Select
                     Else
-                        Me.lbl_Kasan_1.Text = "処遇改善"
+                        Me.lbl_Kasan_3.Text = "処遇改善"
                     End If
 
                     'サブ名称をコンボボックスにセットする
