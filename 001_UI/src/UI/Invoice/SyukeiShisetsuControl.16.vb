@@ -343,6 +343,7 @@ Partial Public Class SyukeiShisetsuControl
             Try
                 detailInfoList(no).Item(index) = CType(StyleInvoice, OptionStyleInvoice).CalcSyoguksn(tInfo, dInfo)
             Catch ex As Exception
+                detailInfoList(no).Item(index) = dInfo
             End Try
         End If
 
@@ -601,6 +602,7 @@ Partial Public Class SyukeiShisetsuControl
                 If missedBaseUp Then
 
                     MessageBoxViewer.ShowDialog("WK0093")
+                    Return False
                 End If
             End If
 
