@@ -501,7 +501,7 @@ Namespace UI.Invoice
                                 Me.lbl_Kasan_2.Text = "認知症型 処遇改善"
                         End Select
                     Else
-                        Me.lbl_Kasan_1.Text = "処遇改善"
+                        Me.lbl_Kasan_2.Text = "処遇改善"
                     End If
 
                     '介護給付明細情報.個々の加算情報より加算項目を作成する。
@@ -789,7 +789,7 @@ Namespace UI.Invoice
                                 Me.lbl_Kasan_3.Text = "認知症型 処遇改善"
                         End Select
                     Else
-                        Me.lbl_Kasan_1.Text = "処遇改善"
+                        Me.lbl_Kasan_3.Text = "処遇改善"
                     End If
 
                     '介護給付明細情報.個々の加算情報より加算項目を作成する。
