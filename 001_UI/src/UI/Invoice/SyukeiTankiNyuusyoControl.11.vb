@@ -351,9 +351,7 @@ Namespace UI.Invoice
                             Me.icmb_TktKasan_m1.SelectedIndex = listIndex
 
                         Else
-                            ' This needs the row's main 加算 dropdown to have a selection, because
-                            ' Items(-1) throws.
-                            Select Case CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex))
+                            Select Case If(Me.icmb_Kasan_m1.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)), "")
                                 Case "加算Ⅳ", "加算Ⅴ"
                                     Me.icmb_TktKasan_m1.Items.Add("加算なし")
                                     ' Index 2 is the "加算なし" just appended, which holds only when
@@ -448,7 +446,7 @@ Namespace UI.Invoice
                         Else
                             ' This needs icmb_Kasan_m2 to have a selection. Index 2 assumes two
                             ' names were added above.
-                            Select Case CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex))
+                            Select Case If(Me.icmb_Kasan_m2.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)), "")
                                 Case "加算Ⅳ", "加算Ⅴ"
                                     Me.icmb_TktKasan_m2.Items.Add("加算なし")
                                     Me.icmb_TktKasan_m2.SelectedIndex = 2
@@ -535,7 +533,7 @@ Namespace UI.Invoice
                         Else
                             ' This needs icmb_Kasan_m3 to have a selection. Index 2 assumes two
                             ' names were added above.
-                            Select Case CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex))
+                            Select Case If(Me.icmb_Kasan_m3.SelectedIndex >= 0, CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)), "")
                                 Case "加算Ⅳ", "加算Ⅴ"
                                     Me.icmb_TktKasan_m3.Items.Add("加算なし")
                                     Me.icmb_TktKasan_m3.SelectedIndex = 2

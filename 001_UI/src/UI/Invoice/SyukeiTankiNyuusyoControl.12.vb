@@ -172,8 +172,8 @@ Partial Public Class SyukeiTankiNyuusyoControl
                 If Not IsNothing(careServiceList1) Then
                     For j As Integer = 0 To careServiceList1.Count - 1
                         ' subIndex1 stays -1 unless a service has code "2", and then it becomes 0.
-                        ' It is not reset between slots, so a 0 set in an earlier slot carries
-                        ' into the later ones.
+                        ' It is reset to -1 for each slot and again before the selection is
+                        ' decided.
                         Dim syoguksnKbn1 As String = CType(careServiceList1(j), Business.Master.TO.CareService).GetSearchConfiguration().GetBaseupSienKsn()
                         If syoguksnKbn1 = "2" Then
                             subIndex1 = 0
@@ -187,6 +187,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
 
                 ' A saved detail decides the selection before the surcharge and office settings
                 ' are consulted.
+                subIndex1 = -1
                 If Not IsNothing(detailInfo1) Then
                     Dim syoguksnKbn As String = detailInfo1.GetCareService.GetSearchConfiguration.GetBaseupSienKsn
                     If syoguksnKbn = "2" Then
@@ -195,7 +196,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     End If
                     Me.icmb_BaseKasan_m1.SelectedIndex = subIndex1
 
-                ElseIf CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)) = "加算Ⅳ" OrElse CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)) = "加算Ⅴ" Then
+                ElseIf Me.icmb_Kasan_m1.SelectedIndex >= 0 AndAlso (CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)) = "加算Ⅳ" OrElse CStr(Me.icmb_Kasan_m1.Items(Me.icmb_Kasan_m1.SelectedIndex)) = "加算Ⅴ") Then
                     Me.icmb_BaseKasan_m1.Items.Add("加算なし")
                     ' Index 1 is the appended "加算なし" only when exactly one name was added above.
                     Me.icmb_BaseKasan_m1.SelectedIndex = 1
@@ -226,6 +227,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     Next
                 End If
 
+                subIndex1 = -1
                 If Not IsNothing(careServiceList2) Then
                     For j As Integer = 0 To careServiceList2.Count - 1
                         Dim syoguksnKbn2 As String = CType(careServiceList2(j), Business.Master.TO.CareService).GetSearchConfiguration().GetBaseupSienKsn()
@@ -240,6 +242,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
 
                 ' Slot 2 follows the same precedence as slot 1, using detailInfo2 and
                 ' icmb_Kasan_m2.
+                subIndex1 = -1
                 If Not IsNothing(detailInfo2) Then
                     Dim syoguksnKbn As String = detailInfo2.GetCareService.GetSearchConfiguration.GetBaseupSienKsn
                     If syoguksnKbn = "2" Then
@@ -248,7 +251,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     End If
                     Me.icmb_BaseKasan_m2.SelectedIndex = subIndex1
 
-                ElseIf CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)) = "加算Ⅳ" OrElse CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)) = "加算Ⅴ" Then
+                ElseIf Me.icmb_Kasan_m2.SelectedIndex >= 0 AndAlso (CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)) = "加算Ⅳ" OrElse CStr(Me.icmb_Kasan_m2.Items(Me.icmb_Kasan_m2.SelectedIndex)) = "加算Ⅴ") Then
                     Me.icmb_BaseKasan_m2.Items.Add("加算なし")
                     Me.icmb_BaseKasan_m2.SelectedIndex = 1
                 Else
@@ -276,6 +279,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     Next
                 End If
 
+                subIndex1 = -1
                 If Not IsNothing(careServiceList3) Then
                     For j As Integer = 0 To careServiceList3.Count - 1
                         Dim syoguksnKbn3 As String = CType(careServiceList3(j), Business.Master.TO.CareService).GetSearchConfiguration().GetBaseupSienKsn()
@@ -290,6 +294,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
 
                 ' Slot 3 follows the same precedence as slot 1, using detailInfo3 and
                 ' icmb_Kasan_m3.
+                subIndex1 = -1
                 If Not IsNothing(detailInfo3) Then
                     Dim syoguksnKbn As String = detailInfo3.GetCareService.GetSearchConfiguration.GetBaseupSienKsn
                     If syoguksnKbn = "2" Then
@@ -298,7 +303,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     End If
                     Me.icmb_BaseKasan_m3.SelectedIndex = subIndex1
 
-                ElseIf CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)) = "加算Ⅳ" OrElse CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)) = "加算Ⅴ" Then
+                ElseIf Me.icmb_Kasan_m3.SelectedIndex >= 0 AndAlso (CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)) = "加算Ⅳ" OrElse CStr(Me.icmb_Kasan_m3.Items(Me.icmb_Kasan_m3.SelectedIndex)) = "加算Ⅴ") Then
                     Me.icmb_BaseKasan_m3.Items.Add("加算なし")
                     Me.icmb_BaseKasan_m3.SelectedIndex = 1
                 Else
