@@ -147,12 +147,13 @@ Partial Public Class SyukeiTankiNyuusyoControl
             '-----up-------20120424 update start
             '所定単位数を計算し、詳細にセット(単位数限度額管理対象外OFFの所定単位数も計算される)
             Try
-                ' Any failure here is swallowed, including a StyleInvoice that is not an
-                ' OptionStyleInvoice. The entry for this slot and row then stays Nothing, and
-                ' everything below runs against Nothing.
+                ' Any failure here, including a StyleInvoice that is not an OptionStyleInvoice,
+                ' takes the line back out of the layout and is passed on to the caller.
                 detailInfoList(no)(index) = CType(StyleInvoice, Business.Invoice.OptionStyleInvoice).CalcSyoguksn(totalInfo, detailInfo)
             Catch ex As Exception
-                '明細情報を取得できない場合は、スルー
+                '明細情報を取得できない場合は、レイアウトから外して呼び出し元へ返す
+                StyleInvoice.RemoveDetailInfo(detailInfo)
+                Throw
             End Try
             '-----up-------20120424 update end
         End If
