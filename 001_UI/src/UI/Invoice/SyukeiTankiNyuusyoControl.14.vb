@@ -304,7 +304,7 @@ Namespace UI.Invoice
                                             baseUpDetailInfoList.Item(no).Item(index) = Nothing
                                         End If
 
-                                        icmb_BaseKasan_m3.SelectedIndex = 2
+                                        icmb_BaseKasan_m3.SelectedIndex = 1
                                         inm_Hoken_BaseKasanTani_m3.Text = ""
                                         inm_Kouhi1_BaseKasanTani_m3.Text = ""
                                         inm_Kouhi2_BaseKasanTani_m3.Text = ""
