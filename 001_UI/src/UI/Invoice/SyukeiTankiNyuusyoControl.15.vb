@@ -386,12 +386,13 @@ Partial Public Class SyukeiTankiNyuusyoControl
 
             '詳細追加
             StyleInvoice.AddDetailInfo(tktDetailInfo, True)
-            ' If the cast or the calculation throws, the exception is swallowed and the slot keeps
-            ' the Nothing set earlier.
+            ' If the cast or the calculation throws, the line just added is taken out again, the
+            ' slot keeps the Nothing set earlier, and the exception is passed on.
             Try
                 tktDetailInfoList(no).Item(idx) = DirectCast(StyleInvoice, Business.Invoice.OptionStyleInvoice).CalcTktSyoguksn(totalInf, tktDetailInfo)
             Catch ex As Exception
-                'Do Nothing
+                StyleInvoice.RemoveDetailInfo(tktDetailInfo)
+                Throw
             End Try
 
         ElseIf comboBox.Text.Equals("加算なし") Then
