@@ -96,15 +96,15 @@ Partial Public Class SyukeiTankiNyuusyoControl
 
             '背景色更新
             If Not IsNothing(detailInfoFirstLineForSyoguksn) Then inm_Kouhi1_KasanTani_m1.BackColor = Color.White
-            If Not IsNothing(detailInfoFirstLineForSyoguksn) Then inm_Kouhi1_KasanTani_m2.BackColor = Color.White
-            If Not IsNothing(detailInfoFirstLineForSyoguksn) Then inm_Kouhi1_KasanTani_m3.BackColor = Color.White
+            If Not IsNothing(detailInfoSecondLineForSyoguksn) Then inm_Kouhi1_KasanTani_m2.BackColor = Color.White
+            If Not IsNothing(detailInfoThirdLineForSyoguksn) Then inm_Kouhi1_KasanTani_m3.BackColor = Color.White
 
-            If Not IsNothing(detailInfoSecondLineForSyoguksn) Then inm_Kouhi2_KasanTani_m1.BackColor = Color.White
+            If Not IsNothing(detailInfoFirstLineForSyoguksn) Then inm_Kouhi2_KasanTani_m1.BackColor = Color.White
             If Not IsNothing(detailInfoSecondLineForSyoguksn) Then inm_Kouhi2_KasanTani_m2.BackColor = Color.White
-            If Not IsNothing(detailInfoSecondLineForSyoguksn) Then inm_Kouhi2_KasanTani_m3.BackColor = Color.White
+            If Not IsNothing(detailInfoThirdLineForSyoguksn) Then inm_Kouhi2_KasanTani_m3.BackColor = Color.White
 
-            If Not IsNothing(detailInfoThirdLineForSyoguksn) Then inm_Kouhi3_KasanTani_m1.BackColor = Color.White
-            If Not IsNothing(detailInfoThirdLineForSyoguksn) Then inm_Kouhi3_KasanTani_m2.BackColor = Color.White
+            If Not IsNothing(detailInfoFirstLineForSyoguksn) Then inm_Kouhi3_KasanTani_m1.BackColor = Color.White
+            If Not IsNothing(detailInfoSecondLineForSyoguksn) Then inm_Kouhi3_KasanTani_m2.BackColor = Color.White
             If Not IsNothing(detailInfoThirdLineForSyoguksn) Then inm_Kouhi3_KasanTani_m3.BackColor = Color.White
 
         Catch ex As Exception
