@@ -92,6 +92,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(TKdetailInfo1, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo2 As Business.Invoice.TO.DetailInfo In detailInfoList(2)
@@ -101,6 +102,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(TKdetailInfo2, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo3 As Business.Invoice.TO.DetailInfo In detailInfoList(3)
@@ -110,6 +112,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(TKdetailInfo3, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 tktDetailInfoList(1) = StyleInvoice.GetDetailInfoListForTktSyoguksn(1)
@@ -131,6 +134,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(setuKsnDetailInfo1, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo2 As Business.Invoice.TO.DetailInfo In detailInfoList(2)
@@ -140,6 +144,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(setuKsnDetailInfo2, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo3 As Business.Invoice.TO.DetailInfo In detailInfoList(3)
@@ -149,6 +154,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(setuKsnDetailInfo3, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 baseUpDetailInfoList(1) = StyleInvoice.GetDetailInfoListForSisetuBaseUpksn(1)
@@ -249,6 +255,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(tkdetailInfo1, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo2 As Business.Invoice.TO.DetailInfo In detailInfoList(2)
@@ -258,6 +265,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(tkdetailInfo2, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo3 As Business.Invoice.TO.DetailInfo In detailInfoList(3)
@@ -267,6 +275,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(tkdetailInfo3, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
 
@@ -281,6 +290,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(setuBaseUpdetailInfo1, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo2 As Business.Invoice.TO.DetailInfo In detailInfoList(2)
@@ -290,6 +300,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(setuBaseUpdetailInfo2, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
                 For Each detailInfo3 As Business.Invoice.TO.DetailInfo In detailInfoList(3)
@@ -299,6 +310,7 @@ Partial Public Class SyukeiTankiNyuusyoControl
                                 StyleInvoice.AddDetailInfo(setuBaseUpdetailInfo3, True)
                             End If
                         Next
+                        Exit For
                     End If
                 Next
 
