@@ -517,8 +517,10 @@ Partial Public Class TokuteiForm
         If Me.spr_TokuteiList.RowCount > 0 Then
             If Me.currentMode <> PageMode.Reference Then
                 If Not Me.isNew AndAlso Not Me.editting Then
-                    Dim index As Integer = Me.spr_TokuteiList.RowCount - 1
-                    Me.btn_RowDelete.Enabled = Me.IsMainTokutei(index)
+                    If Me.spr_TokuteiList.SelectedRows.Count > 0 Then
+                        Dim index As Integer = Me.spr_TokuteiList.SelectedRows(0).Index
+                        Me.btn_RowDelete.Enabled = Me.IsMainTokutei(index)
+                    End If
                 End If
             End If
         End If
