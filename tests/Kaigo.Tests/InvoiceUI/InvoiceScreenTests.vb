@@ -101,6 +101,28 @@ Namespace InvoiceUI
             End Using
         End Sub
 
+        ''' <summary>
+        ''' The 特定入所者 dialog of a facility invoice: the food line entered (↓登録), the own-pay total of
+        ''' public expense 1 cleared, then 確定; the dialog takes the empty total as 0 and closes.
+        ''' </summary>
+        <Fact>
+        Public Sub ClearingAnOwnPayTotalOfTheSpecificAdmissionDialogIsTakenAsZero()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim user As User = RegisteredUser("0000210701")
+                Dim confirmed As Boolean = False
+                Dim messages As List(Of String) = OnScreen(Sub(screen) CreateThroughThePages(screen, user, "08", "51"), Function(shown) True,
+                    Sub(dialog)
+                        Click(dialog, "btn_Right")
+                        Click(dialog, "btn_Down")
+                        FindControl(Of GcNumber)(dialog, "inm_GokeiHnninFtnGk1").Value = Nothing
+                        Click(dialog, "btn_Kakutei")
+                        confirmed = True
+                    End Sub)
+
+                Assert.True(confirmed, String.Join(" / ", messages))
+            End Using
+        End Sub
+
         ''' <summary>J9: PrintForm lists the user's invoice, GetStyle opens it, the pages change it and save it again.</summary>
         <Fact>
         Public Sub OpensAShortStayInvoiceAndSavesAChange()

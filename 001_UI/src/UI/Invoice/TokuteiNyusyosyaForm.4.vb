@@ -287,10 +287,10 @@ Partial Public Class TokuteiNyusyosyaForm
         ' Commas are removed because the field text is formatted with separators. The shown
         ' subtotal is the subsidy load total minus the self-pay entered. For example, 30,000 −
         ' 5,000 = 25,000.
-        inm_GokeiHobetsu1.Text = CDec(StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(1) - Replace(inm_GokeiHnninFtnGk1.Text, ",", "")).ToString()
+        inm_GokeiHobetsu1.Text = CDec(StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(1) - Val(Replace(inm_GokeiHnninFtnGk1.Text, ",", ""))).ToString()
 
         ' Index 0 holds subsidy 1, index 1 subsidy 2 and index 2 subsidy 3.
-        selfFtn(0) = Replace(inm_GokeiHnninFtnGk1.Text, ",", "")
+        selfFtn(0) = Val(Replace(inm_GokeiHnninFtnGk1.Text, ",", ""))
 
     End Sub
 
@@ -300,9 +300,9 @@ Partial Public Class TokuteiNyusyosyaForm
         If StyleInvoice Is Nothing OrElse StyleInvoice.GetImprisonedPerson Is Nothing Then
             Exit Sub
         End If
-        inm_GokeiHobetsu2.Text = CDec(StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(2) - Replace(inm_GokeiHnninFtnGk2.Text, ",", "")).ToString()
+        inm_GokeiHobetsu2.Text = CDec(StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(2) - Val(Replace(inm_GokeiHnninFtnGk2.Text, ",", ""))).ToString()
 
-        selfFtn(1) = Replace(inm_GokeiHnninFtnGk2.Text, ",", "")
+        selfFtn(1) = Val(Replace(inm_GokeiHnninFtnGk2.Text, ",", ""))
 
     End Sub
 
@@ -312,9 +312,9 @@ Partial Public Class TokuteiNyusyosyaForm
         If StyleInvoice Is Nothing OrElse StyleInvoice.GetImprisonedPerson Is Nothing Then
             Exit Sub
         End If
-        inm_GokeiHobetsu3.Text = CDec(StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(3) - Replace(inm_GokeiHnninFtnGk3.Text, ",", "")).ToString()
+        inm_GokeiHobetsu3.Text = CDec(StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(3) - Val(Replace(inm_GokeiHnninFtnGk3.Text, ",", ""))).ToString()
 
-        selfFtn(2) = Replace(inm_GokeiHnninFtnGk3.Text, ",", "")
+        selfFtn(2) = Val(Replace(inm_GokeiHnninFtnGk3.Text, ",", ""))
 
     End Sub
 

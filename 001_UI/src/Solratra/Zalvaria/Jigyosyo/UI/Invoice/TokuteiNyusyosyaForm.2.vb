@@ -265,9 +265,9 @@ Partial Public Class TokuteiNyusyosyaForm
         Try
             ' The current self-pay totals are recorded before the new line is validated and
             ' stored.
-            Me.selfFtn(0) = Me.inm_GokeiHnninFtnGk1.Text
-            Me.selfFtn(1) = Me.inm_GokeiHnninFtnGk2.Text
-            Me.selfFtn(2) = Me.inm_GokeiHnninFtnGk3.Text
+            Me.selfFtn(0) = Me.inm_GokeiHnninFtnGk1.Value.GetValueOrDefault()
+            Me.selfFtn(1) = Me.inm_GokeiHnninFtnGk2.Value.GetValueOrDefault()
+            Me.selfFtn(2) = Me.inm_GokeiHnninFtnGk3.Value.GetValueOrDefault()
 
             SetInsertMode()
 

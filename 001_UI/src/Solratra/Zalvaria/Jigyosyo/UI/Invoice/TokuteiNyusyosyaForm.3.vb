@@ -112,9 +112,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                 sip.SetPublicExpenseAmountClaimed(inm_GokeiHobetsu1.Value, 1)
                 sip.SetPublicExpenseAmountClaimed(inm_GokeiHobetsu2.Value, 2)
                 sip.SetPublicExpenseAmountClaimed(inm_GokeiHobetsu3.Value, 3)
-                sip.SetPersonLoadMonthlySum(inm_GokeiHnninFtnGk1.Value, 1)
-                sip.SetPersonLoadMonthlySum(inm_GokeiHnninFtnGk2.Value, 2)
-                sip.SetPersonLoadMonthlySum(inm_GokeiHnninFtnGk3.Value, 3)
+                sip.SetPersonLoadMonthlySum(inm_GokeiHnninFtnGk1.Value.GetValueOrDefault(), 1)
+                sip.SetPersonLoadMonthlySum(inm_GokeiHnninFtnGk2.Value.GetValueOrDefault(), 2)
+                sip.SetPersonLoadMonthlySum(inm_GokeiHnninFtnGk3.Value.GetValueOrDefault(), 3)
                 'EDITに戻す
                 Me.StyleInvoice.SetImprisonedPerson(sip)
                 Me.Close()

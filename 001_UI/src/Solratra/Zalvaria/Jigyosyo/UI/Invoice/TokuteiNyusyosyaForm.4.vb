@@ -448,20 +448,20 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             ' The public-expense total shown is that slot's load total minus the self-burden
             ' entered. The entered value is also kept in selfFtn, which must already hold at least
             ' three elements when this handler fires.
-            Me.inm_GokeiHobetsu1.Value = StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(1) - inm_GokeiHnninFtnGk1.Value
-            selfFtn(0) = inm_GokeiHnninFtnGk1.Value
+            Me.inm_GokeiHobetsu1.Value = StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(1) - inm_GokeiHnninFtnGk1.Value.GetValueOrDefault()
+            selfFtn(0) = inm_GokeiHnninFtnGk1.Value.GetValueOrDefault()
         End Sub
 
         Private Sub inm_GokeiHnninFtnGk2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_GokeiHnninFtnGk2.ValueChanged
             ' Same rule as slot 1, stored at index 1.
-            Me.inm_GokeiHobetsu2.Value = StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(2) - inm_GokeiHnninFtnGk2.Value
-            selfFtn(1) = inm_GokeiHnninFtnGk2.Value
+            Me.inm_GokeiHobetsu2.Value = StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(2) - inm_GokeiHnninFtnGk2.Value.GetValueOrDefault()
+            selfFtn(1) = inm_GokeiHnninFtnGk2.Value.GetValueOrDefault()
         End Sub
 
         Private Sub inm_GokeiHnninFtnGk3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inm_GokeiHnninFtnGk3.ValueChanged
             ' Same rule as slot 1, stored at index 2.
-            Me.inm_GokeiHobetsu3.Value = StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(3) - inm_GokeiHnninFtnGk3.Value
-            selfFtn(2) = inm_GokeiHnninFtnGk3.Value
+            Me.inm_GokeiHobetsu3.Value = StyleInvoice.GetImprisonedPerson.GetPublicExpenseLoadAmountTotal(3) - inm_GokeiHnninFtnGk3.Value.GetValueOrDefault()
+            selfFtn(2) = inm_GokeiHnninFtnGk3.Value.GetValueOrDefault()
         End Sub
 
         ''' <summary>
