@@ -35,8 +35,12 @@ Public Class WaitingForm
 
         Dim font As New Font("ＭＳ ゴシック", 11, FontStyle.Regular, GraphicsUnit.Point, CType(128, Byte))
 
-        gpc.DrawString("データ取得中です。", font, New SolidBrush(Color.Black), 10, 15)
-        gpc.DrawString("しばらくお待ちください。", font, New SolidBrush(Color.Black), 10, 35)
+        gpc.DrawString("データ取得中です。", font, Brushes.Black, 10, 15)
+        gpc.DrawString("しばらくお待ちください。", font, Brushes.Black, 10, 35)
+
+        font.Dispose()
+        bru.Dispose()
+        pen.Dispose()
 
     End Sub
 

@@ -48,8 +48,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
             g.FillRectangle(fillColor, 5, 5, 210, 60)
             Dim msgFont As New Font("ＭＳ ゴシック", 11, FontStyle.Regular, GraphicsUnit.Point, 128)
             ' The two lines are drawn 20 px apart, at y 15 and y 35.
-            g.DrawString(messageLine1, msgFont, New SolidBrush(Color.Black), 10, 15)
-            g.DrawString(messageLine2, msgFont, New SolidBrush(Color.Black), 10, 35)
+            g.DrawString(messageLine1, msgFont, Brushes.Black, 10, 15)
+            g.DrawString(messageLine2, msgFont, Brushes.Black, 10, 35)
+            msgFont.Dispose()
+            fillColor.Dispose()
+            shadowColor.Dispose()
         End Sub
 
     End Class
