@@ -1,9 +1,12 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
+Imports Kaigo.Tests.PromotionUI
 Imports Solratra.Zalvaria.Jigyosyo.Business
 Imports Solratra.Zalvaria.Jigyosyo.Business.Master
 Imports Solratra.Zalvaria.Jigyosyo.Business.Master.TO
 Imports Solratra.Zalvaria.Jigyosyo.Controller.Master
+Imports Solratra.Zalvaria.Jigyosyo.UI.Master
 Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 
 Namespace Master
@@ -92,6 +95,33 @@ Namespace Master
                 importController.RemoveHokenNoEnterpriseService("131016")
 
                 Assert.Equal(0, dataController.GetCountOfEnterpriseServices("131016"))
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' Tab 1 on the screen (with no FD or CD drive tab 0's 確認 is off): 確認 reads the file,
+        ''' 取込み (C056, I021) lists the insurer and selects its row, and Delete (C057, I002) removes
+        ''' it and leaves tab 0's buttons as they were.
+        ''' </summary>
+        <Fact>
+        Public Sub TheScreenImportsAnInsurerSelectsItsRowAndDeletesIt()
+            Foundation.UseApplicationDirectory()
+            Using saved As New Business.SavedDatabase(), screen As New ImportMasterControl(), window As Form = Host(screen)
+                FindControl(Of GrapeCity.Win.Containers.GcTabControl)(screen, "tab_Unit").SelectedIndex = 1
+                FindControl(Of Label)(screen, "ied_IncludeFile").Text = DataFile("Hoken131016.csv")
+                Assert.Empty(Answering(Sub() FindControl(Of Button)(screen, "btn_ToSourceFile2").PerformClick()))
+                Assert.Equal("131016", FindControl(Of Label)(screen, "ied_No").Text)
+
+                Assert.Equal(New String() {ShownMessage("C056"), ShownMessage("I021")},
+                             Answering(Sub() FindControl(Of Button)(screen, "btn_ToResult2").PerformClick()).ToArray())
+                Dim sheet As FarPoint.Win.Spread.SheetView = FindControl(Of FarPoint.Win.Spread.FpSpread)(screen, "spr_UnitsMasterList").ActiveSheet
+                Assert.Equal("131016", sheet.Cells(sheet.ActiveRowIndex, 0).Value)
+
+                Dim driveFound As Boolean = FindControl(Of Button)(screen, "btn_ToSourceFile").Enabled
+                Assert.Equal(New String() {ShownMessage("C057"), ShownMessage("I002")}, Answering(Sub() ClickToolbar(screen, 2)).ToArray())
+                Assert.Equal(0, New MasterImportDataController().GetCountOfEnterpriseServices("131016"))
+                Assert.Equal(driveFound, FindControl(Of Button)(screen, "btn_ToSourceFile").Enabled)
+                Assert.True(FindControl(Of Button)(screen, "btn_ToSourceFile2").Enabled)
             End Using
         End Sub
 

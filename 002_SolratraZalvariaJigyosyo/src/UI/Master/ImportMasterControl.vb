@@ -160,8 +160,8 @@ Public Class ImportMasterControl
                     Call ClearSourceDate()
                     Call SetUnitsMasterInfo(False)
                     Call SetUnitsDefaultMode()
-                    btn_ToSourceFile.Enabled = True
-                    btn_ToResult.Enabled = False
+                    btn_ToSourceFile2.Enabled = True
+                    btn_ToResult2.Enabled = False
                     prg_Count2.Value = prg_Count2.Minimum()
                     lbl_Count2.Text = String.Empty
                     btn_SanSyou.Focus()
@@ -450,6 +450,7 @@ Public Class ImportMasterControl
             ' Kept as the before state for the next call with unitsFlg True. A call with False
             ' must come first, so UnitsList is set when a True call reads it.
             UnitsList = imedList
+            sheetModel.RowCount = fileDisp
             If fileDisp > 0 Then
                 sheetModel.SetValue(fileDisp - 1, 0, hokenNo)
                 sheetModel.SetValue(fileDisp - 1, 1, hokenName)
@@ -917,6 +918,9 @@ Public Class ImportMasterControl
             Try
                 ' Opened only to prove the file is readable. The stream stays open until the
                 ' import finishes, an error path here runs, or DoReturn closes it.
+                If Not (fileStream Is Nothing) Then
+                    fileStream.Close()
+                End If
                 fileStream = File.OpenRead(includeFileName)
             Catch ex As Exception
                 Throw New InvalidDataException("W043")
@@ -956,7 +960,7 @@ Public Class ImportMasterControl
                 fileStream.Close()
             End If
             Call ClearSourceDate()
-            btn_ToResult.Enabled = False
+            btn_ToResult2.Enabled = False
             MessageBoxViewer.ShowDialog(ex.GetCode)
         Catch ex As BusinessException
             If Not (fileStream Is Nothing) Then
@@ -964,8 +968,13 @@ Public Class ImportMasterControl
             End If
             LogUtil.WriteLog(ex)
             Call ClearSourceDate()
-            btn_ToResult.Enabled = False
+            btn_ToResult2.Enabled = False
             MessageBoxViewer.ShowDialog("W043")
+        Catch ex As Exception
+            If Not (fileStream Is Nothing) Then
+                fileStream.Close()
+            End If
+            Throw
         End Try
     End Sub
 
@@ -1019,13 +1028,21 @@ Public Class ImportMasterControl
                 Call importController.ChangeShikyuFlag()
                 Call stops.Add(ex)
             Else
-                Call importController.ImportUnitsServiceMaster(serviceMasterFileName, hokenNo)
-                Dim masterImportDataControllerTemp As Controller.Master.MasterImportDataController _
-                        = New Controller.Master.MasterImportDataController
-                Dim count As Integer = masterImportDataControllerTemp.GetCountOfEnterpriseServices(hokenNo)
-                Call enterpriseServiceAft.SetInsuranceNo(hokenNo)
-                Call enterpriseServiceAft.SetTrkmFlg("○")
-                Call enterpriseServiceAft.SetTrkmNumAft(count)
+                Try
+                    Call importController.ImportUnitsServiceMaster(serviceMasterFileName, hokenNo)
+                    Dim masterImportDataControllerTemp As Controller.Master.MasterImportDataController _
+                            = New Controller.Master.MasterImportDataController
+                    Dim count As Integer = masterImportDataControllerTemp.GetCountOfEnterpriseServices(hokenNo)
+                    Call enterpriseServiceAft.SetInsuranceNo(hokenNo)
+                    Call enterpriseServiceAft.SetTrkmFlg("○")
+                    Call enterpriseServiceAft.SetTrkmNumAft(count)
+                Catch ex2 As Exception
+                    LogUtil.WriteLog(ex2)
+                    Call enterpriseServiceAft.SetInsuranceNo(hokenNo)
+                    Call enterpriseServiceAft.SetTrkmFlg("×")
+                    Call enterpriseServiceAft.SetTrkmNumAft("")
+                    Me.errors.Add(ex2)
+                End Try
             End If
         Catch ex As Exception
             LogUtil.WriteLog(ex)
@@ -1058,6 +1075,7 @@ Public Class ImportMasterControl
         Me.Cursor = Cursors.WaitCursor
         loading = True
         observable.NotifyControlBox(False)
+        Dim importHokenNo As String = ied_No.Text
         SetUnitsControlSettings()
         Me.lbl_Count2.Text = "保険者単位数マスタ取込み準備中..."
         Dim serviceImportThread As Threading.Thread = New Threading.Thread(AddressOf ImportUnitsServiceMaster)
@@ -1121,7 +1139,7 @@ Public Class ImportMasterControl
 
         Call SetUnitsMasterInfo(True)
         If Me.errors.Count = 0 Then
-            Call SelectServiceRow(GetIndex(ied_No.Text))
+            Call SelectServiceRow(GetIndex(importHokenNo))
             Call SetUnitsDefaultMode()
         End If
 
