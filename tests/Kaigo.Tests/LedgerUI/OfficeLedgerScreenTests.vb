@@ -134,6 +134,36 @@ Namespace LedgerUI
             End Using
         End Sub
 
+        ''' <summary>
+        ''' J29: in CareManagerForm a manager with a commitment office is moved up (btn_Up) and put back
+        ''' (btn_Down); a manager added after it is the office's own, with no commitment office.
+        ''' </summary>
+        <Fact>
+        Public Sub AManagerAddedAfterACommittedOneHasNoCommitmentOffice()
+            Foundation.UseApplicationDirectory()
+            Dim office As New Office()
+            Dim committed As New CareManager("11111111")
+            committed.SetCareManagerName("介護 太郎")
+            committed.SetCommitmentOfficeNo("1310000305")
+            office.AddCareManager(committed)
+
+            Using owner As New Form(), form As New CareManagerForm()
+                owner.Show()
+                Answering(Sub() form.ShowDialog(owner, office), form,
+                    Sub()
+                        FindControl(Of Button)(form, "btn_Up").PerformClick()
+                        FindControl(Of Button)(form, "btn_Down").PerformClick()
+                        FindControl(Of GrapeCity.Win.Editors.GcTextBox)(form, "ied_CareManagerNo").Text = "22222222"
+                        FindControl(Of GrapeCity.Win.Editors.GcTextBox)(form, "ied_CareManagerName").Text = "介護 花子"
+                        FindControl(Of Button)(form, "btn_Down").PerformClick()
+                        FindControl(Of Button)(form, "btn_Kakutei").PerformClick()
+                    End Sub)
+            End Using
+
+            Dim added As CareManager = office.GetCareManagers().Cast(Of CareManager)().Single(Function(m) m.GetCareManagerNo() = "22222222")
+            Assert.Equal(String.Empty, added.GetCommitmentOfficeNo())
+        End Sub
+
 #Region "Steps of the screens"
 
         ''' <summary>

@@ -216,7 +216,7 @@ Public Class CareManagerForm
     Private Function AssembleCareManager() As CareManager
         Dim careManager As CareManager = New CareManager(ied_CareManagerNo.Text)
         careManager.SetCareManagerName(ied_CareManagerName.Text)
-        ' This is the office number of the last row moved up, not one the user typed.
+        ' This is the office number of the row moved up, or empty in insert mode, not one the user typed.
         careManager.SetCommitmentOfficeNo(ied_Office)
         Return careManager
     End Function
@@ -283,8 +283,8 @@ Public Class CareManagerForm
         Dim careManagerNoData As String
         Dim careManagerCommitmentOfficeNo As String
 
-        ' ied_Office is not reset by ClearControlData. It keeps the commitment office number of
-        ' the last row moved up, or String.Empty if none was.
+        ' ied_Office is reset by ClearControlData. It holds the commitment office number of
+        ' the row moved up, or String.Empty if none was.
         Dim commitmentOfficeNo As String = ied_Office
         Dim i As Integer = 0
 
@@ -319,6 +319,7 @@ Public Class CareManagerForm
     Private Sub ClearControlData()
         ied_CareManagerNo.Text = String.Empty
         ied_CareManagerName.Text = String.Empty
+        ied_Office = String.Empty
         SetAllControlBackColor(Color.White)
     End Sub
 
