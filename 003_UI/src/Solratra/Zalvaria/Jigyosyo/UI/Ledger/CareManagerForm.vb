@@ -327,6 +327,7 @@ Public Class CareManagerForm
         state = CareMasnagerFormState.Insert
         ied_CareManagerNo.Enabled = True
         btn_Down.Enabled = True
+        btn_Delete.Enabled = spr_CareManager_Sheet.Models.Data.RowCount > 0
     End Sub
 
     Private Sub SetUpdateMode()

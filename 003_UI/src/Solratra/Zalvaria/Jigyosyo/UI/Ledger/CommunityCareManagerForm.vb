@@ -417,6 +417,7 @@ Public Class CommunityCareManagerForm
         Me.state = CareMasnagerFormState.Insert
         Me.ied_CareManagerNo.Enabled = True
         Me.btn_Down.Enabled = True
+        Me.btn_Delete.Enabled = Me.spr_CareManager_Sheet.Models.Data.RowCount > 0
         Me.icmb_Office.Enabled = True
     End Sub
 
