@@ -115,6 +115,7 @@ Public Class OfficeLedgerAddressForm
             Me.address.SetAddress2(Me.ied_Shozaichi2.Text)
             Me.address.SetPhoneNumber(Me.GetPhoneNumber())
             Me.address.SetFaxNumber(Me.GetFaxNumber())
+            Me.DialogResult = DialogResult.OK
             Me.Close()
 
         Catch ex As InvalidDataException

@@ -123,6 +123,8 @@ Public Class OfficeLedgerAddressForm
             address.SetPhoneNumber(GetPhoneNumber())
             address.SetFaxNumber(GetFaxNumber())
 
+            Me.DialogResult = DialogResult.OK
+
             Me.Close()
 
 
