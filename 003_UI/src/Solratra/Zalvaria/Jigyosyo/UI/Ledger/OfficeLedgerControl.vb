@@ -757,7 +757,8 @@ Public Class OfficeLedgerControl
             isNew = False
         Else
             controller.ModifyOffice(currentOffice)
-            If currentOffice.GetOfficeNo().Equals(assembledOffice.GetOfficeNo()) Then
+            Dim loginOffice As Office = controller.GetLoginOffice()
+            If Not loginOffice Is Nothing AndAlso loginOffice.GetOfficeNo().Equals(assembledOffice.GetOfficeNo()) Then
                 observable.NotifyLoginOffice()
             End If
         End If
