@@ -23,7 +23,7 @@ Public Class OfficePrintForm
         ' Reset on every showing, because an empty month search turns the box pink and that color
         ' would otherwise carry over.
         idt_TaisyoNengetu.BackColor = Color.White
-        idt_TaisyoNengetu.Enabled = False
+        idt_TaisyoNengetu.Enabled = rdo_JigyosyoServiceDaityo.Checked
 
         Dim controller As OfficeLedgerController = New OfficeLedgerController
         currentOffice = controller.GetOffice(jigyosyoNo)
