@@ -28,10 +28,10 @@ Partial Class OfficeServiceInfoControl
         Dim CornerRenderer1 As FarPoint.Win.Spread.CellType.CornerRenderer
         Dim DateEraYearDisplayField1 As GrapeCity.Win.Editors.Fields.DateEraYearDisplayField
         Dim DateEraYearField1 As GrapeCity.Win.Editors.Fields.DateEraYearField
-        Dim DateLiteralDisplayField1 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
+        Dim DateLiteralDisplayField1 As GrapeCity.Win.Editors.Fields.DateEraDisplayField
         Dim DateLiteralDisplayField2 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
         Dim DateLiteralDisplayField3 As GrapeCity.Win.Editors.Fields.DateLiteralDisplayField
-        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateLiteralField
+        Dim DateLiteralField1 As GrapeCity.Win.Editors.Fields.DateEraField
         Dim DateLiteralField2 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateLiteralField3 As GrapeCity.Win.Editors.Fields.DateLiteralField
         Dim DateMonthDisplayField1 As GrapeCity.Win.Editors.Fields.DateMonthDisplayField
@@ -68,12 +68,12 @@ Partial Class OfficeServiceInfoControl
         EnhancedRowHeaderRenderer2 = New FarPoint.Win.Spread.CellType.EnhancedRowHeaderRenderer()
         ItemTemplate1 = New GrapeCity.Win.Editors.ItemTemplate()
         ItemTemplate2 = New GrapeCity.Win.Editors.ItemTemplate()
-        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
+        DateLiteralDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraDisplayField()
         DateEraYearDisplayField1 = New GrapeCity.Win.Editors.Fields.DateEraYearDisplayField()
         DateLiteralDisplayField2 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
         DateMonthDisplayField1 = New GrapeCity.Win.Editors.Fields.DateMonthDisplayField()
         DateLiteralDisplayField3 = New GrapeCity.Win.Editors.Fields.DateLiteralDisplayField()
-        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
+        DateLiteralField1 = New GrapeCity.Win.Editors.Fields.DateEraField()
         DateEraYearField1 = New GrapeCity.Win.Editors.Fields.DateEraYearField()
         DateLiteralField2 = New GrapeCity.Win.Editors.Fields.DateLiteralField()
         DateMonthField1 = New GrapeCity.Win.Editors.Fields.DateMonthField()
@@ -298,7 +298,6 @@ Partial Class OfficeServiceInfoControl
         Me.idt_StartNengetsu.ContentAlignment = System.Drawing.ContentAlignment.MiddleLeft
         Me.idt_StartNengetsu.DisabledBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.idt_StartNengetsu.DisabledForeColor = System.Drawing.Color.Black
-        DateLiteralDisplayField1.Text = "平成"
         DateEraYearDisplayField1.ShowLeadingZero = True
         DateLiteralDisplayField2.Text = "年"
         DateMonthDisplayField1.ShowLeadingZero = True
@@ -306,7 +305,6 @@ Partial Class OfficeServiceInfoControl
         Me.idt_StartNengetsu.DisplayFields.AddRange(New GrapeCity.Win.Editors.Fields.DateDisplayField() {DateLiteralDisplayField1, DateEraYearDisplayField1, DateLiteralDisplayField2, DateMonthDisplayField1, DateLiteralDisplayField3})
         Me.idt_StartNengetsu.DropDown.AllowDrop = False
         Me.idt_StartNengetsu.DropDownCalendar.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DateLiteralField1.Text = "平成"
         DateLiteralField2.Text = "年"
         DateLiteralField3.Text = "月"
         Me.idt_StartNengetsu.Fields.AddRange(New GrapeCity.Win.Editors.Fields.DateField() {DateLiteralField1, DateEraYearField1, DateLiteralField2, DateMonthField1, DateLiteralField3})
