@@ -135,6 +135,45 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
+        ''' J29: a stored 短期入所生活介護 (21) with its own meal cost, opened (btn_Right), moved up (btn_Up) and
+        ''' put back (btn_Down) without the cost dialog, is saved (btn_Left) with that cost, not the master's.
+        ''' </summary>
+        <Fact>
+        Public Sub SavingAnOpenedServiceKeepsItsMealCost()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim office As Office = NewOffice("1310000304", "費用ケアセンター")
+                Dim service As New OfficeService(ServiceType.Kaigo, "21", Month)
+                service.SetEndMonth("999999")
+                service.SetAreaType("1")
+                Dim cost As New OfficeServiceFoodResidentBaseCost()
+                cost.SetFoodCost(1234)
+                service.SetFoodResidentCost(cost)
+                office.AddOfficeService(service, Office.buttonModule.Update)
+                Call New OfficeLedgerController().RegistOffice(office)
+
+                Using host As New Form(), screen As New OfficeLedgerControl()
+                    host.Controls.Add(screen)
+                    host.Show()
+                    Dim shown As List(Of String) = Answering(
+                        Sub()
+                            Dim offices As FarPoint.Win.Spread.SheetView = FindControl(Of FarPoint.Win.Spread.FpSpread)(screen, "spr_Jigyosyo").ActiveSheet
+                            offices.ActiveRowIndex = Enumerable.Range(0, offices.RowCount).First(Function(i) offices.Cells(i, 0).Text = "1310000304")
+                            FindControl(Of Button)(screen, "btn_Right").PerformClick()
+                            Dim services As FarPoint.Win.Spread.SheetView = FindControl(Of FarPoint.Win.Spread.FpSpread)(screen, "spr_ServiceList").ActiveSheet
+                            services.ActiveRowIndex = Enumerable.Range(0, services.RowCount).First(Function(i) CStr(services.GetValue(i, 0)) = "21")
+                            FindControl(Of Button)(screen, "btn_Up").PerformClick()
+                            FindControl(Of Button)(screen, "btn_Down").PerformClick()
+                            FindControl(Of Button)(screen, "btn_Left").PerformClick()
+                        End Sub)
+                    Assert.Single(shown)
+                End Using
+
+                Assert.Equal(1234L, CLng(SavedDatabase.Scalar("SELECT DB_SKHKJNHIY_GAK FROM T2JGY02 WHERE DB_JGS_BAN = ? AND DB_SVSSYU_COD = ?", "1310000304", "21")))
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' J29: in CareManagerForm a manager with a commitment office is moved up (btn_Up) and put back
         ''' (btn_Down); a manager added after it is the office's own, with no commitment office.
         ''' </summary>

@@ -142,6 +142,8 @@ Partial Public Class OfficeServiceInfoControl
         Me.grp_Touroku.Enabled = True
         Me.btn_Down.Enabled = True
 
+        Me.officeService = Nothing
+        Me.officeKijyunhiyougakuFlag = True
         Me.state = EdittingState.Normal
     End Sub
 
@@ -1187,11 +1189,17 @@ Partial Public Class OfficeServiceInfoControl
 
         If serviceKind.CanSetFoodResidentCost() Then
             foodResidentBaseCost = New OfficeServiceFoodResidentBaseCost
-            ' When the flag is true, meal and residence costs come from the master defaults. It is
+            ' When the flag is true, meal and residence costs come from the stored costs of the
+            ' service being edited, or else from the master defaults. It is
             ' false only after the base-cost dialog, and then the values come from the
             ' officeService field.
             If officeKijyunhiyougakuFlag Then
-                SetSyokuhiKyojuhiRealDefaultData(serviceKind)
+                If state.Equals(EdittingState.Editting) AndAlso _
+                        GetSelectedOfficeService().GetFoodResidentCost() IsNot Nothing Then
+                    SetSyokuhiKyojuhiRealData(GetSelectedOfficeService())
+                Else
+                    SetSyokuhiKyojuhiRealDefaultData(serviceKind)
+                End If
             Else
                 SetSyokuhiKyojuhiRealData(officeService)
             End If
@@ -1286,8 +1294,12 @@ Partial Public Class OfficeServiceInfoControl
         ' 実行するプロセスを開く際の画面の表示を指定します。(通常)
         objProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 
-        ' プロセスを開始します
-        objProcess.Start()
+        Try
+            ' プロセスを開始します
+            objProcess.Start()
+        Finally
+            objProcess.Dispose()
+        End Try
 
     End Sub
 
@@ -1305,8 +1317,8 @@ Partial Public Class OfficeServiceInfoControl
         If state.Equals(EdittingState.Normal) Then
             serviceKind = DirectCast(Me.icmb_ServiceKind.SelectedItem.SubItems.Item(1).Value, ServiceKind)
             newFlg = True
-            ' For a new entry the officeService field is created once and reused by later dialog
-            ' openings.
+            ' For a new entry the officeService field is created once per entry and reused by
+            ' later dialog openings.
             If officeService Is Nothing Then
                 officeService = New OfficeService(GetSelectedServiceType(), serviceKind.GetServiceKindCode, startMonth)
             End If
