@@ -66,6 +66,7 @@ Public Class CareManagerForm
         Dim cm As IList = office.GetCareManagers()
 
         '取得したケアマネージャ一覧を退避する。
+        currentCareManagers = New SortedList
         For Each aCareManager As CareManager In cm
             ' Entries are keyed by care manager number joined to commitment office number, and
             ' clones are stored, so edits in this dialog do not reach the office until confirm.
@@ -327,8 +328,8 @@ Public Class CareManagerForm
     ''' </summary>
     ''' <returns>ケアマネジャー情報</returns>
     Private Function AssembleCareManager() As CareManager
-        ' ied_Office holds the office number of the record last loaded by SetCareManagerData, so
-        ' the new key uses that value.
+        ' ied_Office holds the office number of the record being edited, and is empty in insert
+        ' mode, so the key uses that value.
         Dim careManager As New CareManager(Me.ied_CareManagerNo.Text)
 
         careManager.SetCareManagerName(ied_CareManagerName.Text)
@@ -470,6 +471,7 @@ Public Class CareManagerForm
     Private Sub SetInsertMode()
 
         state = CareMasnagerFormState.Insert
+        ied_Office = String.Empty
 
         If strCommonInfo.IsReference Then
             ied_CareManagerNo.Enabled = False

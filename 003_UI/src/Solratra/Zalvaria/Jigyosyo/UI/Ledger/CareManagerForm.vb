@@ -13,8 +13,7 @@ Public Class CareManagerForm
 
     Private currentOffice As Office
     ''' <summary>
-    ''' ShowDialog adds to this list without clearing it, so both close paths replace it with a new
-    ''' list before the form can be shown again.
+    ''' ShowDialog starts a new list, and both close paths replace it with a new list as well.
     ''' </summary>
     Private currentCareManagers As SortedList = New SortedList
     Private state As CareMasnagerFormState = CareMasnagerFormState.Insert
@@ -34,6 +33,7 @@ Public Class CareManagerForm
         Dim careManagers As IList = office.GetCareManagers()
         ' ケアマネージャそれぞれを編集リストに追加する
         Dim careManager As CareManager
+        currentCareManagers = New SortedList
         For Each careManager In careManagers
             ' Each entry is keyed by manager number followed by commitment office number, e.g.
             ' "12345678" + "0001" gives "12345678 0001" without the space. SortedList.Add throws
