@@ -52,6 +52,7 @@ Public Class CommunityCareManagerForm
     Public Overloads Function ShowDialog(ByVal owner As System.Windows.Forms.IWin32Window, ByVal office As Business.Ledger.MOffice.TO.Office, ByVal careManagerMsg As String, ByVal stmpCommonInfo As CommonInfo) As System.Windows.Forms.DialogResult
         ' The state is reset on every call, because the same form instance may be shown again.
         state = CareMasnagerFormState.Insert
+        currentCareManagers = New SortedList
         strCommonInfo = stmpCommonInfo
         ' 事業所情報を設定
         currentOffice = office

@@ -24,6 +24,7 @@ Public Class CommunityCareManagerForm
     ''' <remarks></remarks>
     Public Overloads Function ShowDialog(ByVal owner As IWin32Window, ByVal office As Office) As DialogResult
         state = CareMasnagerFormState.Insert
+        currentCareManagers = New SortedList()
         currentOffice = office
         ' Nothing is written to the office until 確定. Until then, edits go to currentCareManagers,
         ' which holds what Clone() returns.
