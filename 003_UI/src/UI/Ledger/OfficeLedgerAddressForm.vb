@@ -293,7 +293,7 @@ Public Class OfficeLedgerAddressForm
     Private Sub OfficeLedgerAddressForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '照会である場合、
-        If Me.tepCommInfo.IsReference Then
+        If Me.tepCommInfo IsNot Nothing AndAlso Me.tepCommInfo.IsReference Then
             Me.grp_Address.Enabled = False
             ims_YubinNo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
             Me.btn_Kakutei.Visible = False
