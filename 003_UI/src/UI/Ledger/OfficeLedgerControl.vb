@@ -206,6 +206,7 @@ Public Class OfficeLedgerControl
             ' Declining puts back the previous selection and keeps the current edits.
             If editting AndAlso MessageBoxViewer.ShowDialog("QKC002") = DialogResult.No Then
                 icmb_Jigyosyo.SelectedIndex = oldSelectedIndex
+                Me.ResumeLayout()
                 Exit Sub
             End If
 
@@ -770,7 +771,8 @@ Public Class OfficeLedgerControl
             controller.ModifyOffice(currentOffice)
 
             ' 更新対象がログインオフィスなら通知する
-            If currentOffice.GetOfficeNo().Equals(oldOffice.GetOfficeNo()) Then
+            Dim loginOffice As Business.Ledger.MOffice.TO.Office = controller.GetLoginOffice()
+            If loginOffice IsNot Nothing AndAlso currentOffice.GetOfficeNo().Equals(loginOffice.GetOfficeNo()) Then
                 observable.NotifyLoginOffice()
             End If
         End If
@@ -1418,6 +1420,7 @@ Public Class OfficeLedgerControl
             Else
                 ' 編集中なら確認ダイアログを表示
                 If editting AndAlso MessageBoxViewer.ShowDialog("QKC002") = DialogResult.No Then
+                    Me.ResumeLayout()
                     Exit Sub
                 End If
 
