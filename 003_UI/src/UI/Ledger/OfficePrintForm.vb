@@ -126,6 +126,8 @@ Public Class OfficePrintForm
         '事業所台帳印刷
         '印刷スレッドの生成
         Dim printThread As Thread = New Thread(AddressOf Me.PrintOfficeReport)
+        ' The preview form's handle must exist before the worker checks InvokeRequired.
+        Dim previewHandle As IntPtr = Me.PrintPreviewForm.Handle
         'スレッドの開始
         printThread.Start()
 
@@ -159,6 +161,7 @@ Public Class OfficePrintForm
         '事業所サービス台帳印刷
         '印刷スレッドの生成
         Dim printThread As Thread = New Thread(AddressOf Me.PrintOfficeServiceReport)
+        Dim previewHandle As IntPtr = Me.PrintPreviewForm.Handle
 
         'スレッドの開始
         printThread.Start()
@@ -188,6 +191,7 @@ Public Class OfficePrintForm
         '帳票印刷
         '印刷スレッドの生成
         Dim printThread As Thread = New Thread(AddressOf Me.PrintCareManagerReport)
+        Dim previewHandle As IntPtr = Me.PrintPreviewForm.Handle
 
         'スレッドの開始
         printThread.Start()
@@ -277,7 +281,7 @@ Public Class OfficePrintForm
             Dim offices As IList = currentOffice.GetCareManagers()
             '帳票印刷
             Dim print As New CareManagerReportPrint
-            print.Print(offices, Me.lbl_JigyosyoNo.Text)
+            print.Print(offices, currentOffice.GetOfficeNo())
 
         Catch ex As System.Exception
             If Me.PrintPreviewForm.InvokeRequired = True Then
