@@ -229,6 +229,8 @@ Partial Public Class OfficeServiceInfoControl
                 err(0) = str.Split(",")(1)
                 MessageBoxViewer.ShowDialog("EK0004", err)
             End If
+        Finally
+            p.Dispose()
         End Try
 
     End Sub
