@@ -479,7 +479,8 @@ Public Class JoseihiControl
     ''' <remarks></remarks>
     Private Sub spr_MonthlyList_SelectionChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SelectionChangedEventArgs) Handles spr_MonthlyList.SelectionChanged
         ' SetControl empties the sheet, so a selection change can arrive with no rows to read.
-        If spr_MonthlyList_Sheet1.RowCount <= 0 Then
+        ' A header or corner selection carries no row index, so there is no row to read.
+        If spr_MonthlyList_Sheet1.RowCount <= 0 OrElse e.Range.Row < 0 Then
             Exit Sub
         End If
         Dim selectedInfo As MonthlyOfficeSituation = _
