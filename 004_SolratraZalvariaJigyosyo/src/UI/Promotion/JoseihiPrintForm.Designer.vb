@@ -105,7 +105,7 @@ Partial Class JoseihiPrintForm
         itemTemplate1.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         itemTemplate1.Height = 12
         Me.icmb_Insurance.ListItemTemplates.Add(itemTemplate1)
-        Me.icmb_Insurance.ListSortColumnIndex = 0
+        Me.icmb_Insurance.ListSortColumnIndex = -1
         Me.icmb_Insurance.Location = New System.Drawing.Point(106, 24)
         Me.icmb_Insurance.Name = "icmb_Insurance"
         Me.icmb_Insurance.SideButtons.AddRange(New GrapeCity.Win.Editors.SideButtonBase() {Me.DropDownButton1})
