@@ -105,7 +105,7 @@ Public Class UserPrintForm
             Dim reductionInfoList As IList = Me.promotion.GetServiceMonthList(CStr(Me.icmb_ClaimMonth.SelectedItem.SubItems(1).Value), CType(Me.icmb_Style.SelectedItem.SubItems(1).Value, IdentificationNo))
             ' An empty result colours both inputs pink and raises N104, which the catch below
             ' shows before focusing the style combo.
-            If reductionInfoList Is Nothing Or reductionInfoList.Count = 0 Then
+            If reductionInfoList Is Nothing OrElse reductionInfoList.Count = 0 Then
                 Me.icmb_Style.BackColor = Color.Pink
                 Me.icmb_ClaimMonth.BackColor = Color.Pink
                 Throw New InvalidDataException("N104", Me.icmb_Style)
