@@ -47,6 +47,7 @@ Public Class DivisionPayLimitMaster
 
         ' A failed load adds nothing, so the next call queries again. A Nothing result from
         ' the DAO is still cached and returned as Nothing.
+        SyncLock divisionPayLimitMap
         If Not divisionPayLimitMap.ContainsKey("recent") Then
 
             conn = ConnectionFactory.GetOpenConnection()
@@ -71,6 +72,7 @@ Public Class DivisionPayLimitMaster
                 End If
             End Try
         End If
+        End SyncLock
 
         Return DirectCast(divisionPayLimitMap("recent"), IList)
     End Function
