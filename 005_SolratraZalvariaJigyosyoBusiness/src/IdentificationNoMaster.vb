@@ -54,7 +54,7 @@ Public Class IdentificationNoMaster
         End If
 
         If identifications Is Nothing Then
-            identifications = New SortedList
+            Dim loaded As New SortedList
 
             Dim conn As IDbConnection = ConnectionFactory.GetOpenConnection()
 
@@ -69,8 +69,9 @@ Public Class IdentificationNoMaster
                     ' Keys carry no separator, so they stay unique only while No values share
                     ' one width. A duplicate key makes Add throw, which is logged and reported
                     ' as BSN001.
-                    identifications.Add(id.GetNo() & id.GetStartMonth(), id)
+                    loaded.Add(id.GetNo() & id.GetStartMonth(), id)
                 Next
+                identifications = loaded
             Catch daoe As DAOException
                 ' DAO errors pass through as they are. This catch must precede the general
                 ' one.
@@ -104,7 +105,7 @@ Public Class IdentificationNoMaster
         ' This is the same loading as in GetIdentificationNo, so a change to the key format
         ' must be made in both places.
         If identifications Is Nothing Then
-            identifications = New SortedList
+            Dim loaded As New SortedList
 
             Dim conn As IDbConnection = ConnectionFactory.GetOpenConnection()
 
@@ -115,8 +116,9 @@ Public Class IdentificationNoMaster
                 Dim list As IList = idDao.FindAllIdentificationNo(conn)
 
                 For Each id As IdentificationNo In list
-                    identifications.Add(id.GetNo() & id.GetStartMonth(), id)
+                    loaded.Add(id.GetNo() & id.GetStartMonth(), id)
                 Next
+                identifications = loaded
             Catch daoe As DAOException
                 Throw daoe
             Catch ex As Exception
