@@ -59,9 +59,9 @@ Public Class ServiceUnitPriceMaster
             Dim unitPrices As IList = _
                                 suDAO.FindByServiceMonth(conn, serviceYmm)
 
-            ' The map is cleared only after the query succeeds, so a failed query leaves the
-            ' previous month's prices in place.
-            unitPriceMap.Clear()
+            ' The cached map is replaced only after the whole load succeeds, so a failed load
+            ' leaves the previous month's prices in place.
+            Dim newMap As New Hashtable
 
             Dim unitPrice, unitPrice2 As ServiceUnitPrice
             For Each unitPrice2 In unitPrices
@@ -69,9 +69,10 @@ Public Class ServiceUnitPriceMaster
                                                  unitPrice2.GetAreaType, unitPrice2.GetUnitPrice)
                 ' Keys are kind followed by area type: kind "11" and area "02" give "1102". A
                 ' repeated pair makes Add throw, which is reported as BSN001.
-                unitPriceMap.Add(unitPrice2.GetServiceKindCode & _
+                newMap.Add(unitPrice2.GetServiceKindCode & _
                                  unitPrice2.GetAreaType, unitPrice)
             Next
+            unitPriceMap = newMap
 
             ' Set last, so a load that fails is retried on the next request for that month.
             Me.serviceYmm = serviceYmm
