@@ -42,7 +42,7 @@ Public Class Code1NameMasterDAO
 
         Try
             ' 検索実行
-            Dim command As IDbCommand = con.CreateCommand()
+            Using command As IDbCommand = con.CreateCommand()
             command.CommandText = sql
             command.Connection = con
             ' Bound by position to the single "?" in the WHERE clause. The name is only a
@@ -50,7 +50,7 @@ Public Class Code1NameMasterDAO
             command.Parameters.Add(New OleDbParameter("DB_COD1XX_KBN", type))
             ' Any number of rows may match. An unknown type yields an empty list, never
             ' Nothing.
-            Dim dataReader As IDataReader = command.ExecuteReader()
+            Using dataReader As IDataReader = command.ExecuteReader()
 
             ' アセンブル
             Dim codeNames As IList = New ArrayList()
@@ -61,6 +61,8 @@ Public Class Code1NameMasterDAO
             dataReader.Close()
 
             Return codeNames
+            End Using
+            End Using
 
         Catch e As OleDbException
             ' ログ出力
@@ -92,7 +94,7 @@ Public Class Code1NameMasterDAO
             command.CommandText = sql
             command.Connection = con
             command.Parameters.Add(New OleDbParameter("DB_COD1XX_KBN", type))
-            Dim dataReader As IDataReader = command.ExecuteReader()
+            Using dataReader As IDataReader = command.ExecuteReader()
 
             ' アセンブル
             Dim codeNames As IList = New ArrayList()
@@ -103,6 +105,7 @@ Public Class Code1NameMasterDAO
             dataReader.Close()
 
             Return codeNames
+            End Using
 
         Catch e As OleDbException
             ' ログ出力
