@@ -42,14 +42,14 @@ Public Class Code2NameMasterDAO
 
         Try
             ' 検索実行
-            Dim command As IDbCommand = con.CreateCommand()
+            Using command As IDbCommand = con.CreateCommand()
             command.CommandText = sql
             command.Connection = con
             ' The "?" placeholder is bound by position, so this name is never matched against
             ' the SQL.
             command.Parameters.Add(New OleDbParameter("DB_COD2XX_KBN", type))
             ' An unknown type gives an empty list, never Nothing.
-            Dim dataReader As IDataReader = command.ExecuteReader()
+            Using dataReader As IDataReader = command.ExecuteReader()
 
             ' アセンブル
             Dim codeNames As IList = New ArrayList()
@@ -60,6 +60,8 @@ Public Class Code2NameMasterDAO
             dataReader.Close()
 
             Return codeNames
+            End Using
+            End Using
 
         Catch e As OleDbException
             ' ログ出力
@@ -86,11 +88,11 @@ Public Class Code2NameMasterDAO
 
         Try
             ' 検索実行
-            Dim command As IDbCommand = con.CreateCommand()
+            Using command As IDbCommand = con.CreateCommand()
             command.CommandText = sql
             command.Connection = con
             command.Parameters.Add(New OleDbParameter("DB_COD2XX_KBN", type))
-            Dim dataReader As IDataReader = command.ExecuteReader()
+            Using dataReader As IDataReader = command.ExecuteReader()
 
             ' アセンブル
             Dim codeNames As IList = New ArrayList()
@@ -101,6 +103,8 @@ Public Class Code2NameMasterDAO
             dataReader.Close()
 
             Return codeNames
+            End Using
+            End Using
 
         Catch e As OleDbException
             ' ログ出力
