@@ -48,16 +48,18 @@ Public Class DivisionPayLimitMasterDAO
 
             ' 検索の実行
             Dim dataReader As IDataReader = command.ExecuteReader()
+            Try
+                ' 検索結果のアセンブル
+                Dim divisionPayLimits As IList = New ArrayList()
 
-            ' 検索結果のアセンブル
-            Dim divisionPayLimits As IList = New ArrayList()
+                While dataReader.Read
+                    divisionPayLimits.Add(AssembleDivisionPayLimitTO(dataReader))
+                End While
 
-            While dataReader.Read
-                divisionPayLimits.Add(AssembleDivisionPayLimitTO(dataReader))
-            End While
-            dataReader.Close()
-
-            Return divisionPayLimits
+                Return divisionPayLimits
+            Finally
+                dataReader.Close()
+            End Try
 
         Catch e As OleDbException
             ' ログ出力
@@ -86,16 +88,18 @@ Public Class DivisionPayLimitMasterDAO
             ' At most one start month is kept per DB_YKGJTI_KBN. The result is empty when the
             ' table is empty.
             Dim dataReader As IDataReader = command.ExecuteReader()
+            Try
+                ' 検索結果のアセンブル
+                Dim divisionPayLimits As IList = New ArrayList()
 
-            ' 検索結果のアセンブル
-            Dim divisionPayLimits As IList = New ArrayList()
+                While dataReader.Read()
+                    divisionPayLimits.Add(AssembleDivisionPayLimitTO(dataReader))
+                End While
 
-            While dataReader.Read()
-                divisionPayLimits.Add(AssembleDivisionPayLimitTO(dataReader))
-            End While
-            dataReader.Close()
-
-            Return divisionPayLimits
+                Return divisionPayLimits
+            Finally
+                dataReader.Close()
+            End Try
 
         Catch e As OleDbException
             ' ログ出力
