@@ -31,7 +31,7 @@ Public Class ExternalServiceKindPayLimitMasterDAO
             Dim cmd As IDbCommand = con.CreateCommand()
             cmd.CommandText = selectSql
             cmd.Connection = con
-            Dim reader As IDataReader = cmd.ExecuteReader()
+            Using reader As IDataReader = cmd.ExecuteReader()
 
             ' With no rows in the table an empty list is returned, never Nothing.
             Dim serviceKindPayLimitList As IList = New ArrayList()
@@ -44,6 +44,7 @@ Public Class ExternalServiceKindPayLimitMasterDAO
             reader.Close()
 
             Return serviceKindPayLimitList
+            End Using
 
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, selectSql)
