@@ -26,9 +26,10 @@ Public Class IdentificationNoMasterDAO
         ' Built outside the Try so that the catch can log the statement.
         Dim selectSql As String = CreateFindAllIdentificationNoSql()
         Dim SysCdMS As ControlMaster.TO.IdentificationNo = Nothing
-        Dim reader As IDataReader
+        Dim reader As IDataReader = Nothing
+        Dim cmd As IDbCommand = Nothing
         Try
-            Dim cmd As IDbCommand = con.CreateCommand()
+            cmd = con.CreateCommand()
             cmd.CommandText = selectSql
             cmd.Connection = con
 
@@ -48,6 +49,13 @@ Public Class IdentificationNoMasterDAO
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, selectSql)
             Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+        Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then
+                reader.Close()
+            End If
+            If cmd IsNot Nothing Then
+                cmd.Dispose()
+            End If
         End Try
     End Function
 
