@@ -55,17 +55,16 @@ Public Class MasterUseStatusDAO
 
         Dim selectSql As String = CreateFindMasterUseStatusSql()
         Try
-            Dim cmd As IDbCommand = con.CreateCommand()
+            Using cmd As IDbCommand = con.CreateCommand()
             cmd.CommandText = selectSql
             cmd.Connection = con
 
             ' Created before the read, so when the table is empty a MasterUseStatus with none
             ' of its fields set is returned rather than Nothing.
             Dim MasterUseStatus As ControlMaster.TO.MasterUseStatus = New ControlMaster.TO.MasterUseStatus
-            Dim reader As IDataReader
             ' With SingleResult only the first result set is read, and only its first row is
             ' used; any further rows are ignored.
-            reader = cmd.ExecuteReader(CommandBehavior.SingleResult)
+            Using reader As IDataReader = cmd.ExecuteReader(CommandBehavior.SingleResult)
             If reader.Read Then
                 MasterUseStatus.SetRyoJyotaiCd(DBUtil.ToStr(CType(reader, IDataRecord)("DB_RYO_JYOTAI_CD")))
                 MasterUseStatus.SetTtkYmd(DBUtil.ToStr(CType(reader, IDataRecord)("DB_TTK_YMD")))
@@ -78,6 +77,8 @@ Public Class MasterUseStatusDAO
             cmd.Dispose()
 
             Return MasterUseStatus
+            End Using
+            End Using
 
         Catch ex As OleDbException
             Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
@@ -112,15 +113,14 @@ Public Class MasterUseStatusDAO
 
         Dim selectSql As String = CreateFindMasterUseStatusManageSql()
         Try
-            Dim cmd As IDbCommand = con.CreateCommand()
+            Using cmd As IDbCommand = con.CreateCommand()
             cmd.CommandText = selectSql
             cmd.Connection = con
 
             ' As with the other table, an empty result gives an object with no fields set
             ' instead of Nothing.
             Dim MasterUseStatus As ControlMaster.TO.MasterUseStatus = New ControlMaster.TO.MasterUseStatus
-            Dim reader As IDataReader
-            reader = cmd.ExecuteReader(CommandBehavior.SingleResult)
+            Using reader As IDataReader = cmd.ExecuteReader(CommandBehavior.SingleResult)
             If reader.Read Then
                 MasterUseStatus.SetRyoJyotaiCd(DBUtil.ToStr(CType(reader, IDataRecord)("DB_RYO_JYOTAI_CD")))
                 MasterUseStatus.SetTtkYmd(DBUtil.ToStr(CType(reader, IDataRecord)("DB_TTK_YMD")))
@@ -131,6 +131,8 @@ Public Class MasterUseStatusDAO
             cmd.Dispose()
 
             Return MasterUseStatus
+            End Using
+            End Using
 
         Catch ex As OleDbException
             Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
@@ -151,11 +153,12 @@ Public Class MasterUseStatusDAO
         ' to the caller.
         Dim updateSql As String = CreateUpdateRyoJyotaiSql()
         Try
-            Dim cmd As IDbCommand = tx.Connection.CreateCommand()
+            Using cmd As IDbCommand = tx.Connection.CreateCommand()
             cmd.CommandText = updateSql
             cmd.Transaction = tx
             ' The affected row count is not checked, so an empty table raises no error.
             cmd.ExecuteNonQuery()
+            End Using
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, updateSql)
             Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
