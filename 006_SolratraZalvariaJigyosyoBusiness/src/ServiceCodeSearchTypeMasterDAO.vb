@@ -98,7 +98,7 @@ Public Class ServiceCodeSearchTypeMasterDAO
             cmd.CommandText = selectSql
             cmd.Connection = con
             SetFindByTypeParameters(cmd, codeKindNo, groupingCodeKindNo, groupingCode, startDate)
-            Dim reader As IDataReader = cmd.ExecuteReader()
+            Using reader As IDataReader = cmd.ExecuteReader()
 
             ' No matching rows give an empty list, never Nothing.
             Dim serviceCodeSearchTypeList As IList = New ArrayList()
@@ -110,6 +110,7 @@ Public Class ServiceCodeSearchTypeMasterDAO
             reader.Close()
 
             Return serviceCodeSearchTypeList
+            End Using
 
         Catch ex As OleDbException
             ' The parameter values are logged in bind order, next to the SQL.
