@@ -94,12 +94,14 @@ Public Class ServiceUnitPriceMasterDAO
 
             ' No matching rows give an empty list, never Nothing.
             Dim serviceUnitPriceList As IList = New ArrayList()
-            While reader.Read()
-                serviceUnitPrice = AssembleServiceUnitPrice(reader)
-                serviceUnitPriceList.Add(serviceUnitPrice)
-            End While
-
-            reader.Close()
+            Try
+                While reader.Read()
+                    serviceUnitPrice = AssembleServiceUnitPrice(reader)
+                    serviceUnitPriceList.Add(serviceUnitPrice)
+                End While
+            Finally
+                reader.Close()
+            End Try
 
             Return serviceUnitPriceList
 
