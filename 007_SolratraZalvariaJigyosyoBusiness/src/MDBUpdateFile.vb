@@ -126,8 +126,8 @@ Public Class MDBUpdateFile
         'アプリケーションインストールディレクトリ
         Dim applicationDirectory As String = ApplicationInfo.GetInstance.GetApplicationDirectory
 
-        ' Only the first listed module decides the result, because every pass of the loop
-        ' returns. A file listing no modules falls through to False and is left out.
+        ' Every listed module must exist and be new enough. A file listing no modules
+        ' gives False and is left out.
         For Each RequiredModule As MDBUpdateRequiredModule In targetTableListFile.GetRequiredModules()
             Dim fullPath As String = applicationDirectory & RequiredModule.GetModuleName()
             If File.Exists(fullPath) Then
@@ -142,9 +142,8 @@ Public Class MDBUpdateFile
                 moduleVersion.Append(versionInfo.FileBuildPart)
                 moduleVersion.Append(".")
                 moduleVersion.Append(versionInfo.FilePrivatePart)
-                If moduleVersion.ToString.CompareTo(RequiredModule.GetModuleVersion) >= 0 Then
+                If CompareVersionText(moduleVersion.ToString, RequiredModule.GetModuleVersion) >= 0 Then
                     'バージョンが一致・高の場合はOK
-                    Return True
                 Else
                     Return False
                 End If
@@ -152,7 +151,27 @@ Public Class MDBUpdateFile
                 Return False
             End If
         Next
-        Return False
+        Return targetTableListFile.GetRequiredModules().Count > 0
+    End Function
+
+    Private Shared Function CompareVersionText(ByVal leftText As String, ByVal rightText As String) As Integer
+        Dim leftParts() As String = leftText.Split("."c)
+        Dim rightParts() As String = rightText.Split("."c)
+        Dim count As Integer = Math.Min(leftParts.Length, rightParts.Length)
+        For i As Integer = 0 To count - 1
+            Dim leftNo As Integer
+            Dim rightNo As Integer
+            Dim result As Integer
+            If Integer.TryParse(leftParts(i), leftNo) AndAlso Integer.TryParse(rightParts(i), rightNo) Then
+                result = leftNo.CompareTo(rightNo)
+            Else
+                result = leftParts(i).CompareTo(rightParts(i))
+            End If
+            If result <> 0 Then
+                Return result
+            End If
+        Next
+        Return leftParts.Length.CompareTo(rightParts.Length)
     End Function
 
 End Class
@@ -295,11 +314,11 @@ Friend Class MDBUpdateTargetTableListFile
 
             'リストへの追加
             For Each individualSqlText As String In sqlTextArray
-                '改行コードを空文字列へ置換
-                individualSqlText = individualSqlText.Replace(ControlChars.NewLine, String.Empty)
+                '改行コードを空白へ置換
+                individualSqlText = individualSqlText.Replace(ControlChars.NewLine, " ")
 
-                '空文字列でない場合のみリストに登録
-                If Not individualSqlText.Equals(String.Empty) Then
+                '空白のみでない場合のみリストに登録
+                If Not individualSqlText.Trim().Equals(String.Empty) Then
                     sqlList.Add(individualSqlText)
                 End If
             Next

@@ -103,6 +103,41 @@ Namespace Maintenance
             End Using
         End Sub
 
+        ''' <summary>A statement of the update's SQL file that is written over several lines is run as written.</summary>
+        <Fact>
+        Public Sub UpdateMDBRunsAStatementWrittenOverSeveralLines()
+            Dim manager As MaintenanceManager = MaintenanceManager.GetInstance()
+            Dim info As ApplicationInfo = ApplicationInfo.GetInstance()
+            Dim updateDir As String = info.GetUpdateDirectory()
+            Dim updated As String = info.GetLastUpdateDate()
+            Dim copied As New List(Of String)
+            Dim hadSqlDir As Boolean = Directory.Exists(updateDir & "SQL")
+            Using New SavedDatabase()
+                Try
+                    For Each source As String In Directory.GetFiles(TestDataDirectory(), "*", SearchOption.AllDirectories)
+                        Dim target As String = updateDir & source.Substring(TestDataDirectory().Length + 1).Replace("/"c, "\"c)
+                        Directory.CreateDirectory(Path.GetDirectoryName(target))
+                        File.Copy(source, target, True)
+                        copied.Add(target)
+                    Next
+                    File.AppendAllText(updateDir & "SQL\Update_T0UPD01.sql", vbCrLf & "UPDATE T0UPD01" & vbCrLf & "SET DB_VALUE = 'VALUE3'" & vbCrLf & "WHERE DB_KEY = 'KEY1';")
+
+                    manager.UpdateMDB()
+
+                    Assert.Equal(MDBUpdateState.UPDATE_COMPLETE, manager.GetMDBUpdateResult().GetUpdateState())
+                    Assert.Equal("VALUE3", CStr(Scalar("SELECT DB_VALUE FROM T0UPD01 WHERE DB_KEY = ?", "KEY1")))
+                Finally
+                    For Each target As String In copied
+                        File.Delete(target)
+                    Next
+                    If Not hadSqlDir AndAlso Directory.Exists(updateDir & "SQL") Then
+                        Directory.Delete(updateDir & "SQL")
+                    End If
+                    info.SetUpdateDate(updated)
+                End Try
+            End Using
+        End Sub
+
         <Fact>
         Public Sub TimeLimitCheckDeletesAnExpiredTrialAndPromotesTheTrialMaster()
             Using saved As New SavedDatabase()
