@@ -72,7 +72,13 @@ Public Class EnterpriseServiceMaster
         loadResult.Initialize()
         loadResult.SetLoadState(ServiceLoadState.Loading)
 
-        Dim enterpriseServices As IList = LoadEnterpriseServices(path, hokenNo, errorMessagePara)
+        Dim enterpriseServices As IList = Nothing
+        Try
+            enterpriseServices = LoadEnterpriseServices(path, hokenNo, errorMessagePara)
+        Catch
+            loadResult.SetLoadState(ServiceLoadState.LoadFail)
+            Throw
+        End Try
         Dim selectedEnterpriseServices As IList = New ArrayList
 
         For Each selectedEnterpriseService As EnterpriseService In enterpriseServices
@@ -94,6 +100,7 @@ Public Class EnterpriseServiceMaster
         ' The error array must have at least four elements; a non-empty fourth entry stops the
         ' load before any connection is opened and returns 0.
         If Not String.IsNullOrEmpty(errorMessagePara(3)) Then
+            loadResult.SetLoadState(ServiceLoadState.LoadFail)
             Return 0
         End If
 
@@ -129,11 +136,13 @@ Public Class EnterpriseServiceMaster
                 ' the general handler and rolls back.
                 versionData.SetDataDate(GetFileDate(path))
                 versionManageDAO.UpdateVersionManage(tx, versionData)
-                loaded = True
                 ' 取り込み処理成功
             End If
 
             tx.Commit()
+            If hokenNo.Equals("000000") Then
+                loaded = True
+            End If
 
             loadResult.SetLoadState(ServiceLoadState.LoadFinily)
 
@@ -141,6 +150,7 @@ Public Class EnterpriseServiceMaster
 
         Catch entNotFoundEx As EntityNotFoundException
             loadResult.SetLoadState(ServiceLoadState.LoadFail)
+            tx.Rollback()
             Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB007").GetMessage(), entNotFoundEx)
         Catch daoEx As DAOException
             loadResult.SetLoadState(ServiceLoadState.LoadFail)
@@ -150,6 +160,8 @@ Public Class EnterpriseServiceMaster
         Catch invalidShikyuDataEx As InvalidShikyuDataException
             ' Rethrown as the same exception type with the same message, so callers can catch it
             ' apart from BusinessException.
+            loadResult.SetLoadState(ServiceLoadState.LoadFail)
+            tx.Rollback()
             Throw New InvalidShikyuDataException(invalidShikyuDataEx.Message, invalidShikyuDataEx)
         Catch ex As Exception
             ' システムエラー
