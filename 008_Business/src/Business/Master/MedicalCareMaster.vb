@@ -354,11 +354,17 @@ Namespace Business.Master
             loadResult.Initialize()
             ' The result is reset and its state set before the file is read, so
             ' GetServiceLoadResult shows progress at once. A file error is thrown before the Try
-            ' block below, so the state then stays at STATE_LOADING_FILE.
+            ' block below, so the state is then set to STATE_TRANSACTION_ABORTED.
             loadResult.SetLoadState(ServiceLoadState.STATE_LOADING_FILE)
 
             ' ファイルを読み込む
-            Dim medicalCares As IList = LoadMedicalCares(path)
+            Dim medicalCares As IList = Nothing
+            Try
+                medicalCares = LoadMedicalCares(path)
+            Catch
+                loadResult.SetLoadState(ServiceLoadState.STATE_TRANSACTION_ABORTED)
+                Throw
+            End Try
 
             ' レスポンス用に読みこみ件数を設定する
             loadResult.SetLoadedCount(medicalCares.Count)
@@ -398,11 +404,11 @@ Namespace Business.Master
                 versionManage.SetDataDate(GetFileDate(path))
                 versionManageMasterDAO.UpdateVersionManage(trans, versionManage)
 
-                ' マスタが読み込まれたフラグを設定する
-                loaded = True
-
                 ' コミットする
                 trans.Commit()
+
+                ' マスタが読み込まれたフラグを設定する
+                loaded = True
 
                 ' Completed is set only after Commit returns, so pollers never see it for a load
                 ' that could still fail.
@@ -415,6 +421,8 @@ Namespace Business.Master
             Catch ex As EntityNotFoundException
                 ' ビジネス例外をスロー
                 loadResult.SetLoadState(ServiceLoadState.STATE_TRANSACTION_ABORTED)
+                ' トランザクションロールバック
+                trans.Rollback()
                 ' A missing version-management row is reported as EKB007, the same code IsLoaded
                 ' and GetLoadedDate use.
                 Throw New BusinessException( _
