@@ -361,6 +361,7 @@ Namespace Business.Master
         ''' </remarks>
         Private Function GetCachedPublicExpense(ByVal lawNo As String, ByVal yyyymm As String) As PublicExpense
 
+            SyncLock cachedPublicExpenses
             ' キャッシュされていなければ null を返す
             If Not cachedPublicExpenses.ContainsKey(lawNo) Then
                 ' The key check lets an uncached law number skip the history scan.
@@ -388,6 +389,7 @@ Namespace Business.Master
 
             ' 見つからない場合
             Return Nothing
+            End SyncLock
 
         End Function
 
@@ -403,6 +405,7 @@ Namespace Business.Master
 
             ' キャッシュされていなければ
             ' 空の履歴を法別番号の主キーで登録する
+            SyncLock cachedPublicExpenses
             Dim histories As IList = GetCachedPublicExpenses(lawNo)
             ' For an uncached law number the list returned below is a new, detached one, so it
             ' must be stored under the key. An existing list is changed in place. A stored list is
@@ -415,6 +418,7 @@ Namespace Business.Master
             Else
                 histories.Add(publicExpense)
             End If
+            End SyncLock
 
         End Sub
 
@@ -429,6 +433,7 @@ Namespace Business.Master
             Dim lawNo As String = publicExpense.GetLawNo()
 
             ' 更新は既にキャッシュされていることを前提
+            SyncLock cachedPublicExpenses
             Dim histories As IList = GetCachedPublicExpenses(lawNo)
             ' Entries are matched with PublicExpense.Equals. When no entry matches, the cache is
             ' left unchanged.
@@ -438,14 +443,15 @@ Namespace Business.Master
                 ' 主キーが一致する公費があれば更新する
                 If CType(histories(i), PublicExpense).Equals(publicExpense) Then
 
-                    ' The instance passed in is stored as is, not a clone. Later changes the
-                    ' caller makes to it also appear in the cache.
-                    histories(i) = publicExpense
+                    ' A clone of the instance passed in is stored. Later changes the caller
+                    ' makes to it do not appear in the cache.
+                    histories(i) = CType(publicExpense.Clone(), PublicExpense)
 
                     Exit For
                 End If
 
             Next
+            End SyncLock
 
         End Sub
 
@@ -460,6 +466,7 @@ Namespace Business.Master
             Dim lawNo As String = publicExpense.GetLawNo()
 
             ' 削除は既にキャッシュされていることを前提
+            SyncLock cachedPublicExpenses
             Dim histories As IList = GetCachedPublicExpenses(lawNo)
             For i As Integer = 0 To histories.Count - 1
 
@@ -482,6 +489,7 @@ Namespace Business.Master
                     Exit For
                 End If
             Next
+            End SyncLock
 
         End Sub
 
