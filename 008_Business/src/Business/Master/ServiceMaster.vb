@@ -707,9 +707,15 @@ Namespace Business.Master
             loadResult.SetLoadState(ServiceLoadState.LOADING)    ' 実行中
 
             ' LoadServices runs before the Try below. A file error, mapped there to EKB004,
-            ' EKB005, EKB006 or EKB001, therefore leaves the state at LOADING and opens no
+            ' EKB005, EKB006 or EKB001, sets the state to FAILED and opens no
             ' connection.
-            Dim servies As IList = LoadServices(path)
+            Dim servies As IList = Nothing
+            Try
+                servies = LoadServices(path)
+            Catch
+                loadResult.SetLoadState(ServiceLoadState.FAILED)
+                Throw
+            End Try
             ' The loaded count is the number of parsed rows, recorded before any insert. The
             ' function itself returns what InsertCareServices returns.
             loadResult.SetLoadedCount(servies.Count)        ' 登録数
@@ -745,8 +751,8 @@ Namespace Business.Master
 
                 ' Setting the flag lets later IsLoaded calls answer without a query. In this
                 ' class, only RemoveMaster sets it back to False.
-                loaded = True
                 tx.Commit()
+                loaded = True
 
                 loadResult.SetLoadState(ServiceLoadState.SUCCESSED)  ' 正常終了
                 Return result
@@ -1760,7 +1766,7 @@ Namespace Business.Master
                 Dim list2 As IList = careServiceMasterDao.FindCareServices(con, yyyymmdd, serviceKindCode, True)
 
                 ' The False search goes in as the loaded side and the True search as the input
-                ' side. With both non-empty, the result has as many entries as the first list.
+                ' side.
                 Return MargeCareServices(list1, list2)
 
             Catch ex As Global.DAO.DAOException
@@ -1990,8 +1996,7 @@ Namespace Business.Master
                     inputCareServiceList = careServiceMasterDao.FindCareServices(con, condInputtedCommand)
                 End If
 
-                ' When both lists have items, the merged result has as many entries as the False
-                ' list.
+                ' When both lists have items, the merged result holds the entries of both lists.
                 Return MargeCareServices(loadedCareServiceList, inputCareServiceList)
 
             Catch ex As Global.DAO.DAOException
@@ -2022,9 +2027,8 @@ Namespace Business.Master
                 Return loadedServices
             End If
 
-            ' Once both lists have items, each pass of the loop adds exactly one entry. The result
-            ' therefore always holds as many entries as loadedServices, however many input items
-            ' there are.
+            ' Once both lists have items, every loaded and input entry is added once, except that
+            ' an input entry with the same key as a loaded entry takes that entry's place.
             Dim result As ArrayList = New ArrayList()
             Dim i As Integer = 0
             For Each loadedService As CareService In loadedServices
@@ -2043,17 +2047,30 @@ Namespace Business.Master
                     ' 入力済み側のサービス種類コード + サービスコード
                     Dim str2 As String = inputedService.GetServiceKindCode & inputedService.GetServiceItemCode
 
-                    ' On an equal or smaller input key, the input entry takes this slot and the
-                    ' input cursor moves on. With equal keys this puts the input row in place of
+                    ' Input entries with a smaller key are added first and the input cursor moves
+                    ' on. With equal keys this puts the input row in place of
                     ' the loaded row. Example: loaded keys 111111 and 111112 with input key 111111
                     ' give the input 111111 followed by the loaded 111112.
-                    If str1.CompareTo(str2) >= 0 Then
+                    Do While str1.CompareTo(str2) > 0
+                        result.Add(inputedService)
+                        i = i + 1
+                        If i >= inputedServices.Count Then
+                            Exit Do
+                        End If
+                        inputedService = inputedServices.Item(i)
+                        str2 = inputedService.GetServiceKindCode & inputedService.GetServiceItemCode
+                    Loop
+                    If i < inputedServices.Count AndAlso str1.CompareTo(str2) = 0 Then
                         result.Add(inputedService)
                         i = i + 1
                     Else
                         result.Add(loadedService)
                     End If
                 End If
+            Next
+            ' 残りのinput側をつめる
+            For j As Integer = i To inputedServices.Count - 1
+                result.Add(inputedServices.Item(j))
             Next
             Return result
         End Function
@@ -2262,13 +2279,15 @@ Namespace Business.Master
 
             Try
 
-                ' UpdateExistingEnterpriseService, called next, opens its own connection and
-                ' transaction rather than using tx, and commits before the insert below. Its
-                ' end-date change therefore stays in place even when this insert is rolled back.
+                ' The end-date change goes through tx, so it commits or rolls back together with
+                ' the insert below.
                 tx = con.BeginTransaction()
 
                 ' 更新(既存データの有効終了年月日を有効開始年月の前月末にする)
-                UpdateExistingEnterpriseService(enterpriseService)
+                UpdateExistingEnterpriseServices(tx, enterpriseService, _
+                    GetExistingEnterpriseServiceForKindCode(enterpriseService.GetServiceKindCode, _
+                                                            enterpriseService.GetServiceItemCode, _
+                                                            enterpriseService.GetInsuranceNo))
 
                 Dim dao = MasterDAOFactory.GetEnterpriseServiceDAO
                 dao.InsertEnterpriseService(tx, enterpriseService)
@@ -2314,21 +2333,7 @@ Namespace Business.Master
                                                                            enterpriseService.GetInsuranceNo)
 
                 If existingServices.Count > 0 Then
-                    For Each existing As EnterpriseService In existingServices
-                        ' The same strict containment test as for care services, moved to the end
-                        ' of the previous month. Only the first matching row is changed. Example:
-                        ' a new start of 20230401 gives 20230301 and then 20230331.
-                        If existing.GetEndDate.CompareTo(enterpriseService.GetStartDate) > 0 AndAlso existing.GetStartDate.CompareTo(enterpriseService.GetStartDate) < 0 Then
-                            Dim date2 As Date = DateUtil.ToDate(enterpriseService.GetStartDate).AddMonths(-1)
-                            Dim endDate As String = date2.ToString("yyyyMMdd")
-
-                            endDate = endDate.Substring(0, 6) + Date.DaysInMonth(date2.Year, date2.Month).ToString
-
-                            existing.SetEndDate(endDate)
-                            dao.UpdateEnterpriseService(tx, existing)
-                            Exit For
-                        End If
-                    Next
+                    UpdateExistingEnterpriseServices(tx, enterpriseService, existingServices)
 
                     ' The commit runs only when existing rows were found. When none are found,
                     ' nothing was written and the transaction is never committed before the
@@ -2352,6 +2357,28 @@ Namespace Business.Master
 
             End Try
 
+        End Sub
+
+        ''' <summary>
+        ''' 既存の総合事業サービスの有効終了年月日を、指定されたトランザクションで前月末にする。
+        ''' </summary>
+        Private Sub UpdateExistingEnterpriseServices(ByVal tx As IDbTransaction, ByVal enterpriseService As EnterpriseService, ByVal existingServices As IList)
+            Dim dao = MasterDAOFactory.GetEnterpriseServiceDAO
+            For Each existing As EnterpriseService In existingServices
+                ' The same strict containment test as for care services, moved to the end
+                ' of the previous month. Only the first matching row is changed. Example:
+                ' a new start of 20230401 gives 20230301 and then 20230331.
+                If existing.GetEndDate.CompareTo(enterpriseService.GetStartDate) > 0 AndAlso existing.GetStartDate.CompareTo(enterpriseService.GetStartDate) < 0 Then
+                    Dim date2 As Date = DateUtil.ToDate(enterpriseService.GetStartDate).AddMonths(-1)
+                    Dim endDate As String = date2.ToString("yyyyMMdd")
+
+                    endDate = endDate.Substring(0, 6) + Date.DaysInMonth(date2.Year, date2.Month).ToString
+
+                    existing.SetEndDate(endDate)
+                    dao.UpdateEnterpriseService(tx, existing)
+                    Exit For
+                End If
+            Next
         End Sub
 
         ''' <summary>
@@ -3557,12 +3584,16 @@ Namespace Business.Master
 
             Catch ex As Global.DAO.DAOException
                 updateResult = 2
-                tx.Rollback()
+                If tx IsNot Nothing Then
+                    tx.Rollback()
+                End If
                 Throw ex
 
             Catch ex As Exception
                 updateResult = 2
-                tx.Rollback()
+                If tx IsNot Nothing Then
+                    tx.Rollback()
+                End If
                 Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage, ex)
             Finally
                 If con IsNot Nothing Then
@@ -3669,12 +3700,16 @@ Namespace Business.Master
 
             Catch ex As Global.DAO.DAOException
                 updateResult = 2
-                tx.Rollback()
+                If tx IsNot Nothing Then
+                    tx.Rollback()
+                End If
                 Throw ex
 
             Catch ex As Exception
                 updateResult = 2
-                tx.Rollback()
+                If tx IsNot Nothing Then
+                    tx.Rollback()
+                End If
                 Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage, ex)
             Finally
                 If con IsNot Nothing Then
