@@ -96,7 +96,13 @@ Public Class EnterpriseServiceMaster
 		loadResult.SetLoadState(ServiceLoadState.LOADING)
 		' The national number "000000" selects a different file loader from the insurer-specific
 		' files.
-		Dim services As IList = LoadEnterpriseServices(path, hokenNo)
+		Dim services As IList = Nothing
+		Try
+			services = LoadEnterpriseServices(path, hokenNo)
+		Catch e As BusinessException
+			loadResult.SetLoadState(ServiceLoadState.ERROR)
+			Throw
+		End Try
 		loadResult.SetLoadedCount(services.Count)
 
 		' The connection is opened only after the file has been parsed, so a bad file never
@@ -132,18 +138,21 @@ Public Class EnterpriseServiceMaster
 				ver.SetDataDate(GetFileDate(path))
 				versionDao.UpdateVersionManage(tran, ver)
 
+			End If
+
+			' For the national load the flag is set after the commit.
+			tran.Commit()
+			If hokenNo.Equals("000000") Then
 				'ロード状態フラグをtureとする
 				loaded = True
 			End If
-
-			' For the national load the flag is set before the commit.
-			tran.Commit()
 
 			loadResult.SetLoadState(ServiceLoadState.FINISHED)
 			Return serviceCounter
 
 		Catch e As EntityNotFoundException
 			loadResult.SetLoadState(ServiceLoadState.ERROR)
+			tran.Rollback()
 			Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN007"), e)
 		Catch e As DAOException
 			loadResult.SetLoadState(ServiceLoadState.ERROR)
