@@ -287,7 +287,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 
             ' The file is read and parsed before a connection is opened. A missing or malformed
             ' file (BSN004 to BSN006) therefore never touches the table.
-            Dim medicalCares As IList = LoadMedicalCares(path)
+            Dim medicalCares As IList = Nothing
+            Try
+                medicalCares = LoadMedicalCares(path)
+            Catch ex As BusinessException
+                loadResult.SetLoadState(ServiceLoadState.STATE_ERROR)
+                Throw
+            End Try
 
             ' This is the number of records read from the file. The number written is whatever
             ' InsertMedicalCares returns.
@@ -318,8 +324,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
                 ' The data date comes from the file name, not from the file contents or the clock.
                 version.SetDataDate(GetFileDate(path))
                 versionDAO.UpdateVersionManage(tran, version)
-                loaded = True
                 tran.Commit()
+                loaded = True
 
                 loadResult.SetLoadState(ServiceLoadState.STATE_FINISH)
 
@@ -327,6 +333,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 
             Catch ex As EntityNotFoundException
                 loadResult.SetLoadState(ServiceLoadState.STATE_ERROR)
+                tran.Rollback()
                 Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN007"), ex)
 
             Catch ex As DAOException
