@@ -298,6 +298,7 @@ Public Class PublicExpenseMaster
     ''' <param name="yyyymm">年月</param>
     ''' <returns>キャッシュに存在する公費情報インスタンスを返します</returns>
     Private Function GetCachedPublicExpense(ByVal lawNo As String, ByVal yyyymm As String) As [TO].PublicExpense
+        SyncLock cachedPublicExpenses
 
         '   --------------------------------------
         '   キャッシュされていない法別番号の場合は、null を返す
@@ -326,6 +327,7 @@ Public Class PublicExpenseMaster
         '   --------------------------------------
         Return Nothing
 
+        End SyncLock
     End Function
 
     ''' <summary>
@@ -333,6 +335,7 @@ Public Class PublicExpenseMaster
     ''' </summary>
     ''' <param name="publicExpense">公費情報</param>
     Private Sub AddCachedPublicExpense(ByVal publicExpense As [TO].PublicExpense)
+        SyncLock cachedPublicExpenses
 
         Dim lawNo As String = publicExpense.GetLawNo()
 
@@ -355,6 +358,7 @@ Public Class PublicExpenseMaster
         '   --------------------------------------
         cached.Add(publicExpense)
 
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -362,6 +366,7 @@ Public Class PublicExpenseMaster
     ''' </summary>
     ''' <param name="publicExpense">公費情報</param>
     Private Sub ModifyCachePublicExpense(ByVal publicExpense As [TO].PublicExpense)
+        SyncLock cachedPublicExpenses
 
         Dim lawNo As String = publicExpense.GetLawNo()
         Dim cached As IList = GetCachedPublicExpenses(lawNo)
@@ -374,13 +379,14 @@ Public Class PublicExpenseMaster
         For i As Integer = 0 To cached.Count - 1
             Dim cache As [TO].PublicExpense = DirectCast(cached.Item(i), [TO].PublicExpense)
             If cache.Equals(publicExpense) Then
-                ' The caller's object itself replaces the cached one, not a clone. If the law
+                ' A clone of the caller's object replaces the cached one. If the law
                 ' number is not cached, the list is a throwaway empty one and nothing changes.
-                cached.Item(i) = publicExpense
+                cached.Item(i) = DirectCast(publicExpense.Clone, [TO].PublicExpense)
                 Exit For
             End If
         Next
 
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -388,6 +394,7 @@ Public Class PublicExpenseMaster
     ''' </summary>
     ''' <param name="publicExpense">公費情報</param>
     Private Sub RemoveCachedPublicExpense(ByVal publicExpense As [TO].PublicExpense)
+        SyncLock cachedPublicExpenses
 
         Dim lawNo As String = publicExpense.GetLawNo()
         Dim cached As IList = GetCachedPublicExpenses(lawNo)
@@ -419,6 +426,7 @@ Public Class PublicExpenseMaster
             End If
         Next
 
+        End SyncLock
     End Sub
 
     ''' <summary>
