@@ -48,11 +48,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 
             Dim serviceKind As [TO].ServiceKind
             For Each serviceKind In cachedServiceKinds
-                ' AndAlso binds tighter than OrElse here. Each row is compared only with the last
+                ' The code check is grouped before AndAlso here. Each row is compared only with the last
                 ' row taken, so this dedup only works when rows with the same code sit next to
-                ' each other in cached order. Later rows also need the open-ended end month
+                ' each other in cached order. Every row also needs the open-ended end month
                 ' "999999".
-                If before Is Nothing OrElse Not before.GetServiceKindCode().Equals(serviceKind.GetServiceKindCode()) AndAlso serviceKind.GetEndMonth().Equals("999999") Then
+                If (before Is Nothing OrElse Not before.GetServiceKindCode().Equals(serviceKind.GetServiceKindCode())) AndAlso serviceKind.GetEndMonth().Equals("999999") Then
                     list.Add(serviceKind)
                     before = serviceKind
                 End If
