@@ -48,6 +48,37 @@ Namespace Master
             End Using
         End Sub
 
+        ''' <summary>
+        ''' Hand-entered entries of a kind are listed for a month among the loaded ones, in code
+        ''' order (ServiceMaster.GetCareServiceMaster, as the invoices' service search reads it).
+        ''' </summary>
+        <Fact>
+        Public Sub ListsHandEnteredEntriesAmongTheLoadedOnes()
+            Foundation.UseApplicationDirectory()
+            Using New Business.SavedDatabase()
+                Dim controller As New ServiceMasterController()
+                For Each itemCode As String In New String() {"1111", "1150", "1211", "9001"}
+                    Dim service As New CareService()
+                    service.SetServiceType(ServiceType.BENEFIT_SERVICE)
+                    service.SetServiceKindCode("78")
+                    service.SetServiceItemCode(itemCode)
+                    service.SetStartDate("20240401")
+                    service.SetEndDate("99999999")
+                    service.SetServiceName("地域通所介護" & itemCode)
+                    service.SetUnitage(500)
+                    controller.RegistCareService(service)
+                Next
+                ' 1111 and 1211 as the standard master's import leaves them.
+                Business.SavedDatabase.Execute("UPDATE T1MST01 SET DB_MSTTNU_KBN = '0' WHERE DB_SVSSYU_COD = '78' AND DB_SVSKMK_COD IN ('1111', '1211')")
+
+                Dim codes As New List(Of String)
+                For Each listed As CareService In ServiceMaster.GetInstance().GetCareServiceMaster("202404", "78")
+                    codes.Add(listed.GetServiceItemCode())
+                Next
+                Assert.Equal(New String() {"1111", "1150", "1211", "9001"}, codes.ToArray())
+            End Using
+        End Sub
+
         <Fact>
         Public Sub RegistersModifiesAndDeletesAnEnterpriseServiceOfAnInsurer()
             Foundation.UseApplicationDirectory()

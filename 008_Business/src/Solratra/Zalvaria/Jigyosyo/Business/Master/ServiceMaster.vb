@@ -462,11 +462,17 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 			' ロード結果を初期化する
 			loadResult.Initialize()
 			' Initialize and READ_FILE are set before the CSV is parsed. If LoadServices throws,
-			' loadResult stays at READ_FILE, not ROLLBACK, and no connection has been opened yet.
+			' loadResult is set to ROLLBACK, and no connection has been opened yet.
 			loadResult.SetLoadState(ServiceLoadState.READ_FILE)
 
 			' CSVを読込む
-			Dim services As IList = LoadServices(path)
+			Dim services As IList = Nothing
+			Try
+				services = LoadServices(path)
+			Catch e As BusinessException
+				loadResult.SetLoadState(ServiceLoadState.ROLLBACK)
+				Throw
+			End Try
 
 			' The count recorded is the number of rows parsed from the file. It is set before any
 			' insert, so it is present even when the database step fails.
@@ -505,12 +511,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 				version.SetDataDate(Me.GetFileDate(path))
 				vmDAO.UpdateVersionManage(tran, version)
 
+                ' トランザクションコミット
+                tran.Commit()
+
                 ' Setting the cached flag lets IsLoaded and the search methods treat the master as
                 ' loaded without a further query.
                 loaded = True
-
-                ' トランザクションコミット
-                tran.Commit()
 
 				loadResult.SetLoadState(ServiceLoadState.LOADED)
 				Return insertCount
@@ -1638,7 +1644,17 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 					' equal key the hand-entered row is emitted in place of the loaded row and the
 					' hand-entered cursor moves on. Example: loaded keys A, B, C with hand-entered
 					' key B give A, the hand-entered B, then C.
-					If (loadedKey.CompareTo(inputedKey) >= 0) Then
+					Do While loadedKey.CompareTo(inputedKey) > 0
+						' 手入力のみのキーは、その位置で手入力を採用する
+						margedList.Add(inputedService)
+						index += 1
+						If index >= inputedServices.Count Then
+							Exit Do
+						End If
+						inputedService = CType(inputedServices(index), CareService)
+						inputedKey = (inputedService.GetServiceKindCode() + inputedService.GetServiceItemCode())
+					Loop
+					If (index < inputedServices.Count AndAlso loadedKey.CompareTo(inputedKey) = 0) Then
 						' キーが同じ場合は、手入力を採用する
 						margedList.Add(inputedService)
 						index += 1
@@ -1648,6 +1664,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
 					End If
 				End If
 			Next
+
+			' 残りの手入力情報を追加する
+			While index < inputedServices.Count
+				margedList.Add(inputedServices(index))
+				index += 1
+			End While
 
 			Return margedList
 
@@ -2405,11 +2427,15 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
                 Return
             Catch de As DAOException
                 updateResult = Constants.TWO
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 Throw de
             Catch e As Exception
                 updateResult = Constants.TWO
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage(Constants.BSN001), e)
             Finally
                 If (con IsNot Nothing) Then
@@ -2536,11 +2562,15 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master
                 Return
             Catch de As DAOException
                 updateResult = Constants.TWO
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 Throw de
             Catch e As Exception
                 updateResult = Constants.TWO
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage(Constants.BSN001), e)
             Finally
                 If (con IsNot Nothing) Then
