@@ -75,12 +75,14 @@ Namespace Business.Invoice.DAO
                 ' transaction. OLE DB refuses to execute a command without it while the connection
                 ' has a pending local transaction.
                 Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command
                 command.CommandText = sqlStr
                 command.Transaction = tx
 
                 SetInsertBasicParameters(command, basic)
 
                 command.ExecuteNonQuery()
+                End Using
 
             Catch e As OleDbException
                 Util.Logger.LogUtil.WriteLog(e, sqlStr, basic)
@@ -104,6 +106,7 @@ Namespace Business.Invoice.DAO
 
             Try
                 Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command
                 command.CommandText = sqlStr
                 command.Transaction = tx
 
@@ -113,6 +116,7 @@ Namespace Business.Invoice.DAO
                 SetDeleteBasicParameters(command, basic)
 
                 command.ExecuteNonQuery()
+                End Using
 
             Catch e As OleDbException
 
@@ -134,6 +138,7 @@ Namespace Business.Invoice.DAO
 
             Try
                 Dim command As IDbCommand = con.CreateCommand
+                Using command
                 command.CommandText = sqlStr
                 command.Connection = con
 
@@ -144,6 +149,7 @@ Namespace Business.Invoice.DAO
                 Dim ret As BasicInfo = Nothing
 
                 Dim dataReader As IDataReader = command.ExecuteReader
+                Using dataReader
 
                 ' Only the first row is assembled. The six-column key is expected to match at most
                 ' one row, and any further rows are ignored.
@@ -159,6 +165,8 @@ Namespace Business.Invoice.DAO
                 dataReader.Close()
                 command.Dispose()
                 Return ret
+                End Using
+                End Using
 
             Catch e As OleDbException
                 ' Nothing is logged as the data object here, unlike in insert and delete. Only the
@@ -183,6 +191,7 @@ Namespace Business.Invoice.DAO
 
             Try
                 Dim command As IDbCommand = con.CreateCommand
+                Using command
                 command.CommandText = sqlStr
                 command.Connection = con
 
@@ -193,6 +202,7 @@ Namespace Business.Invoice.DAO
                 SetFindCopyBasicParameters(command, basic, info)
 
                 Dim dataReader As IDataReader = command.ExecuteReader
+                Using dataReader
 
                 ' If no source row matches, basic is left exactly as the caller passed it and no
                 ' error is raised.
@@ -206,6 +216,8 @@ Namespace Business.Invoice.DAO
                 End While
 
                 dataReader.Close()
+                End Using
+                End Using
             Catch e As OleDbException
                 Util.Logger.LogUtil.WriteLog(e, sqlStr, Nothing)
                 Throw New DAOException(UIMessageResource.GetInstance.GetUIMessage("EKD002").GetMessage, e)
