@@ -47,7 +47,7 @@ Namespace Business.Invoice.DAO
                 Dim list As IList = New ArrayList()
                 ' Only OleDbException is logged with the SQL and wrapped in DAOException. Other
                 ' exceptions reach the caller unchanged.
-                Dim result As IDataReader = cmd.ExecuteReader
+                Using result As IDataReader = cmd.ExecuteReader
 
                 While result.Read()
                     'Dataの取得
@@ -58,6 +58,7 @@ Namespace Business.Invoice.DAO
                 End While
 
                 result.Close()
+                End Using
 
                 Return list
 
@@ -94,7 +95,7 @@ Namespace Business.Invoice.DAO
                 ' Rows come back newest claim month first, so callers that need the latest claim
                 ' can take the first entry. An empty list means no claim exists for this person,
                 ' style and month.
-                Dim result As IDataReader = cmd.ExecuteReader
+                Using result As IDataReader = cmd.ExecuteReader
 
                 While result.Read()
                     'Dataの取得
@@ -105,6 +106,7 @@ Namespace Business.Invoice.DAO
                 End While
 
                 result.Close()
+                End Using
 
                 Return list
 
@@ -138,7 +140,7 @@ Namespace Business.Invoice.DAO
                 SetFindCopySource(cmd, user, identificationNo, serviceYmm)
 
                 'SQLの実行
-                Dim result As IDataReader = cmd.ExecuteReader
+                Using result As IDataReader = cmd.ExecuteReader
 
                 Dim copySource As CreationInfo = Nothing
 
@@ -156,6 +158,7 @@ Namespace Business.Invoice.DAO
                 result.Close()
 
                 Return copySource
+                End Using
 
             Catch e As OleDb.OleDbException
                 LogUtil.WriteLog(e, sql, Nothing)
@@ -189,7 +192,7 @@ Namespace Business.Invoice.DAO
 
                 'SQLの実行
                 Dim list As IList = New ArrayList()
-                Dim result As IDataReader = cmd.ExecuteReader
+                Using result As IDataReader = cmd.ExecuteReader
 
                 While result.Read()
                     'Dataの取得
@@ -200,6 +203,7 @@ Namespace Business.Invoice.DAO
                 End While
 
                 result.Close()
+                End Using
 
                 Return list
 
@@ -230,7 +234,7 @@ Namespace Business.Invoice.DAO
 
                 'SQLの実行
                 Dim list As IList = New ArrayList()
-                Dim result As IDataReader = cmd.ExecuteReader
+                Using result As IDataReader = cmd.ExecuteReader
 
                 While result.Read()
                     'Dataの取得
@@ -241,6 +245,7 @@ Namespace Business.Invoice.DAO
                 End While
 
                 result.Close()
+                End Using
 
                 Return list
 

@@ -48,11 +48,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim reader As IDataReader
                 Dim result As IList = New ArrayList
                 reader = command.ExecuteReader
+                Using reader
                 While reader.Read()
                     Dim creationUser As Invoice.TO.CreationUser = AssembleCreationUser(reader)
                     result.Add(creationUser)
                 End While
                 reader.Close()
+                End Using
                 Return result
             Catch e As OleDb.OleDbException
                 ' Only OleDbException is logged with the SQL text and wrapped in DAOException. Any
@@ -85,11 +87,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim reader As IDataReader
                 Dim result As IList = New ArrayList
                 reader = command.ExecuteReader
+                Using reader
                 While reader.Read()
                     Dim creationInfo As Invoice.TO.CreationInfo = AssembleCreationInfo(reader)
                     result.Add(creationInfo)
                 End While
                 reader.Close()
+                End Using
                 Return result
             Catch e As OleDb.OleDbException
                 Util.Logger.LogUtil.WriteLog(e, sql, Nothing)
@@ -118,7 +122,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' CreateFindCopySourceSql. That order is office, insured number, insurer number,
                 ' service month, identification number, claim month and kind.
                 SetFindCopySource(command, user, identificationNo, serviceYmm)
-                Dim reader As IDataReader = command.ExecuteReader
+                Using reader As IDataReader = command.ExecuteReader
                 Dim creationInfo As Invoice.TO.CreationInfo = Nothing
                 ' Rows come newest service month first, then highest claim sequence, so leaving
                 ' after the first row returns the latest matching claim at or before serviceYmm.
@@ -129,6 +133,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 End While
                 reader.Close()
                 Return creationInfo
+                End Using
             Catch e As OleDb.OleDbException
                 Util.Logger.LogUtil.WriteLog(e, sql, Nothing)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), e)
@@ -158,11 +163,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim reader As IDataReader
                 Dim result As IList = New ArrayList
                 reader = command.ExecuteReader
+                Using reader
                 While reader.Read()
                     Dim userAddress As Ledger.MUser.TO.UserJusyochi = AssembleCreationUserAddress(reader)
                     result.Add(userAddress)
                 End While
                 reader.Close()
+                End Using
                 Return result
             Catch e As OleDb.OleDbException
                 Util.Logger.LogUtil.WriteLog(e, sql, Nothing)
