@@ -77,7 +77,7 @@ Namespace Business.Invoice.DAO
 
                 ' One command serves every line item. SetInsertDetailParameters clears and
                 ' rebuilds its parameters for each one.
-                Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command As IDbCommand = tx.Connection.CreateCommand
                 command.CommandText = sql
                 ' OLE DB refuses to run a command on a connection with a pending local transaction
                 ' unless the command's Transaction is set to that transaction.
@@ -114,6 +114,7 @@ Namespace Business.Invoice.DAO
 
                     End If
                 Next
+                End Using
 
             Catch oleEx As OleDb.OleDbException
 
@@ -142,13 +143,14 @@ Namespace Business.Invoice.DAO
 
             Try
 
-                Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command As IDbCommand = tx.Connection.CreateCommand
                 command.CommandText = sql
                 command.Transaction = tx
 
                 Call SetDeleteDetailParameters(command, basic)
 
                 command.ExecuteNonQuery()
+                End Using
 
             Catch oleEx As OleDb.OleDbException
 
@@ -175,7 +177,7 @@ Namespace Business.Invoice.DAO
 
             Try
 
-                Dim command As IDbCommand = con.CreateCommand
+                Using command As IDbCommand = con.CreateCommand
                 command.CommandText = sql
                 command.Connection = con
 
@@ -183,7 +185,7 @@ Namespace Business.Invoice.DAO
 
                 Dim detailInfoList As IList = New ArrayList
 
-                Dim reader As IDataReader = command.ExecuteReader
+                Using reader As IDataReader = command.ExecuteReader
 
                 While reader.Read
                     ' Each row is built as InvoiceSevenDetailInfoSOConsult. Passing these objects
@@ -198,6 +200,8 @@ Namespace Business.Invoice.DAO
                 command.Dispose()
 
                 Return detailInfoList
+                End Using
+                End Using
 
             Catch oleEx As OleDb.OleDbException
 
@@ -224,7 +228,7 @@ Namespace Business.Invoice.DAO
 
             Try
 
-                Dim command As IDbCommand = con.CreateCommand
+                Using command As IDbCommand = con.CreateCommand
                 command.CommandText = sql
                 command.Connection = con
 
@@ -232,7 +236,7 @@ Namespace Business.Invoice.DAO
 
                 Dim detailInfoList As ArrayList = New ArrayList
 
-                Dim reader As IDataReader = command.ExecuteReader
+                Using reader As IDataReader = command.ExecuteReader
 
                 While reader.Read
                     ' Copied rows are plain DetailInfo objects, built without public-expense
@@ -245,6 +249,8 @@ Namespace Business.Invoice.DAO
                 reader.Close()
 
                 Return detailInfoList
+                End Using
+                End Using
 
             Catch oleEx As OleDb.OleDbException
 
