@@ -84,6 +84,7 @@ Namespace Business.Invoice.DAO
         Implements IRecuperationEmergencyInvoiceDAO.InsertOnlyRecuperationInvoice
             ' The SQL text is built outside the Try so the Catch can write it to the log.
             Dim conSqlStr As String = CreateInsertRecuperationConsolidatingSql()
+            Dim logSqlStr As String = conSqlStr
             Try
                 ' コマンドオブジェクトに対してSQL文、トランザクションを設定
                 Dim command As IDbCommand
@@ -107,6 +108,7 @@ Namespace Business.Invoice.DAO
 
                 ' コマンドオブジェクトに対してSQL文を設定
                 command.CommandText = detailSqlStr
+                logSqlStr = detailSqlStr
 
                 Dim list As IList = recuperation.GetDetailList()
                 Dim i As Integer = 0
@@ -127,7 +129,7 @@ Namespace Business.Invoice.DAO
 
             Catch ex As OleDbException
                 ' エラーログの出力
-                LogUtil.WriteLog(ex, conSqlStr, basic)
+                LogUtil.WriteLog(ex, logSqlStr, basic)
                 ' Only OleDbException is turned into a DAOException, with the original kept as the
                 ' inner exception. Other exception types reach the caller unchanged.
                 Throw New DAOException(UIMessageResource.GetInstance.GetUIMessage("EKD002").GetMessage, ex)
@@ -211,15 +213,17 @@ Namespace Business.Invoice.DAO
                 Dim result As IList = New ArrayList()
                 ' SQL文を発行し、ResultSetを取得
                 Dim reader As IDataReader = command.ExecuteReader()
-                While reader.Read()
-                    ' 業務データを生成し、Listに格納
-                    Dim recuperation As RecuperationEmergencyDetail = AssembleRecuperationDetailInfo(reader)
-                    result.Add(recuperation)
-                End While
-
-                reader.Close()
-                ' コマンドオブジェクトの破棄
-                command.Dispose()
+                Try
+                    While reader.Read()
+                        ' 業務データを生成し、Listに格納
+                        Dim recuperation As RecuperationEmergencyDetail = AssembleRecuperationDetailInfo(reader)
+                        result.Add(recuperation)
+                    End While
+                Finally
+                    reader.Close()
+                    ' コマンドオブジェクトの破棄
+                    command.Dispose()
+                End Try
 
                 Return result
             Catch ex As OleDbException
@@ -260,15 +264,17 @@ Namespace Business.Invoice.DAO
                 ' Only the first row is used; Exit While stops after it. When no row matches,
                 ' recuperation stays Nothing and that is returned, so callers must test for
                 ' Nothing.
-                While reader.Read()
-                    ' 業務データを生成
-                    recuperation = AssembleRecuperationConsolidatingInfo(reader)
-                    Exit While
-                End While
-
-                reader.Close()
-                ' コマンドオブジェクトの破棄
-                command.Dispose()
+                Try
+                    While reader.Read()
+                        ' 業務データを生成
+                        recuperation = AssembleRecuperationConsolidatingInfo(reader)
+                        Exit While
+                    End While
+                Finally
+                    reader.Close()
+                    ' コマンドオブジェクトの破棄
+                    command.Dispose()
+                End Try
                 Return recuperation
             Catch ex As OleDbException
                 ' エラーログの出力

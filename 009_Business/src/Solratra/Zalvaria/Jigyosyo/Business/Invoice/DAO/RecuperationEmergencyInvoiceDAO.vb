@@ -95,6 +95,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
             ' Insert用のSQL文の作成
             Dim sqlConsolidating As String = CreateInsertRecuperationConsolidatingSql()
+            Dim sqlLog As String = sqlConsolidating
 
             ' Only OleDbException is turned into a DAOException. Other exceptions leave this
             ' method unchanged and are not logged here.
@@ -126,6 +127,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' SetInsertRecuperationDetailParameters clears them before each execution, so only
                 ' the command text has to change.
                 command.CommandText = sqlDetail
+                sqlLog = sqlDetail
 
                 ' GetDetailList must not return Nothing. Count on Nothing throws
                 ' NullReferenceException, which is not caught here.
@@ -153,7 +155,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
             Catch ex As System.Data.OleDb.OleDbException
                 ' ログを出力します。
-                LogUtil.WriteLog(ex, sqlConsolidating, basic)
+                LogUtil.WriteLog(ex, sqlLog, basic)
 
                 ' DAO例外としてthrowします。
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
@@ -251,6 +253,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
                 '' 複数レコードをループしながら処理
                 detailReader = command.ExecuteReader()
+                Using detailReader
                 ' Rows arrive in DB_MSIRECJUN_BAN order because of the ORDER BY, so list position
                 ' follows the stored line number rather than insertion order.
                 While detailReader.Read()
@@ -264,6 +267,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' The reader is closed before returning because an ADO.NET connection allows only
                 ' one open data reader; leaving it open would make the next command on con fail.
                 detailReader.Close()
+                End Using
 
                 ' commandの明示的破棄
                 command.Dispose()
@@ -313,6 +317,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
                 '' 複数レコードをループしながら処理
                 consolidationReader = command.ExecuteReader()
+                Using consolidationReader
                 ' Exit While keeps only the first row. If more than one row matched, the rest are
                 ' ignored without error.
                 While consolidationReader.Read()
@@ -325,6 +330,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 End While
 
                 consolidationReader.Close()
+                End Using
                 '==========================================================
                 ' commandの明示的破棄
                 command.Dispose()
