@@ -75,6 +75,7 @@ Namespace Business.Invoice.DAO
             ' The totals row is written first. After that the same command object is reused for
             ' every detail row.
             consolidatingSql = CreateInsertRecuperationConsolidatingSql()
+            Dim logSql As String = consolidatingSql
             Try
                 Dim command As IDbCommand = tx.Connection.CreateCommand()
                 command.CommandText = consolidatingSql
@@ -86,6 +87,7 @@ Namespace Business.Invoice.DAO
 
                 detailSql = CreateInsertRecuperationDetailSql()
                 command.CommandText = detailSql
+                logSql = detailSql
                 ' Each element is cast to RecuperationEmergencySyoteiDetail. An element of another
                 ' type throws InvalidCastException, which the OleDbException handler below does
                 ' not catch.
@@ -100,7 +102,7 @@ Namespace Business.Invoice.DAO
                 Next
 
             Catch e As OleDbException
-                LogUtil.WriteLog(e, consolidatingSql, basic)
+                LogUtil.WriteLog(e, logSql, basic)
                 ' Every database failure in this class becomes a DAOException with the EKD002
                 ' message, and the OleDbException is kept as the inner exception.
                 Throw New DAOException(UIMessageResource.GetInstance.GetUIMessage("EKD002").GetMessage(), e)
@@ -163,16 +165,20 @@ Namespace Business.Invoice.DAO
                 command.Connection = con
                 SetFindRecuperationParameters(command, basic)
                 Dim detailList As IList = New ArrayList()
-                Dim reader As IDataReader = command.ExecuteReader()
+                Dim reader As IDataReader = Nothing
                 Dim detail As RecuperationEmergencySyoteiDetail
-                ' Each row becomes one detail object. When no rows match, the method returns an
-                ' empty list, not Nothing.
-                While reader.Read()
-                    detail = AssembleRecuperationDetailInfo(reader)
-                    detailList.Add(detail)
-                End While
-                reader.Close()
-                command.Dispose()
+                Try
+                    reader = command.ExecuteReader()
+                    ' Each row becomes one detail object. When no rows match, the method returns an
+                    ' empty list, not Nothing.
+                    While reader.Read()
+                        detail = AssembleRecuperationDetailInfo(reader)
+                        detailList.Add(detail)
+                    End While
+                Finally
+                    If Not reader Is Nothing Then reader.Close()
+                    command.Dispose()
+                End Try
                 Return detailList
             Catch e As OleDbException
                 ' Nothing is passed in place of the key information, so read failures are logged
@@ -202,15 +208,19 @@ Namespace Business.Invoice.DAO
                 ' This stays Nothing when no totals row matches the key. Callers must allow for
                 ' that.
                 Dim recuperation As RecuperationEmergencySyotei = Nothing
-                Dim reader As IDataReader = command.ExecuteReader()
-                ' Only the first row is read. The loop exits at once, and any further rows with
-                ' the same key are ignored.
-                While reader.Read()
-                    recuperation = AssembleRecuperationConsolidatingInfo(reader)
-                    Exit While
-                End While
-                reader.Close()
-                command.Dispose()
+                Dim reader As IDataReader = Nothing
+                Try
+                    reader = command.ExecuteReader()
+                    ' Only the first row is read. The loop exits at once, and any further rows with
+                    ' the same key are ignored.
+                    While reader.Read()
+                        recuperation = AssembleRecuperationConsolidatingInfo(reader)
+                        Exit While
+                    End While
+                Finally
+                    If Not reader Is Nothing Then reader.Close()
+                    command.Dispose()
+                End Try
                 Return recuperation
             Catch e As OleDbException
                 LogUtil.WriteLog(e, sql, Nothing)

@@ -58,6 +58,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
             '1åèÇÃÉåÉZÉvÉgÉå[Éhèëïiêøèëñæç◊ì`ï[èÓïÒÇë}ì¸
             Dim Sql As String = Me.CreateInsertRecuperationConsolidatingSql
+            Dim logSql As String = Sql
             Dim command As IDbCommand
 
             Try
@@ -80,6 +81,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' Parameters first, so each execution carries exactly one row's values instead of
                 ' accumulating them.
                 command.CommandText = detailSql
+                logSql = detailSql
 
                 ' Every item must be a RecuperationEmergencySyoteiDetail, or DirectCast throws
                 ' InvalidCastException. That exception is not an OleDbException, so it escapes
@@ -94,9 +96,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Next
 
             Catch ex As OleDb.OleDbException
-                ' Sql still holds the summary INSERT here, so the log shows that statement even
-                ' when a detail row failed.
-                LogUtil.WriteLog(ex, Sql, basic)
+                LogUtil.WriteLog(ex, logSql, basic)
                 ' Only OleDbException is wrapped, as a DAOException with message key DAO002 and
                 ' the provider error as inner exception. Rolling back is left to the owner of the
                 ' transaction.
@@ -151,6 +151,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim reader As IDataReader
                 Dim result As IList = New ArrayList
                 reader = command.ExecuteReader
+                Using reader
 
                 While reader.Read()
                     Dim recuperationSyoteiDetail As RecuperationEmergencySyoteiDetail = Me.AssembleRecuperationDetailInfo(reader)
@@ -158,6 +159,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 End While
 
                 reader.Close()
+                End Using
                 command.Dispose()
 
                 Return result
@@ -187,12 +189,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
                 Dim result As RecuperationEmergencySyotei = Nothing
                 reader = command.ExecuteReader
+                Using reader
                 While reader.Read()
                     result = Me.AssembleRecuperationConsolidatingInfo(reader)
                     ' Only the first row is used. Any further rows under the same key are ignored.
                     Exit While
                 End While
                 reader.Close()
+                End Using
                 command.Dispose()
 
                 Return result
