@@ -74,21 +74,25 @@ Namespace Business.Invoice.DAO
 
             Try
                 Dim command As IDbCommand = tx.Connection.CreateCommand()
-                command.CommandText = sql
-                command.Transaction = tx
+                Try
+                    command.CommandText = sql
+                    command.Transaction = tx
 
-                ' Each item is cast to ReductionInfo. An item of any other type throws
-                ' InvalidCastException, which the OleDbException handler does not wrap.
-                Dim reductionInfoList As IList = detail.GetReductionInfoInvoice().GetReductionList()
-                Dim i As Integer
-                ' One command is reused for every line. Its parameters are cleared and re-added on
-                ' each pass.
-                For i = 0 To reductionInfoList.Count - 1
-                    ' パラメータのマッピング
-                    SetInsertReductionParameters(command, CType(reductionInfoList.Item(i), ReductionInfo), basic)
-                    ' SQLの実行
-                    command.ExecuteNonQuery()
-                Next
+                    ' Each item is cast to ReductionInfo. An item of any other type throws
+                    ' InvalidCastException, which the OleDbException handler does not wrap.
+                    Dim reductionInfoList As IList = detail.GetReductionInfoInvoice().GetReductionList()
+                    Dim i As Integer
+                    ' One command is reused for every line. Its parameters are cleared and re-added on
+                    ' each pass.
+                    For i = 0 To reductionInfoList.Count - 1
+                        ' パラメータのマッピング
+                        SetInsertReductionParameters(command, CType(reductionInfoList.Item(i), ReductionInfo), basic)
+                        ' SQLの実行
+                        command.ExecuteNonQuery()
+                    Next
+                Finally
+                    command.Dispose()
+                End Try
             Catch oleEx As OleDbException
                 ' The SQL and the key values are logged before the error is turned into a
                 ' DAOException carrying the EKD002 message.
@@ -113,13 +117,17 @@ Namespace Business.Invoice.DAO
             ' affects zero rows.
             Try
                 Dim command As IDbCommand = tx.Connection.CreateCommand()
-                command.CommandText = sql
-                command.Transaction = tx
+                Try
+                    command.CommandText = sql
+                    command.Transaction = tx
 
-                ' パラメータのマッピング
-                SetDeleteReductionParameters(command, basic)
-                ' SQLの実行
-                command.ExecuteNonQuery()
+                    ' パラメータのマッピング
+                    SetDeleteReductionParameters(command, basic)
+                    ' SQLの実行
+                    command.ExecuteNonQuery()
+                Finally
+                    command.Dispose()
+                End Try
             Catch oleEx As OleDbException
                 Logger.LogUtil.WriteLog(oleEx, sql, basic)
                 Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), oleEx)
@@ -152,13 +160,16 @@ Namespace Business.Invoice.DAO
                 Dim reductionInfoList As IList = New ArrayList()
                 ' SQLの実行
                 Dim dataReader As IDataReader = command.ExecuteReader()
-                While dataReader.Read
-                    ' アセンブルは一箇所へ
-                    Dim reductionInfo As ReductionInfo = AssembleReductionInfo(dataReader)
-                    reductionInfoList.Add(reductionInfo)
-                End While
-                dataReader.Close()
-                command.Dispose()
+                Try
+                    While dataReader.Read
+                        ' アセンブルは一箇所へ
+                        Dim reductionInfo As ReductionInfo = AssembleReductionInfo(dataReader)
+                        reductionInfoList.Add(reductionInfo)
+                    End While
+                Finally
+                    dataReader.Close()
+                    command.Dispose()
+                End Try
 
                 Return reductionInfoList
             Catch oleEx As OleDbException

@@ -70,6 +70,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Try
                 Dim command As IDbCommand
                 command = tx.Connection.CreateCommand()
+                Using command
                 command.CommandText = sql
                 ' The command must be enrolled in the caller's transaction, because OLE DB rejects
                 ' a command on a connection that has a pending transaction unless it is enlisted.
@@ -88,6 +89,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                     SetInsertReductionParameters(command, CType(reductions(i), ReductionInfo), basic)
                     command.ExecuteNonQuery()
                 Next
+                End Using
 
             Catch ex As OleDb.OleDbException
                 LogUtil.WriteLog(ex, sql, basic)
@@ -112,12 +114,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Try
                 Dim command As IDbCommand
                 command = tx.Connection.CreateCommand()
+                Using command
                 command.CommandText = sql
                 command.Transaction = tx
 
                 SetDeleteReductionParameters(command, basic)
 
                 command.ExecuteNonQuery()
+                End Using
 
             Catch ex As OleDb.OleDbException
                 LogUtil.WriteLog(ex, sql, basic)
@@ -152,12 +156,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' When no rows match, an empty list is returned, never Nothing.
                 Dim list As IList = New ArrayList
                 dataReader = command.ExecuteReader()
+                Using dataReader
                 While dataReader.Read()
                     ' 設定情報TOに値を設定
                     reduction = AssembleReductionInfo(dataReader)
                     list.Add(reduction)
                 End While
                 dataReader.Close()
+                End Using
                 command.Dispose()
 
                 Return list
