@@ -72,6 +72,7 @@ Namespace Business.Invoice.DAO
             ' The header goes into T3TOK02, and each line item goes into T3TOK01 with the same six
             ' key columns.
             Dim sqlSpec As String = CreateInsertSpecificConsultationSql()
+            Dim logSql As String = sqlSpec
             Try
                 ' The command is enlisted in tx, so the header and item inserts commit or roll
                 ' back together with the delete.
@@ -87,6 +88,7 @@ Namespace Business.Invoice.DAO
                 ' clear the collection each time, so no header parameters remain bound.
                 Dim sqlDet As String = CreateInsertSpecificConsultationDetailSql()
                 command.CommandText = sqlDet
+                logSql = sqlDet
                 Dim list As IList = specific.GetSpecificConsultationList()
                 ' An empty list inserts only the header row. With no items, T3TOK01 gets nothing
                 ' for this key.
@@ -98,7 +100,7 @@ Namespace Business.Invoice.DAO
                     command.ExecuteNonQuery()
                 Next
             Catch Exc As OleDbException
-                LogUtil.WriteLog(Exc, sqlSpec, basic)
+                LogUtil.WriteLog(Exc, logSql, basic)
                 Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), Exc)
             End Try
         End Sub
@@ -153,7 +155,7 @@ Namespace Business.Invoice.DAO
             Dim sqlSpec As String = CreateFindSpecificConsultationDetailSql()
             Try
                 'コマンドを作成
-                Dim command As IDbCommand = con.CreateCommand()
+                Using command As IDbCommand = con.CreateCommand()
                 command.CommandText = sqlSpec
                 command.Connection = con
 
@@ -162,17 +164,19 @@ Namespace Business.Invoice.DAO
                 SetFindSpecificConsultationParameters(command, basic)
                 'センター明細を取得する
                 Dim result As IList = New ArrayList()
-                ' The reader is closed only on the normal path. The connection belongs to the
+                ' The reader is closed on every path. The connection belongs to the
                 ' caller and is left open.
-                Dim dataReaderSpec As IDataReader = command.ExecuteReader()
+                Using dataReaderSpec As IDataReader = command.ExecuteReader()
                 While dataReaderSpec.Read()
                     Dim specDet As SpecificConsultation = AssembleSpecificConsultationDetailInfo(dataReaderSpec)
                     result.Add(specDet)
                 End While
                 dataReaderSpec.Close()
+                End Using
                 command.Dispose()
 
                 Return result
+                End Using
             Catch Exc As OleDbException
                 ' Nothing is passed instead of basic because the lookup has no claim data to log
                 ' beyond the key.
@@ -198,7 +202,7 @@ Namespace Business.Invoice.DAO
             Dim sqlSpec As String = CreateFindSpecificConsultationDetailSql()
             Try
                 'コマンドを作成
-                Dim command As IDbCommand = con.CreateCommand()
+                Using command As IDbCommand = con.CreateCommand()
                 command.CommandText = sqlSpec
                 command.Connection = con
 
@@ -209,14 +213,16 @@ Namespace Business.Invoice.DAO
                 Dim result As New ArrayList()
                 ' A new ArrayList is returned, so an empty result is an empty list, just as in
                 ' FindConsultationInvoice.
-                Dim dataReaderSpec As IDataReader = command.ExecuteReader()
+                Using dataReaderSpec As IDataReader = command.ExecuteReader()
                 While dataReaderSpec.Read()
                     Dim specDet As SpecificConsultation = AssembleCopySpecificConsultationDetailInfo(dataReaderSpec)
                     result.Add(specDet)
                 End While
                 dataReaderSpec.Close()
+                End Using
 
                 Return result
+                End Using
             Catch Exc As OleDbException
                 LogUtil.WriteLog(Exc, sqlSpec, Nothing)
                 Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), Exc)

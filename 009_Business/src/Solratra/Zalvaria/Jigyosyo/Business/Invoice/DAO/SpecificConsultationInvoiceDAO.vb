@@ -87,6 +87,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
             ' The SQL text is built before the Try so the catch block can pass it to the log.
             Dim sql As String = CreateInsertSpecificConsultationSql()
+            Dim logSql As String = sql
 
             Try
                 ' The command must carry the transaction. An OLE DB command on a connection with a
@@ -104,6 +105,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' parameter setter clears the previous parameters before adding its own.
                 Dim detailSql As String = CreateInsertSpecificConsultationDetailSql()
                 command.CommandText = detailSql
+                logSql = detailSql
 
                 ' An empty list writes the header row only. Each item is cast to
                 ' SpecificConsultation. An item of another type throws InvalidCastException, which
@@ -115,7 +117,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Next
 
             Catch oleDbEx As OleDbException
-                LogUtil.WriteLog(oleDbEx, sql, basic)
+                LogUtil.WriteLog(oleDbEx, logSql, basic)
 
                 ' Provider errors leave this method as DAOException with message DAO002, with the
                 ' original kept as the inner exception.
@@ -194,6 +196,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim list As IList = New ArrayList()
 
                 reader = sqlCommand.ExecuteReader()
+                Using reader
                 While (reader.Read())
                     Dim specificDetail As SpecificConsultation = AssembleSpecificConsultationDetailInfo(reader)
                     list.Add(specificDetail)
@@ -202,6 +205,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' The reader is closed before returning so the connection can run further
                 ' commands.
                 reader.Close()
+                End Using
                 sqlCommand.Dispose()
 
                 Return list
@@ -225,7 +229,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Dim sql As String = CreateFindSpecificConsultationDetailSql()
 
             Try
-                Dim sqlCommand As IDbCommand = con.CreateCommand
+                Using sqlCommand As IDbCommand = con.CreateCommand
                 sqlCommand.CommandText = sql
                 sqlCommand.Connection = con
                 ' The source claim is chosen by the service month, claim sequence number and style
@@ -238,6 +242,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim list As ArrayList = New ArrayList
 
                 reader = sqlCommand.ExecuteReader()
+                Using reader
                 While (reader.Read())
                     ' Copied lines take the diagnosis, unit, count and summary fields from the
                     ' source row. The three public-expense counts and unit values are not read
@@ -247,8 +252,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 End While
 
                 reader.Close()
+                End Using
 
                 Return list
+                End Using
             Catch oleDbEx As OleDbException
                 LogUtil.WriteLog(oleDbEx, sql)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), oleDbEx)
