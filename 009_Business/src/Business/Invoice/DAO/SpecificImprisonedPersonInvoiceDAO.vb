@@ -76,9 +76,11 @@ Namespace Business.Invoice.DAO
 
             ' 入所者明細書INSERT文の作成
             Dim sqlText As String = CreateInsertImprisonedPersonSql()
+            Dim logSql As String = sqlText
             Try
 
                 Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command
                 command.CommandText = sqlText
                 ' A command on a connection with an open transaction has to be enlisted in it, or
                 ' executing it fails.
@@ -93,6 +95,7 @@ Namespace Business.Invoice.DAO
                 ' The header parameters are still attached at this point. The detail setter clears
                 ' them before the first detail row is bound.
                 command.CommandText = detailSqlText
+                logSql = detailSqlText
 
 
                 Dim detailList As IList = imprisonedPerson.GetImprisonedPersonDetailList()
@@ -111,12 +114,13 @@ Namespace Business.Invoice.DAO
                     command.ExecuteNonQuery()
 
                 Next
+                End Using
 
             Catch ex As OleDbException
                 ' The statement text and key are logged before the OleDbException is wrapped in a
                 ' DAOException with message EKD002. The original exception is kept as the inner
                 ' exception.
-                LogUtil.WriteLog(ex, sqlText, basic)
+                LogUtil.WriteLog(ex, logSql, basic)
                 '登録時例外が発生した場合
                 Throw New DAOException(UIMessageResource.GetInstance.GetUIMessage("EKD002").GetMessage, ex)
 
@@ -144,6 +148,7 @@ Namespace Business.Invoice.DAO
 
             Try
                 Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command
                 command.CommandText = sqlText
                 command.Transaction = tx
 
@@ -158,6 +163,7 @@ Namespace Business.Invoice.DAO
                 ' detail DELETE gets exactly its own six parameters.
                 SetDeleteImprisonedPersonParameters(command, basic)
                 command.ExecuteNonQuery()
+                End Using
 
 
             Catch ex As OleDbException
@@ -187,6 +193,7 @@ Namespace Business.Invoice.DAO
             Try
 
                 Dim command As IDbCommand = con.CreateCommand
+                Using command
                 command.CommandText = sqlText
                 command.Connection = con
 
@@ -199,6 +206,7 @@ Namespace Business.Invoice.DAO
                 ' most one header row. When nothing matches, Nothing is returned, so callers must
                 ' check for it.
                 Dim dataReader As IDataReader = command.ExecuteReader()
+                Using dataReader
                 While dataReader.Read()
 
                     imprisonedPerson = AssembleImprisonedPersonInfo(dataReader)
@@ -207,10 +215,12 @@ Namespace Business.Invoice.DAO
                 End While
 
                 dataReader.Close()
+                End Using
 
                 command.Dispose()
 
                 Return imprisonedPerson
+                End Using
 
             Catch ex As OleDbException
                 'データ取得時例外が発生した場合
@@ -237,6 +247,7 @@ Namespace Business.Invoice.DAO
             Try
 
                 Dim command As IDbCommand = con.CreateCommand
+                Using command
                 command.CommandText = sqlText
                 command.Connection = con
 
@@ -249,6 +260,7 @@ Namespace Business.Invoice.DAO
                 ' returns, not necessarily by record sequence number. When no line matches, the
                 ' result is an empty list, never Nothing.
                 Dim dataReader As IDataReader = command.ExecuteReader()
+                Using dataReader
                 While dataReader.Read()
 
                     Dim detailInfo As SpecificImprisonedPersonDetail = _
@@ -259,10 +271,12 @@ Namespace Business.Invoice.DAO
                 End While
 
                 dataReader.Close()
+                End Using
 
                 command.Dispose()
 
                 Return detailInfoList
+                End Using
             Catch ex As OleDbException
                 'データ取得時例外が発生した場合
                 LogUtil.WriteLog(ex, sqlText, Nothing)

@@ -69,11 +69,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                                 Implements ISpecificImprisonedPersonInvoiceDAO.InsertOnlyImprisonedPersonInvoice
 
             Dim sql As String = CreateInsertImprisonedPersonSql()
+            Dim logSql As String = sql
 
             Try
                 ' Created from the transaction's connection and tied to tx, so the inserts take
                 ' part in the caller's transaction.
-                Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command As IDbCommand = tx.Connection.CreateCommand
                 command.CommandText = sql
                 command.Transaction = tx
 
@@ -89,6 +90,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' SetInsertImprisonedPersonDetailParameters clears the previous parameters, so the
                 ' 18 total values never reach the 22-placeholder detail SQL.
                 command.CommandText = detailSql
+                logSql = detailSql
 
                 Dim details As IList = imprisonedPerson.GetImprisonedPersonDetailList
 
@@ -101,11 +103,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                     SetInsertImprisonedPersonDetailParameters(command, CType(details(i), SpecificImprisonedPersonDetail), basic)
                     command.ExecuteNonQuery()
                 Next
+                End Using
 
             Catch e As System.Data.OleDb.OleDbException
                 ' The error is logged with the key values from basic and then wrapped with the
                 ' DAO002 message. The original OleDbException is kept as the inner exception.
-                LogUtil.WriteLog(e, sql, basic)
+                LogUtil.WriteLog(e, logSql, basic)
                 Throw New DAOException(ErrorMessageResource.GetInstance.GetMessage("DAO002"), e)
             End Try
         End Sub
@@ -125,7 +128,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Try
                 ' The command is bound to tx, so both deletes are undone together if the caller
                 ' rolls back.
-                Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command As IDbCommand = tx.Connection.CreateCommand
                 command.CommandText = sql
                 command.Transaction = tx
 
@@ -141,6 +144,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' Deletes every detail row for the key, whatever its record sequence number, so an
                 ' old invoice with more lines than the new one leaves none behind.
                 command.ExecuteNonQuery()
+                End Using
 
             Catch e As System.Data.OleDb.OleDbException
                 LogUtil.WriteLog(e, sql, basic)
@@ -173,12 +177,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' No transaction is set on this command. It reads through the given connection
                 ' only.
                 dataReader = command.ExecuteReader()
+                Using dataReader
                 ' Only the first row is used. The key is expected to match at most one total row.
                 While dataReader.Read()
                     imprisonedPerson = AssembleImprisonedPersonInfo(dataReader)
                     Exit While
                 End While
                 dataReader.Close()
+                End Using
                 command.Dispose()
                 ' Returns Nothing when no total row exists for the key. Callers must check before
                 ' use.
@@ -217,12 +223,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 Dim details As IList = New ArrayList
 
                 dataReader = command.ExecuteReader()
+                Using dataReader
                 While dataReader.Read()
                     Dim detail As SpecificImprisonedPersonDetail = AssembleImprisonedPersonDetailInfo(dataReader)
                     details.Add(detail)
                 End While
 
                 dataReader.Close()
+                End Using
                 command.Dispose()
 
                 ' Never Nothing on success. No rows gives an empty list.
