@@ -85,6 +85,7 @@ Namespace Business.Invoice.DAO
             Try
                 'コマンドの生成
                 Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command
                 command.CommandText = sql
                 command.Transaction = tx
                 '値のセット
@@ -97,6 +98,7 @@ Namespace Business.Invoice.DAO
                     'インサートSQLの実行
                     command.ExecuteNonQuery()
                 Next
+                End Using
             Catch oleDbException As OleDbException
                 ' The log receives the SQL text and the claim's basic information, so the key of
                 ' the failing claim is recorded with the error.
@@ -120,12 +122,14 @@ Namespace Business.Invoice.DAO
             Try
                 'コマンドの生成
                 Dim command As IDbCommand = tx.Connection.CreateCommand
+                Using command
                 command.CommandText = sql
                 command.Transaction = tx
                 '値のセット
                 Me.SetDeleteTotalParameters(command, basic)
                 'デリートSQLの実行
                 command.ExecuteNonQuery()
+                End Using
             Catch oleDbException As OleDbException
                 Util.Logger.LogUtil.WriteLog(oleDbException, sql, basic)
                 Throw New DAOException( _
@@ -149,6 +153,7 @@ Namespace Business.Invoice.DAO
             Try
                 'コマンドの生成
                 Dim command As IDbCommand = con.CreateCommand
+                Using command
                 command.CommandText = sql
                 ' No transaction is assigned to this command. Under OLE DB, a command whose
                 ' connection has a pending local transaction must be given that transaction, so
@@ -161,6 +166,7 @@ Namespace Business.Invoice.DAO
                 Dim totalData As TotalInfo
                 'SELECTの実行
                 Dim dataReader As IDataReader = command.ExecuteReader
+                Using dataReader
                 ' There is no ORDER BY, so the order of the returned totals is whatever the
                 ' provider delivers. When no row matches the key, an empty list is returned, never
                 ' Nothing.
@@ -173,6 +179,8 @@ Namespace Business.Invoice.DAO
                 dataReader.Close()
                 command.Dispose()
                 Return recordList
+                End Using
+                End Using
 
             Catch oleDbException As OleDbException
                 ' Nothing is passed instead of the claim information, so this log entry holds the

@@ -76,7 +76,7 @@ Public Class TotalInfoInvoiceDAO
         Try
             ' One command is reused for every row. SetInsertTotalParameters clears the old
             ' parameters before each row, so values from the previous row never carry over.
-            Dim dbCommand As IDbCommand = tx.Connection.CreateCommand()
+            Using dbCommand As IDbCommand = tx.Connection.CreateCommand()
             dbCommand.CommandText = sql
             dbCommand.Transaction = tx
 
@@ -89,6 +89,7 @@ Public Class TotalInfoInvoiceDAO
                 SetInsertTotalParameters(dbCommand, CType(totalList(i), TotalInfo), basic)
                 dbCommand.ExecuteNonQuery()
             Next
+            End Using
         Catch ex As OleDbException
             ' Only provider errors are logged and wrapped in DAOException. The key values in basic
             ' go into the log with the SQL.
@@ -108,13 +109,14 @@ Public Class TotalInfoInvoiceDAO
         Dim sql As String = CreateDeleteTotalSql()
 
         Try
-            Dim dbCommand As IDbCommand = tx.Connection.CreateCommand()
+            Using dbCommand As IDbCommand = tx.Connection.CreateCommand()
             dbCommand.CommandText = sql
             dbCommand.Transaction = tx
 
             SetDeleteTotalParameters(dbCommand, basic)
             ' Deleting a claim that has no rows affects zero rows and raises no error.
             dbCommand.ExecuteNonQuery()
+            End Using
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sql, basic)
             Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
@@ -139,7 +141,7 @@ Public Class TotalInfoInvoiceDAO
             SetFindTotalParameters(dbCommand, basic)
             ' When no rows match, the result is an empty ArrayList, not Nothing.
             Dim totals As IList = New ArrayList()
-            Dim dataReader As IDataReader = dbCommand.ExecuteReader()
+            Using dataReader As IDataReader = dbCommand.ExecuteReader()
             ' The query has no ORDER BY, so rows come back in whatever order the provider returns
             ' them.
             While dataReader.Read()
@@ -149,6 +151,7 @@ Public Class TotalInfoInvoiceDAO
                 totals.Add(total)
             End While
             dataReader.Close()
+            End Using
             dbCommand.Dispose()
 
             FindTotalInvoice = totals
