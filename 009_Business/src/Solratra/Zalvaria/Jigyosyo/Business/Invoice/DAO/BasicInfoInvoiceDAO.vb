@@ -82,11 +82,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Dim sql As String = CreateInsertBasicSql()
             Try
                 ' コマンドにバインド変数を設定する
-                Dim command As IDbCommand = tx.Connection.CreateCommand()
+                Using command As IDbCommand = tx.Connection.CreateCommand()
                 command.CommandText = sql
                 command.Transaction = tx
                 SetInsertBasicParameters(command, basic)
                 command.ExecuteNonQuery()
+                End Using
             Catch ex As OleDbException
                 ' The SQL and the record are logged before the OleDbException is wrapped in a
                 ' DAO002 DAOException. Other exception types are not wrapped.
@@ -110,11 +111,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Dim sql As String = CreateDeleteBasicSql()
             Try
                 ' コマンドにバインド変数を設定する
-                Dim command As IDbCommand = tx.Connection.CreateCommand()
+                Using command As IDbCommand = tx.Connection.CreateCommand()
                 command.CommandText = sql
                 command.Transaction = tx
                 SetDeleteBasicParameters(command, basic)
                 command.ExecuteNonQuery()
+                End Using
             Catch ex As OleDbException
                 LogUtil.WriteLog(ex, sql, basic)
                 ''DAO002=データアクセス時にエラーが発生しました。
@@ -143,17 +145,20 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 command.Connection = con
                 SetFindBasicParameters(command, basic)
 
-                Dim dataReader As IDataReader
+                Dim dataReader As IDataReader = Nothing
                 Dim retValue As BasicInfo = Nothing
-                dataReader = command.ExecuteReader()
-                ' Only the first row is used, because the six-column key is expected to match one
-                ' row. When no row matches, Nothing is returned.
-                While dataReader.Read()
-                    retValue = AssembleBasicInfo(dataReader)
-                    Exit While
-                End While
-                dataReader.Close()
-                command.Dispose()
+                Try
+                    dataReader = command.ExecuteReader()
+                    ' Only the first row is used, because the six-column key is expected to match one
+                    ' row. When no row matches, Nothing is returned.
+                    While dataReader.Read()
+                        retValue = AssembleBasicInfo(dataReader)
+                        Exit While
+                    End While
+                Finally
+                    If dataReader IsNot Nothing Then dataReader.Close()
+                    command.Dispose()
+                End Try
 
                 Return retValue
 
@@ -186,14 +191,18 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' When no row matches, basic is left unchanged and no error is raised.
                 SetFindCopyBasicParameters(command, basic, info)
 
-                Dim dataReader As IDataReader
-                dataReader = command.ExecuteReader()
-                While dataReader.Read()
-                    ' The result is written into the basic passed in, not returned.
-                    AssembleCopyBasicInfo(dataReader, basic)
-                    Exit While
-                End While
-                dataReader.Close()
+                Dim dataReader As IDataReader = Nothing
+                Try
+                    dataReader = command.ExecuteReader()
+                    While dataReader.Read()
+                        ' The result is written into the basic passed in, not returned.
+                        AssembleCopyBasicInfo(dataReader, basic)
+                        Exit While
+                    End While
+                Finally
+                    If dataReader IsNot Nothing Then dataReader.Close()
+                    command.Dispose()
+                End Try
 
             Catch ex As OleDbException
                 LogUtil.WriteLog(ex, sql, Nothing)
