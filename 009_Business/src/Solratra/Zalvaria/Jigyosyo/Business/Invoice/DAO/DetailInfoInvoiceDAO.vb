@@ -74,7 +74,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 
 			Try
 				' The command is built once and run once per row inside the caller's transaction.
-				Dim command As IDbCommand = tx.Connection.CreateCommand()
+				Using command As IDbCommand = tx.Connection.CreateCommand()
 				command.CommandText = sql
 				command.Transaction = tx
 
@@ -97,6 +97,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 					SetInsertDetailParameters(command, CType(detailList(i), DetailInfo), basic)
 					command.ExecuteNonQuery()
 				Next
+				End Using
 			Catch oodbe As OleDbException
 				LogUtil.WriteLog(oodbe, sql, basic)
 				' Database errors are logged with the SQL text and key, then rethrown as
@@ -120,12 +121,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 			Dim sql As String = CreateDeleteDetailSql()
 
 			Try
-				Dim command As IDbCommand = tx.Connection.CreateCommand()
+				Using command As IDbCommand = tx.Connection.CreateCommand()
 				command.CommandText = sql
 				command.Transaction = tx
 				SetDeleteDetailParameters(command, basic)
 				'削除実行
 				command.ExecuteNonQuery()
+				End Using
 			Catch oodbe As OleDbException
 				LogUtil.WriteLog(oodbe, sql, basic)
 				Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), oodbe)
@@ -154,12 +156,15 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 				' When no rows match, an empty list is returned, never Nothing.
 				Dim list As IList = New ArrayList()
 				dataReader = command.ExecuteReader()
-				Do While dataReader.Read
-					Dim detail As DetailInfo = AssembleDetailInfo(dataReader)
-					list.Add(detail)
-				Loop
-				dataReader.Close()
-				command.Dispose()
+				Try
+					Do While dataReader.Read
+						Dim detail As DetailInfo = AssembleDetailInfo(dataReader)
+						list.Add(detail)
+					Loop
+				Finally
+					dataReader.Close()
+					command.Dispose()
+				End Try
 
 				Return list
 			Catch oodbe As OleDbException
@@ -192,11 +197,15 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
 				Dim dataReader As IDataReader
 				Dim list As ArrayList = New ArrayList()
 				dataReader = command.ExecuteReader()
-				Do While dataReader.Read
-					Dim detail As DetailInfo = AssembleCopyDetailInfo(dataReader)
-					list.Add(detail)
-				Loop
-				dataReader.Close()
+				Try
+					Do While dataReader.Read
+						Dim detail As DetailInfo = AssembleCopyDetailInfo(dataReader)
+						list.Add(detail)
+					Loop
+				Finally
+					dataReader.Close()
+					command.Dispose()
+				End Try
 
 				Return list
 			Catch oodbe As OleDbException
