@@ -424,10 +424,11 @@ Partial Public Class MeisaiControl
                          AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetSeikatuRiha.Equals("0") _
                          AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoKsyouService.Equals("0") _
                          AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoSatelliteTaisei.Equals("0") _
-                         AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("0") _
-                         AndAlso DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") Then
+                         AndAlso (DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("0") _
+                         OrElse DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2")) Then
                         'Fix 暴発対応
-                        If "17".Equals(mei.GetServiceKindCode) = False OrElse "67".Equals(mei.GetServiceKindCode) = False Then
+                        If DirectCast(mei.GetCareService, CareService).GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("0") _
+                            OrElse ("17".Equals(mei.GetCareService().GetServiceKindCode()) = False AndAlso "67".Equals(mei.GetCareService().GetServiceKindCode()) = False) Then
                             strKey.Append("E")
                         End If
                     End If
@@ -2066,8 +2067,8 @@ Partial Public Class MeisaiControl
                 '療養介護の場合のみ処理
                 If currentMode <> PageMode.Reference Then
                     ' Both steps cast to OptionStyleInvoice. For any other invoice the cast fails
-                    ' and the catch ignores it. Exceptions from the two updates are ignored the
-                    ' same way.
+                    ' and the catch ignores it. Exceptions from the two updates stop the move to
+                    ' the next page.
                     Try
                         Dim optionInvoice As OptionStyleInvoice = DirectCast(styleInvoice, OptionStyleInvoice)
 
@@ -2080,6 +2081,7 @@ Partial Public Class MeisaiControl
                         End If
                     Catch ex As Exception
                         '例外時はなにもしない
+                        If TypeOf styleInvoice Is OptionStyleInvoice Then Throw
                     End Try
                 End If
 
@@ -2120,8 +2122,8 @@ Partial Public Class MeisaiControl
                     ' ※症特・特定診療・社福特減は公費からの値を他の費用と合算処理
                     Dim totalInfoList As IList = styleInvoice.CreateTotalInfo()
                     If Me.currentMode <> PageMode.Reference Then
-                        ' Same rule as before: a non-OptionStyleInvoice, or any failure in the
-                        ' three Calc calls, is ignored, and the totals are still recalculated.
+                        ' Same rule as before: a non-OptionStyleInvoice is ignored, and the totals
+                        ' are still recalculated; a failure in the three Calc calls stops the move.
                         Try
                             Dim newOptionInvoice As OptionStyleInvoice = DirectCast(styleInvoice, OptionStyleInvoice)
                             newOptionInvoice.CalcSyoguksn(totalInfoList)
@@ -2129,6 +2131,7 @@ Partial Public Class MeisaiControl
                             newOptionInvoice.CalcBaseUpksn(totalInfoList)
                         Catch ex As Exception
                             'オプションスタイルインボイスでない時は何もしない
+                            If TypeOf styleInvoice Is OptionStyleInvoice Then Throw
                         End Try
                     End If
 

@@ -75,8 +75,8 @@ Namespace UI.Invoice
                inm_PublicExpenseServiceUnitage3.Enabled Then
                 ' Units per service times public count, rounded. For example, 1000 units over 3
                 ' services with 2 public gives 1000 / 3 * 2 = 666.67, shown as 667. Math.Round
-                ' rounds halves to even, so 5 / 2 * 1 = 2.5 becomes 2.
-                inm_PublicExpenseServiceUnitage3.Text = CStr(Math.Round(CInt(inm_UnitAge.Value) / CInt(inm_ServiceCount.Value) * CInt(inm_PublicExpenseCount3.Value)))
+                ' rounds halves up, so 5 / 2 * 1 = 2.5 becomes 3.
+                inm_PublicExpenseServiceUnitage3.Text = CStr(Math.Round(CInt(inm_UnitAge.Value) / CInt(inm_ServiceCount.Value) * CInt(inm_PublicExpenseCount3.Value), MidpointRounding.AwayFromZero))
             End If
         End Sub
 
@@ -160,8 +160,8 @@ Namespace UI.Invoice
                 For i As Integer = 0 To list.Count - 1
                     Dim juki As UserJusyochi = CType(list.Item(i), UserJusyochi)
                     Dim name As String = juki.GetSSHokensyaCD & "：" & juki.GetHokensyaName
-                    Me.cmb_ShisetsuInsurance.Items.Add(name)
-                    Me.cmb_ShisetsuInsurance.SubItems.Add(i + 1, juki.GetSSHokensyaCD)
+                    Dim itemKey As Integer = Me.cmb_ShisetsuInsurance.Items.Add(name)
+                    Me.cmb_ShisetsuInsurance.SubItems.Add(itemKey, juki.GetSSHokensyaCD)
                 Next
 
                 ' 参照モード、或いは住所地特例に設定保険者情報が設定されていない場合、使用不可にする
@@ -337,7 +337,7 @@ Namespace UI.Invoice
                 Me.cmb_ShisetsuInsurance.Enabled = addressInsuranceNoFlag
                 Me.btn_RetrievalButton.Enabled = True
                 Me.chk_Jyushothi.Enabled = addressInsuranceNoFlag
-                If Me.chk_Jyushothi.Checked Then
+                If addressInsuranceNoFlag AndAlso Me.chk_Jyushothi.Checked Then
                     Me.cmb_ShisetsuInsurance.Enabled = True
                 Else
                     Me.cmb_ShisetsuInsurance.Enabled = False

@@ -94,11 +94,15 @@ Partial Public Class MeisaiControl
             End If
         Else
             ' Styles other than "27" look up the care service by the service month converted
-            ' through DateUtil, with no insurer-specific fallback.
+            ' through DateUtil, with no insurer-specific fallback. A code that is not found raises
+            ' W071, as in the style "27" branch.
             loginOffice = dc.GetCareService(Me.imsk_ServiceCode.Text.Substring(0, 2),
                                                                       Me.imsk_ServiceCode.Text.Substring(3, 4),
                                                                       DateUtil.ToDominicalDate(DateUtil.ToJapaneseMonth(styleInvoice.GetBasicInfo().GetServiceYmm), True))
-
+            If loginOffice Is Nothing Then
+                args(0) = Me.imsk_ServiceCode.Text
+                Throw New InvalidDataException("W071", args)
+            End If
 
         End If
 
@@ -140,13 +144,13 @@ Partial Public Class MeisaiControl
             InvoiceDataValidator.CheckPublicExpenseCountWithServiceUnitage(Me.inm_PublicExpenseCount1, Me.inm_PublicExpenseServiceUnitage1)
         End If
         'ADD
-        If (inm_PublicExpenseServiceUnitage1.Visible) Then
+        If (inm_PublicExpenseServiceUnitage2.Visible) Then
             '公費単価＆公費回数が「1回目かつ単価10以下」の場合単位数なしとなる
             InvoiceDataValidator.CheckPublicExpenseCountWithServiceUnitage(Me.inm_PublicExpenseCount2, Me.inm_PublicExpenseServiceUnitage2)
         End If
 
         'ADD
-        If (inm_PublicExpenseServiceUnitage1.Visible) Then
+        If (inm_PublicExpenseServiceUnitage3.Visible) Then
             '公費単価＆公費回数が「1回目かつ単価10以下」の場合単位数なしとなる
             InvoiceDataValidator.CheckPublicExpenseCountWithServiceUnitage(Me.inm_PublicExpenseCount3, Me.inm_PublicExpenseServiceUnitage3)
         End If
@@ -559,11 +563,10 @@ DO_NOTHING3:
     Private Sub SetRowCount()
         Dim rowCount As Integer = 0
 
-        ' Counting stops at the first hidden row, so the count is only the run of visible rows
-        ' from the top of the grid; visible rows after a hidden one are not counted.
+        ' Hidden rows are skipped, so every visible row is counted wherever it is placed.
         For index As Integer = 0 To Me.spr_MeisaiList_Sheet1.RowCount - 1
             If Not spr_MeisaiList_Sheet1.Rows(index).Visible Then
-                Exit For
+                Continue For
             End If
             rowCount += 1
         Next

@@ -153,7 +153,7 @@ Partial Public Class SyukeiShisetsuControl
             cnt += 1
 
             '既に取得対象が存在すれば名称リストを取得
-            If facilityTypeSyoguksnList.Count >= cnt + 1 Then
+            If facilityTypeSyoguksnList.Count >= cnt + 1 AndAlso Me.GetSyoguksnSubName(serviceKindCode, facilityTypeSyoguksnList.Item(cnt)).Count > 0 Then
 
                 subName = Me.GetSyoguksnSubName(serviceKindCode, facilityTypeSyoguksnList.Item(cnt))
 
@@ -770,6 +770,9 @@ Partial Public Class SyukeiShisetsuControl
                 Me.detailInfoList(no)(i) = optionInvoice.CalcSyoguksn(targetTotalInfo, targetDetailInfo)
 
             Catch ex As Exception
+
+                Me.StyleInvoice.RemoveDetailInfo(targetDetailInfo)
+                Throw
 
             End Try
 

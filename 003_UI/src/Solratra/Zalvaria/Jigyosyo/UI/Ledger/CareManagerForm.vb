@@ -13,8 +13,7 @@ Public Class CareManagerForm
 
     Private currentOffice As Office
     ''' <summary>
-    ''' ShowDialog adds to this list without clearing it, so both close paths replace it with a new
-    ''' list before the form can be shown again.
+    ''' ShowDialog starts a new list, and both close paths replace it with a new list as well.
     ''' </summary>
     Private currentCareManagers As SortedList = New SortedList
     Private state As CareMasnagerFormState = CareMasnagerFormState.Insert
@@ -34,6 +33,7 @@ Public Class CareManagerForm
         Dim careManagers As IList = office.GetCareManagers()
         ' ケアマネージャそれぞれを編集リストに追加する
         Dim careManager As CareManager
+        currentCareManagers = New SortedList
         For Each careManager In careManagers
             ' Each entry is keyed by manager number followed by commitment office number, e.g.
             ' "12345678" + "0001" gives "12345678 0001" without the space. SortedList.Add throws
@@ -216,7 +216,7 @@ Public Class CareManagerForm
     Private Function AssembleCareManager() As CareManager
         Dim careManager As CareManager = New CareManager(ied_CareManagerNo.Text)
         careManager.SetCareManagerName(ied_CareManagerName.Text)
-        ' This is the office number of the last row moved up, not one the user typed.
+        ' This is the office number of the row moved up, or empty in insert mode, not one the user typed.
         careManager.SetCommitmentOfficeNo(ied_Office)
         Return careManager
     End Function
@@ -283,8 +283,8 @@ Public Class CareManagerForm
         Dim careManagerNoData As String
         Dim careManagerCommitmentOfficeNo As String
 
-        ' ied_Office is not reset by ClearControlData. It keeps the commitment office number of
-        ' the last row moved up, or String.Empty if none was.
+        ' ied_Office is reset by ClearControlData. It holds the commitment office number of
+        ' the row moved up, or String.Empty if none was.
         Dim commitmentOfficeNo As String = ied_Office
         Dim i As Integer = 0
 
@@ -319,6 +319,7 @@ Public Class CareManagerForm
     Private Sub ClearControlData()
         ied_CareManagerNo.Text = String.Empty
         ied_CareManagerName.Text = String.Empty
+        ied_Office = String.Empty
         SetAllControlBackColor(Color.White)
     End Sub
 
@@ -326,6 +327,7 @@ Public Class CareManagerForm
         state = CareMasnagerFormState.Insert
         ied_CareManagerNo.Enabled = True
         btn_Down.Enabled = True
+        btn_Delete.Enabled = spr_CareManager_Sheet.Models.Data.RowCount > 0
     End Sub
 
     Private Sub SetUpdateMode()

@@ -24,6 +24,7 @@ Public Class CommunityCareManagerForm
     ''' <remarks></remarks>
     Public Overloads Function ShowDialog(ByVal owner As IWin32Window, ByVal office As Office) As DialogResult
         state = CareMasnagerFormState.Insert
+        currentCareManagers = New SortedList()
         currentOffice = office
         ' Nothing is written to the office until 確定. Until then, edits go to currentCareManagers,
         ' which holds what Clone() returns.
@@ -417,6 +418,7 @@ Public Class CommunityCareManagerForm
         Me.state = CareMasnagerFormState.Insert
         Me.ied_CareManagerNo.Enabled = True
         Me.btn_Down.Enabled = True
+        Me.btn_Delete.Enabled = Me.spr_CareManager_Sheet.Models.Data.RowCount > 0
         Me.icmb_Office.Enabled = True
     End Sub
 
