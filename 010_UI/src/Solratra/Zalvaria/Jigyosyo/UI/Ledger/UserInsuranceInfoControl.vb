@@ -57,8 +57,8 @@ Public Class UserInsuranceInfoControl
     ''' =========================================================================
     Friend Sub SetUserInsurances(ByVal user As User)
         currentUser = user
-        ' Loading a user sets update mode, so the next Up click asks for confirmation.
-        editting = True
+        ' Loading a user starts in new-entry mode, so the next Down click adds a new entry.
+        editting = False
         SetUserInsurances(user.GetUserInsurances())
     End Sub
 
