@@ -537,7 +537,7 @@ Public Class UserJusyochiInfoControl
                 spr_JusyochiList_Sheet1.ActiveRowIndex = rowCount
                 spr_JusyochiList_Sheet1.AddSelection(rowCount, 0, 1, 5)
 
-                If rowCount <= 0 Then
+                If rowCount >= 0 Then
                     btn_Delete6.Enabled = True
                 Else
                     btn_Delete6.Enabled = False
