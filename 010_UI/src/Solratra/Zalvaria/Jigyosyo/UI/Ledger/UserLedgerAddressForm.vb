@@ -80,11 +80,13 @@ Public Class UserLedgerAddressForm
         Try
             ' The check runs before any setter, so a rejected entry leaves the record untouched.
             CheckAddressData()
-            address.SetZipCode(ims_YubinNo.Value)
-            address.SetAddress1(ied_Jusyo1.Text)
-            address.SetAddress2(ied_Jusyo2.Text)
-            address.SetPhoneNumber(GetPhoneNumber())
-            address.SetPhoneNumber2(GetPhoneNumber2())
+            If (address IsNot Nothing) Then
+                address.SetZipCode(ims_YubinNo.Value)
+                address.SetAddress1(ied_Jusyo1.Text)
+                address.SetAddress2(ied_Jusyo2.Text)
+                address.SetPhoneNumber(GetPhoneNumber())
+                address.SetPhoneNumber2(GetPhoneNumber2())
+            End If
             Me.Close()
         Catch ex As InvalidDataException
             ' Focus moves to the control carried by the exception, which is the first box of the
