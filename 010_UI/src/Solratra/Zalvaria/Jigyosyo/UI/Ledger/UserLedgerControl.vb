@@ -646,7 +646,8 @@ Public Class UserLedgerControl
 
             Me.ied_HihokensyaNo.Text = Me.currentUser.GetInsuredNo()
             ' This matches the stored insurer number against the "00"-prefixed key from
-            ' SetInsuranceData. If no entry matches, the selection is left as it was.
+            ' SetInsuranceData. If no entry matches, the selection is left empty.
+            Me.icmb_HokensyaNo.SelectedIndex = -1
             For i As Integer = 0 To Me.icmb_HokensyaNo.Items.Count - 1
 
                 If Me.icmb_HokensyaNo.Items(i).SubItems(1).Value.Equals(Me.currentUser.GetInsuranceNo()) Then
