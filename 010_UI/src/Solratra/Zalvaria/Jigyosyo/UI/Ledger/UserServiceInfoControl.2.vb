@@ -438,10 +438,13 @@ Partial Public Class UserServiceInfoControl
     End Sub
 
 
+    Private loadingService As Boolean
+
     Friend Sub SetUserService(ByVal user As User)
-        ' currentUser must be assigned before the checkboxes change, because their CheckedChanged
-        ' handlers call SetKyotakuServiceEnabled, which writes to currentUser's service.
+        ' currentUser must be assigned before SetKyotakuServiceEnabled runs, because it writes to
+        ' currentUser's service. It is skipped while the checkboxes are being loaded.
         currentUser = user
+        loadingService = True
 
         Dim service As UserService = currentUser.GetUserService()
 
@@ -465,6 +468,7 @@ Partial Public Class UserServiceInfoControl
         ' rdo_Nothin whenever it toggles.
         Me.rdo_Tokurei.Checked = service.IsOldMeasure
 
+        loadingService = False
         Call Me.SetKyotakuServiceEnabled()
 
     End Sub
@@ -554,6 +558,7 @@ Partial Public Class UserServiceInfoControl
     ''' 8, 9 and 10 never enable the button.
     ''' </summary>
     Private Sub SetKyotakuServiceEnabled()
+        If loadingService Then Exit Sub
         If chk_KyufuKanrihyo.Checked Then
             btn_Kyotaku.Enabled = True
         ElseIf chk_Yoshiki2.Checked OrElse chk_Yoshiki3.Checked OrElse chk_Yoshiki4.Checked OrElse chk_Yoshiki5.Checked OrElse chk_Yoshiki6.Checked Then
