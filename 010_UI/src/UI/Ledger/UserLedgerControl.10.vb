@@ -542,7 +542,10 @@ Partial Public Class UserLedgerControl
         UIDataValidator.CheckRequire(icmb_Kyufuritsu.Text, icmb_Kyufuritsu)
         ' A benefit rate of 0 is accepted and skips the 60–100 range check. Any other value must
         ' lie from 60 to 100.
-        If CInt(icmb_Kyufuritsu.Text) = CInt(0) Then
+        If Not IsNumeric(icmb_Kyufuritsu.Text) Then
+            icmb_Kyufuritsu.BackColor = Color.Pink
+            Throw New InvalidDataException("WK0009", icmb_Kyufuritsu)
+        ElseIf CInt(icmb_Kyufuritsu.Text) = CInt(0) Then
             icmb_Kyufuritsu.BackColor = Color.White
         Else
             UIDataValidator.CheckRange(icmb_Kyufuritsu, 60, 100, "WK0009")
