@@ -510,9 +510,9 @@ Partial Public Class UserLedgerControl
                     ' whose period contains the start month fills the end month, the rate and the
                     ' own-share state.
                     If SToshitsuki.CompareTo(startMonth) >= 0 AndAlso endMonth.CompareTo(SToshitsuki) >= 0 Then
-                        ' The end month is filled from the fixed "999999" via ToNumberDate,
-                        ' keeping its first six characters.
-                        Me.idt_EToshitsuki.DominicalDate = Util.DateUtil.ToNumberDate("999999").ToString.Substring(0, 6)
+                        ' The end month is filled from the matched entry's end month via
+                        ' ToNumberDate, keeping its first six characters.
+                        Me.idt_EToshitsuki.DominicalDate = Util.DateUtil.ToNumberDate(endMonth).ToString.Substring(0, 6)
                         Me.lbl_Kyufuritsu2.Text = ps.GetBenefitsRate
 
                         If ps.IsBurden Then
