@@ -401,7 +401,7 @@ Partial Public Class UserLedgerControl
         ' Msg 161 with WParam 2 is WM_NCLBUTTONDOWN on HTCAPTION, a left press on the title bar.
         ' That press does not raise the form's Click event, so the name list view is refreshed
         ' here as well. MyBase.WndProc must still run so the window can be dragged.
-        If m.WParam.ToInt32 = 2 AndAlso m.Msg = 161 Then
+        If m.Msg = 161 AndAlso m.WParam.ToInt64 = 2 Then
             Me.icmb_Name.SetListViewDisplay()
         End If
         MyBase.WndProc(m)
