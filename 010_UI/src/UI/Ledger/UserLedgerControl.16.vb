@@ -217,7 +217,7 @@ Partial Public Class UserLedgerControl
                 Me.lbl_UnitJunkoshitsu.Size = New System.Drawing.Size(62, 40)
                 Me.Label133.Location = New System.Drawing.Point(428, 56)
                 Me.Label133.Size = New System.Drawing.Size(62, 21)
-                Me.chk_UnitJunKoshitsu.Location = New System.Drawing.Point(448, 59)
+                Me.chk_UnitJunKoshitsu.Location = New System.Drawing.Point(449, 59)
                 Me.inm_UnitJunGaku.Location = New System.Drawing.Point(428, 78)
                 Me.inm_UnitJunGaku.Size = New System.Drawing.Size(62, 20)
 
@@ -336,7 +336,7 @@ Partial Public Class UserLedgerControl
                 Me.lbl_JuraiTokuyou.Size = New System.Drawing.Size(62, 40)
                 Me.Label135.Location = New System.Drawing.Point(555, 56)
                 Me.Label135.Size = New System.Drawing.Size(62, 21)
-                Me.chk_JuraiTokuyou.Location = New System.Drawing.Point(575, 59)
+                Me.chk_JuraiTokuyou.Location = New System.Drawing.Point(576, 59)
                 Me.inm_JuraiTokuGaku.Location = New System.Drawing.Point(555, 78)
                 Me.inm_JuraiTokuGaku.Size = New System.Drawing.Size(62, 20)
 
