@@ -25,6 +25,7 @@ Partial Public Class UserLedgerControl
             ' left at any earlier value.
             Me.strIsRef = False
             Me.strRiyousyaCode = String.Empty
+            Me.strIsuranceCode = String.Empty
         End If
         ' Kept with the other inputs before the form is shown, for the same reason as the
         ' observer.
