@@ -192,7 +192,7 @@ Partial Class UserLedgerControl
         Me.Panel2.Controls.Add(Me.rdo_Hokensya)
         Me.Panel2.Location = New System.Drawing.Point(9, 130)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(310, InitialKyufuritsu)
+        Me.Panel2.Size = New System.Drawing.Size(310, 90)
         Me.Panel2.TabIndex = 2
         '
         'btn_Down_Tip
