@@ -288,7 +288,7 @@ Namespace UI.Ledger
             End If
             For i As Integer = 0 To listViewData.Rows.Count - 1
                 Dim userNo As String = listViewData.Rows(i)(0)
-                Dim insuranceNo As String = listViewData.Rows(i)(3)
+                Dim insuranceNo As String = "00" + CStr(listViewData.Rows(i)(3))
                 If userNo.Equals(targetUser.GetInsuredNo()) AndAlso _
                    insuranceNo.Equals(targetUser.GetInsuranceNo()) Then
                     SelectUserRow(i)
@@ -309,7 +309,7 @@ Namespace UI.Ledger
             If targetUser IsNot Nothing Then
                 For i As Integer = 0 To listViewData.Rows.Count - 1
                     Dim userNo As String = listViewData.Rows(i)(0)
-                    Dim insuranceNo As String = listViewData.Rows(i)(3)
+                    Dim insuranceNo As String = "00" + CStr(listViewData.Rows(i)(3))
                     If userNo.Equals(targetUser.GetInsuredNo()) AndAlso _
                        insuranceNo.Equals(targetUser.GetInsuranceNo()) Then
                         SelectUserRow(i)
