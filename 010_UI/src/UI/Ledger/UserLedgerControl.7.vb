@@ -307,6 +307,9 @@ Partial Public Class UserLedgerControl
         Catch ex As Business.BusinessException
             MessageBoxViewer.ShowErrorDialog(ex)
 
+        Finally
+            isSaveBtn = False
+
         End Try
 
     End Sub
@@ -467,10 +470,9 @@ Partial Public Class UserLedgerControl
                         If Me.icmb_HokensyaNo.SelectedIndex >= 0 Then
                             Dim code As String = CStr(Me.icmb_HokensyaNo.SubItems(Me.icmb_HokensyaNo.SelectedIndex))
 
-                            ' An 8-character code loses its first two characters to match column 3
-                            ' as built in SetSelectedUserList. Codes of other lengths are compared
-                            ' as they are.
-                            If code.Length() = 8 Then
+                            ' A code loses its first two characters to match column 3 as built in
+                            ' SetSelectedUserList. Codes shorter than that are compared as they are.
+                            If code.Length() >= 2 Then
                                 hokensyaNo = code.Substring(2)
                             Else
                                 hokensyaNo = code
