@@ -755,8 +755,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI
 			Dim strParams As String() = New String(1) {}
 			Try
 				' The InvalidDataException thrown below is caught by this same method, which shows
-				' the dialog and focuses the control, so the caller never receives it. Every path
-				' returns False. When GetcheckStatus is False, nothing is checked and the color is
+				' the dialog and focuses the control, so the caller never receives it. A caught
+				' exception returns True; other paths return False. When GetcheckStatus is False, nothing is checked and the color is
 				' left as it was.
 				If Util.Info.CheckInfo.GetInstance().GetcheckStatus() Then
 					' A nonzero return from GetCharacterCode02 becomes a plain Exception, which is
@@ -793,9 +793,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI
 				If d.GetControl() IsNot Nothing Then
 					d.GetControl().Focus()
 				End If
+				Return True
 			Catch ex As Exception
 				Util.Logger.LogUtil.WriteLog(ex, str)
 				MessageBoxViewer.ShowErrorDialog(ex)
+				Return True
 			End Try
 			Return False
 		End Function
@@ -840,9 +842,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI
 				If d.GetControl() IsNot Nothing Then
 					d.GetControl().Focus()
 				End If
+				Return True
 			Catch ex As Exception
 				Util.Logger.LogUtil.WriteLog(ex, str)
 				MessageBoxViewer.ShowErrorDialog(ex)
+				Return True
 			End Try
 			Return False
 		End Function
