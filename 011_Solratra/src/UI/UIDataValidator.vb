@@ -769,9 +769,11 @@ Public Class UIDataValidator
             If Not ex.GetControl Is Nothing Then
                 ex.GetControl.Focus()
             End If
+            Return True
         Catch ex As Exception
             Logger.LogUtil.WriteLog(ex, parmName)
             MessageBoxViewer.ShowErrorDialog(ex)
+            Return True
         End Try
         Return False
     End Function
@@ -812,9 +814,11 @@ Public Class UIDataValidator
             If Not ex.GetControl Is Nothing Then
                 ex.GetControl.Focus()
             End If
+            Return True
         Catch ex As Exception
             Logger.LogUtil.WriteLog(ex, parmName)
             MessageBoxViewer.ShowErrorDialog(ex)
+            Return True
         End Try
         Return False
     End Function
