@@ -94,6 +94,8 @@ Public Class DetailReportWrite
         ' because every index stays -1.
         csvWriter.AddRecord(headerList)
 
+        ' No file is written when no invoice has a continuation page.
+        Dim isOutput As Boolean = False
         For Each styleInvoice As Business.Invoice.IStyleInvoice In styleInvoiceList
 
             basic = styleInvoice.GetBasicInfo()
@@ -108,46 +110,46 @@ Public Class DetailReportWrite
                     ' so the list is never read.
                     residenceDetailList = styleInvoice.GetResidenceDetailInfoList()
                     iResidenceCurIndex = DetailLineCounter(basic, residenceDetailList, 0, RESIDENCEMAXCNT12)
-                    ' When neither list needs a continuation page the method returns here, and
-                    ' every case below does the same. Invoices after this one and the final Write
-                    ' are then not reached.
-                    If iDetailCurIndex = -1 And iResidenceCurIndex = -1 Then Return
+                    ' When neither list needs a continuation page the invoice is skipped here, and
+                    ' every case below does the same. The loop then moves on to the next invoice.
+                    If iDetailCurIndex = -1 And iResidenceCurIndex = -1 Then Continue For
                 Case "04", "15"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT123)
                     iSpecificCurIndex = SpecificLineCounter(styleInvoice, 0, SPECIFICMAXCNT34)
-                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Continue For
                 Case "08"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT458)
                     iSpecificCurIndex = SpecificLineCounter(styleInvoice, 0, SPECIFICMAXCNT34)
-                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Continue For
                 Case "05", "16", "06", "17"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT458)
                     iSpecificCurIndex = SpecificLineCounter(styleInvoice, 0, SPECIFICMAXCNT567)
-                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Continue For
                 Case "09", "10"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT679)
                     iSpecificCurIndex = SpecificLineCounter(styleInvoice, 0, SPECIFICMAXCNT567)
-                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Continue For
                 Case "29", "30"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT458)
                     iSpecificCurIndex = SpecificLineCounter(styleInvoice, 0, SPECIFICMAXCNT89)
-                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Continue For
                 Case "31"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT679)
                     iSpecificCurIndex = SpecificLineCounter(styleInvoice, 0, SPECIFICMAXCNT89)
-                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iSpecificCurIndex = -1 Then Continue For
                 Case "07", "18", "19"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT10)
-                    If iDetailCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 Then Continue For
                 Case "20", "21", "22", "23", "25"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT11TO12)
-                    If iDetailCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 Then Continue For
                 Case "28"
                     iDetailCurIndex = DetailLineCounter(basic, detailList, 0, DETAILMAXCNT13)
                     residenceDetailList = styleInvoice.GetResidenceDetailInfoList()
                     iResidenceCurIndex = DetailLineCounter(basic, residenceDetailList, 0, RESIDENCEMAXCNT13)
-                    If iDetailCurIndex = -1 And iResidenceCurIndex = -1 Then Return
+                    If iDetailCurIndex = -1 And iResidenceCurIndex = -1 Then Continue For
             End Select
+            isOutput = True
             ' 改行・ページ制御 '次ページがある限り作成（総ページ数は事前に求め、入力項目にする）
             Do Until iDetailCurIndex = -1 And iSpecificCurIndex = -1 And iResidenceCurIndex = -1
 
@@ -167,9 +169,9 @@ Public Class DetailReportWrite
                     ' 1枚：１ループ処理１行
                     Dim iCurLine As Integer = 0
                     Dim iNxtLine As Integer = 0
-                    ' Rows are written from the resume index to the end of the list, not only up
-                    ' to iDetailNxtIndex. The next pass starts again from iDetailNxtIndex + 1.
-                    For iCurLine = iDetailCurIndex To detailList.Count - 1
+                    ' Rows are written from the resume index up to iDetailNxtIndex, or to the end
+                    ' of the list when it is -1. The next pass starts again from iDetailNxtIndex + 1.
+                    For iCurLine = iDetailCurIndex To If(iDetailNxtIndex = -1, detailList.Count - 1, iDetailNxtIndex)
                         detail = DirectCast(styleInvoice.GetPrintDetailInfoList.Item(iCurLine), Business.Invoice.TO.DetailInfo)
                         'ヘッダ以外のデータを追加
                         csvWriter.AddRecord(GetDetailInfoData(iNxtLine, detail, basic, styleInvoice))
@@ -189,7 +191,7 @@ Public Class DetailReportWrite
                     ' 1枚：１ループ処理１行
                     Dim iCurLine As Integer = 0
                     Dim iNxtLine As Integer = 0
-                    For iCurLine = iResidenceCurIndex To residenceDetailList.Count - 1
+                    For iCurLine = iResidenceCurIndex To If(iResidenceNxtIndex = -1, residenceDetailList.Count - 1, iResidenceNxtIndex)
                         residenceDetail = DirectCast(styleInvoice.GetResidenceDetailInfoList.Item(iCurLine), Business.Invoice.TO.DetailInfo)
                         'ヘッダ以外のデータを追加
                         csvWriter.AddRecord(GetResidenceInfoData(iNxtLine, residenceDetail, basic, styleInvoice))
@@ -214,7 +216,7 @@ Public Class DetailReportWrite
                         ' 1枚：１ループ処理１行
                         Dim iCurLine As Integer = 0
                         Dim iNxtLine As Integer = 0
-                        For iCurLine = iSpecificCurIndex To specificList.Count - 1
+                        For iCurLine = iSpecificCurIndex To If(iSpecificNxtIndex = -1, specificList.Count - 1, iSpecificNxtIndex)
                             specific = DirectCast(specificList.Item(iCurLine), Business.Invoice.TO.SpecificImprisonedPersonDetail)
                             'ヘッダ以外のデータを追加
                             csvWriter.AddRecord(GetSpecificDetailInfoData(iNxtLine, specific, styleInvoice.GetBasicInfo()))
@@ -236,7 +238,7 @@ Public Class DetailReportWrite
             Loop
         Next
 
-        csvWriter.Write()
+        If isOutput Then csvWriter.Write()
     End Sub
 
     ''' <summary>
