@@ -79,6 +79,8 @@ Public Class DetailSOReportWrite
 
         ' Each element is cast to IStyleInvoiceSevenSO, so an element of another type raises
         ' InvalidCastException.
+        ' No file is written when no invoice has a continuation page.
+        Dim isOutput As Boolean = False
         For Each style As Business.Benefit.IStyleInvoiceSevenSO In styleInvoiceList
 
             basicInfo = style.GetBasicInfo()
@@ -94,8 +96,9 @@ Public Class DetailSOReportWrite
             ' later page is needed. Example: 30 detail rows with limit 26 give 26.
             detailResidenceCount = DetailLineCounter(basicInfo, printResidenceDetialList, 0, RESIDENCEMAXCNT)
             If detailCount = -1 And specificCount = -1 And detailResidenceCount = -1 Then
-                Exit Sub
+                Continue For
             Else
+                isOutput = True
                 'CSV1ファイル分の出力
                 Dim iPageCnt As Integer = 0
                 ' iPageCnt never changes, so passes repeat until all three counters are -1 at the
@@ -129,9 +132,11 @@ Public Class DetailSOReportWrite
                             backDetailCount = DetailLineCounter(basicInfo, printDetailList, detailCount, DETAILNEXTMAXCNT)
                             Dim index As Integer = 0
                             Dim index2 As Integer = 0
-                            ' The loop always runs to the end of the list; the limit only decides
-                            ' whether another pass follows.
-                            For index = detailCount To printDetailList.Count - 1
+                            ' The loop runs to the next break, or to the end of the list when no
+                            ' further pass follows.
+                            Dim lastIndex As Integer = printDetailList.Count - 1
+                            If backDetailCount <> -1 Then lastIndex = backDetailCount
+                            For index = detailCount To lastIndex
                                 detailInfo = CType(style.GetDetailInfoList(index), Invoice.TO.DetailInfo)
                                 writer.AddRecord(GetDetailInfoData(index2, detailInfo, basicInfo))
                                 ' index2 counts the rows written in this pass from 0, so a T1 mark
@@ -154,7 +159,9 @@ Public Class DetailSOReportWrite
                             backDetailResidenceCount = DetailLineCounter(basicInfo, printResidenceDetialList, detailResidenceCount, RESIDENCENEXTMAXCNT)
                             Dim index As Integer = 0
                             Dim index2 As Integer = 0
-                            For index = detailResidenceCount To printResidenceDetialList.Count - 1
+                            Dim lastIndex As Integer = printResidenceDetialList.Count - 1
+                            If backDetailResidenceCount <> -1 Then lastIndex = backDetailResidenceCount
+                            For index = detailResidenceCount To lastIndex
                                 residenceDetail = CType(style.GetResidenceDetailInfoList(index), Invoice.TO.DetailInfo)
                                 writer.AddRecord(GetResidenceInfoData(index2, residenceDetail, basicInfo))
 
@@ -180,7 +187,9 @@ Public Class DetailSOReportWrite
                         ' leaves this section without rows.
                         Try
                             printSpecificList = CType(style, Invoice.OptionStyleInvoice).GetImprisonedPersonDetailList()
-                            For index = specificCount To printSpecificList.Count - 1
+                            Dim lastIndex As Integer = printSpecificList.Count - 1
+                            If backSpecificCount <> -1 Then lastIndex = backSpecificCount
+                            For index = specificCount To lastIndex
                                 specificDetail = CType(printSpecificList(index), Invoice.TO.SpecificImprisonedPersonDetail)
                                 writer.AddRecord(GetSpecificDetailInfoData(index2, specificDetail, style.GetBasicInfo()))
 
@@ -207,7 +216,7 @@ Public Class DetailSOReportWrite
         Next
 
         '書込処理の実行
-        writer.Write()
+        If isOutput Then writer.Write()
 
     End Sub
 
