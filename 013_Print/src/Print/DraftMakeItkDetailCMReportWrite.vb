@@ -60,7 +60,7 @@ Namespace Print
                     csvWrite.AddRecord(GetDraftMakeItkDetailCMHeaders(splitData))
 
                     ' トレイラー項目の格納
-                    csvWrite.AddRecord(GetDraftMakeItkDetailCMTrailers(0, splitData))
+                    csvWrite.AddRecord(GetDraftMakeItkDetailCMTrailers(iTotalPage, splitData))
                 End If
 
                 ' 詳細記事項目出力
