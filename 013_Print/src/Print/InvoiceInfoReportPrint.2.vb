@@ -91,9 +91,9 @@ Namespace Print
                                     kohiPASum = SetPublicExpensePublicAssistanceInvoiceInfoData1(invoice, kohiSum)
                                 Else
                                     ' The counter starts at 0 and a detail row is written while it
-                                    ' is 15 or less, so up to 16 D1 rows appear. From the 17th row
+                                    ' is 14 or less, so up to 15 D1 rows appear. From the 16th row
                                     ' on, each row becomes its own T1 overflow line.
-                                    If MaxKohiDetailRow < detaiCount Then
+                                    If MaxKohiDetailRow <= detaiCount Then
                                         'オーバーフロー
                                         cw.AddRecord(SetOverflowData())
                                         ' Overflowed rows are not printed, but their amounts are
@@ -348,6 +348,8 @@ Namespace Print
                 '事業名称
                 If publicExpense IsNot Nothing Then
                     list.Add(publicExpense.GetName)
+                Else
+                    list.Add(String.Empty)
                 End If
                 '特定入所（短期入所）の場合のみ表示する
                 If IsSpecificEntrance(invoice.GetLawNo, claimYear) = False Then

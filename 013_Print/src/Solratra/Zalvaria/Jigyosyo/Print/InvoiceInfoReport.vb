@@ -429,6 +429,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 ' 公費サービス名
                 If Not pe Is Nothing Then
                     listInvoiceInfo.Add(pe.GetName())
+                Else
+                    listInvoiceInfo.Add(String.Empty)
                 End If
 
                 ' This looks up the same public expense a second time. When that lookup throws a
@@ -550,6 +552,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 ' 公費情報を取得する
                 Dim senderDC As New SenderDataController()
                 Dim pe As PublicExpense = senderDC.GetPublicExpense(lawNo, claimYear.GetServiceMonth())
+                If pe Is Nothing Then
+                    Return False
+                End If
                 ' Returns True at the first service with the specific-entrance flag; a law with no
                 ' services gives False.
                 For Each peService As PublicExpenseService In pe.GetPublicExpenseServices()
