@@ -375,10 +375,12 @@ Public Class InvoiceInfoSOReportWrite
 
                 publicExpense = GetPublicExpense(invoice.GetLawNo, claimYear)
 
-                ' When the lookup fails or finds nothing, the name column is left out and the
-                ' following columns move one place left.
+                ' When the lookup fails or finds nothing, an empty name column is written so the
+                ' following columns stay in place.
                 If publicExpense IsNot Nothing Then
                     retRecord.Add(publicExpense.GetName())      ' 法制度名称 
+                Else
+                    retRecord.Add("")
                 End If
 
                 ' This is a second master lookup for the same law number and month. A lookup error
@@ -474,6 +476,9 @@ Public Class InvoiceInfoSOReportWrite
         Try
             dc = New SenderDataController                                                   ' 事業者制御クラス
             publicExpense = dc.GetPublicExpense(lawNo, claimYear.GetServiceMonth())         ' 公費マスタクラス
+            If publicExpense Is Nothing Then
+                Return False
+            End If
 
             ' Returns True as soon as any service of the programme is flagged; an empty service
             ' list gives False.

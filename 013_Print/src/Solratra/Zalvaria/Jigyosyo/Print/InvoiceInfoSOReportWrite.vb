@@ -512,6 +512,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
             Try
                 Dim dataController As New SenderDataController
                 Dim publicExpense As PublicExpense = dataController.GetPublicExpense(lawNo, claimYear.GetServiceMonth)
+                If publicExpense Is Nothing Then
+                    Return False
+                End If
                 For Each publicExpenceSve As PublicExpenseService In publicExpense.GetPublicExpenseServices
                     If publicExpenceSve.IsSpecificEntrance = True Then
                         Return True
