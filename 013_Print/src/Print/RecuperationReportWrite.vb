@@ -77,6 +77,8 @@ Namespace Print
             hd1.Add("XML_ID=""Recuperation"" XML_File=""Recuperation.xml""")
             csvWrite.AddRecord(hd1)
 
+            ' No file is written when no invoice has an entry.
+            Dim isOutput As Boolean = False
             For Each styleInvoice As IStyleInvoice In styleInvoices
 
                 Try
@@ -87,12 +89,13 @@ Namespace Print
 
                     'データの総数取得
                     If option_invoice.GetRecuperationEmergencyDetailList Is Nothing Then
-                        Return
+                        Continue For
                     End If
 
                     If option_invoice.GetRecuperationEmergencyDetailList.Count = 0 Then
-                        Return  '処理を終了する
+                        Continue For  '次の請求データへ
                     End If
+                    isOutput = True
 
                     emergencyList = option_invoice.GetRecuperationEmergencyDetailList()
 
@@ -148,15 +151,17 @@ Namespace Print
                     iDataCnt = 0
                     iPageCnt = 0
 
-                Catch ex As Exception
+                Catch ex As InvalidCastException When Not TypeOf styleInvoice Is OptionStyleInvoice
 
+                    ' An invoice of a style without this sheet ends the method, so no file is
+                    ' written. Any other error is passed on to the caller.
                     Exit Sub
 
                 End Try
 
             Next
 
-            csvWrite.Write()
+            If isOutput Then csvWrite.Write()
 
         End Sub
         ''-----------------------------------------------------------------------------
