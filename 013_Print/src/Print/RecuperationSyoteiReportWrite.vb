@@ -66,6 +66,8 @@ Namespace Print
 
 
             '情報を各種類ごとにまとめる
+            ' No file is written when no invoice has an entry.
+            Dim isOutput As Boolean = False
             For Each styleInvoiceTemp As IStyleInvoice In styleInvoices
 
                 Try
@@ -73,10 +75,11 @@ Namespace Print
                     ' below.
                     styleInvoice = DirectCast(styleInvoiceTemp, OptionStyleInvoice)
 
-                    If styleInvoice.GetRecuperationEmergencySyoteiDetailList() Is Nothing Then Return
+                    If styleInvoice.GetRecuperationEmergencySyoteiDetailList() Is Nothing Then Continue For
 
                     '明細情報が0件の場合は出力しない
-                    If styleInvoice.GetRecuperationEmergencySyoteiDetailList().Count = 0 Then Return
+                    If styleInvoice.GetRecuperationEmergencySyoteiDetailList().Count = 0 Then Continue For
+                    isOutput = True
 
                     syoteiDetailList = styleInvoice.GetRecuperationEmergencySyoteiDetailList()
 
@@ -132,12 +135,12 @@ Namespace Print
                     iPageCnt = 0
 
                 Catch ex As Exception
-                    Exit Sub
+                    Throw
                 End Try
 
             Next
 
-            csvWrite.Write()
+            If isOutput Then csvWrite.Write()
 
         End Sub
 

@@ -148,7 +148,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                     ' page group.
                     iCountCnt = 0
 
-                Catch ex As Exception
+                Catch ex As InvalidCastException When Not TypeOf iStyleInvoice Is OptionStyleInvoice
+                    ' Only an invoice of a style without this sheet ends the method; any other
+                    ' error is passed on to the caller.
                     Exit Sub
 
                 End Try
