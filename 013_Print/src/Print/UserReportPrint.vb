@@ -5,7 +5,7 @@ Namespace Print
     ''' <summary>
     ''' NKB-システムで出力対象となる利用者一覧固有のレポート出力クラス
     ''' </summary>
-    Public Class UsersReportWrite
+    Public Class UserReportWrite
         ''' <summary>
         ''' Writes the list CSV: 50 users per page, each page opened by an H1 and a T1 record,
         ''' followed by one D1 row per user.
