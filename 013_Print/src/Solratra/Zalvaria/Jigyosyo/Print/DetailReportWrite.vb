@@ -76,6 +76,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
             tmp.Add("XML_ID=""Detail"" XML_File=""Detail.xml""")
             csv.AddRecord(tmp)
 
+            ' No file is written when no invoice has a continuation page.
+            Dim isOutput As Boolean = False
             '帳票データ。
             For Each styleInvoice In styleInvoiceList
 
@@ -100,9 +102,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 'サービス内容と住所地明細が０件の場合、ループしない
                 If iNextDetailCnt = -1 And iNextSpecificCnt = -1 And iNextResidenceCnt = -1 Then
                     ' Every counter returns -1 when its section fits the first-page limit or is
-                    ' empty. Leaving here also skips csv.Write below and every later invoice.
-                    Exit Sub
+                    ' empty. Such an invoice has no continuation page, so it is passed over.
+                    Continue For
                 End If
+                isOutput = True
 
                 '改行処理No
                 Dim iBreakNo As Integer
@@ -139,13 +142,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 
                         Dim iDetailNo As Integer = 0
                         Dim iDetailCount As Integer = 0
-                        ' Runs to the end of the list, not to the next limit. A T1 record follows
-                        ' each row once iDetailCount exceeds 25, that is after the 27th row
-                        ' written in this pass and after every row from then on.
-                        For iDetailNo = iNextDetailCnt To detailList.Count - 1
+                        ' Runs to the last row of this page, or to the end of the list when the
+                        ' rest fits. One T1 record follows the 26th row written in this pass
+                        ' when another page follows.
+                        For iDetailNo = iNextDetailCnt To If(iActiveDetailCnt = -1, detailList.Count - 1, iActiveDetailCnt)
                             detail = CType(styleInvoice.GetPrintDetailInfoList()(iDetailNo), DetailInfo)
                             csv.AddRecord(GetDetailInfoData(iDetailCount, detail, basic, styleInvoice))
-                            If DETAILNEXTMAXCNT < iDetailCount Then
+                            If DETAILNEXTMAXCNT = iDetailCount AndAlso iActiveDetailCnt <> -1 Then
                                 csv.AddRecord(Me.SetNextPage1())
                             End If
                             iDetailCount = iDetailCount + 1
@@ -160,12 +163,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 
                         Dim iResidenceNo As Integer = 0
                         Dim iResidenceCount As Integer = 0
-                        ' A T4 record follows each row once iResidenceCount exceeds 8, that is
-                        ' from the 10th row written in this pass onward.
-                        For iResidenceNo = iNextResidenceCnt To residence.Count - 1
+                        ' Runs to the last row of this page, or to the end of the list when the
+                        ' rest fits. One T4 record follows the 9th row when another page follows.
+                        For iResidenceNo = iNextResidenceCnt To If(iActiveResidenceCnt = -1, residence.Count - 1, iActiveResidenceCnt)
                             residenceDetail = CType(styleInvoice.GetResidenceDetailInfoList()(iResidenceNo), DetailInfo)
                             csv.AddRecord(Me.GetResidenceInfoData(iResidenceCount, residenceDetail, basic, styleInvoice))
-                            If RESIDENCENEXTMAXCNT < iResidenceCount Then
+                            If RESIDENCENEXTMAXCNT = iResidenceCount AndAlso iActiveResidenceCnt <> -1 Then
                                 csv.AddRecord(Me.SetNextPage3())
                             End If
                             iResidenceCount = iResidenceCount + 1
@@ -177,26 +180,26 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                         iNextSpecificCnt = iNextSpecificCnt + 1
                         iActiveSpecificCnt = Me.SpecificLineCounter(styleInvoice, iNextSpecificCnt, SPECIFICNEXTMAXCNT)
                         ' For an invoice that is not an OptionStyleInvoice the cast throws. The
-                        ' empty Catch then ends this section with no D2 rows, and any records
-                        ' already added stay in csv.
+                        ' Catch passes any exception on to the caller.
                         Try
                             optionStyle = CType(styleInvoice, Business.Invoice.OptionStyleInvoice)
                             specificDetailList = optionStyle.GetImprisonedPersonDetailList
 
                             Dim iSpecificNo As Integer = 0
                             Dim iSpecificCount As Integer = 0
-                            ' A T2 record follows each row once iSpecificCount exceeds
-                            ' SPECIFICNEXTMAXCNT (19), that is from the 21st row written in this
-                            ' pass onward.
-                            For iSpecificNo = iNextSpecificCnt To specificDetailList.Count - 1
+                            ' Runs to the last row of this page, or to the end of the list when
+                            ' the rest fits. One T2 record follows the 20th row when another page
+                            ' follows.
+                            For iSpecificNo = iNextSpecificCnt To If(iActiveSpecificCnt = -1, specificDetailList.Count - 1, iActiveSpecificCnt)
                                 specificDetail = CType(specificDetailList(iSpecificNo), SpecificImprisonedPersonDetail)
                                 csv.AddRecord(Me.GetSpecificDetailInfoData(iSpecificCount, specificDetail, styleInvoice.GetBasicInfo()))
-                                If SPECIFICNEXTMAXCNT < iSpecificCount Then
+                                If SPECIFICNEXTMAXCNT = iSpecificCount AndAlso iActiveSpecificCnt <> -1 Then
                                     csv.AddRecord(Me.SetNextPage2())
                                 End If
                                 iSpecificCount = iSpecificCount + 1
                             Next
                         Catch ex As Exception
+                            Throw
                         End Try
                     End If
                     '次回開始行を設定
@@ -209,7 +212,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 End While
             Next
             ' The only place the file is written.
-            csv.Write()
+            If isOutput Then csv.Write()
 
         End Sub
 
