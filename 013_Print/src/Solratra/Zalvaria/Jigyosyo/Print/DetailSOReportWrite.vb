@@ -71,6 +71,8 @@ Public Class DetailSOReportWrite
         csv.AddRecord(record)
 
         ' Items that do not implement IStyleInvoiceSevenSO throw InvalidCastException here.
+        ' No file is written when no invoice has a continuation page.
+        Dim isOutput As Boolean = False
         For Each styleInvoice As IStyleInvoiceSevenSO In styleInvoiceList
 
             basic = styleInvoice.GetBasicInfo()
@@ -84,9 +86,10 @@ Public Class DetailSOReportWrite
             residenceDetailInfoList = styleInvoice.GetResidenceDetailInfoList
             residenceActiveIndex = DetailLineCounter(basic, residenceDetailInfoList, 0, RESIDENCEMAXCNT)
             If iWorkCount = -1 And specificActiveIndex = -1 And residenceActiveIndex = -1 Then
-                Exit Sub
+                Continue For
 
             End If
+            isOutput = True
 
             Dim i As Integer = 0
             ' i never changes. Each pass starts a new page, and the loop ends only through the
@@ -114,13 +117,15 @@ Public Class DetailSOReportWrite
                     detailActiveIndex = DetailLineCounter(basic, detailInfoList, iWorkCount, DETAILNEXTMAXCNT)
                     Dim j As Integer = 0
                     Dim xCount As Integer = 0
-                    For j = iWorkCount To detailInfoList.Count - 1
+                    Dim lastJ As Integer = detailInfoList.Count - 1
+                    If detailActiveIndex <> -1 Then lastJ = detailActiveIndex
+                    For j = iWorkCount To lastJ
 
                         invoiceDetails = CType(styleInvoice.GetDetailInfoList()(j), DetailInfo)
                         csv.AddRecord(Me.GetDetailInfoData(xCount, invoiceDetails, basic))
-                        ' From the 27th row of a pass (xCount 26 exceeds 25), a T1 marker follows
-                        ' each D1 row.
-                        If DETAILNEXTMAXCNT < xCount Then
+                        ' The 26th row of a pass (xCount 25) is the last of the page, and a T1
+                        ' marker follows it when another page comes.
+                        If DETAILNEXTMAXCNT = xCount AndAlso detailActiveIndex <> -1 Then
                             csv.AddRecord(SetNextPage1())
                         End If
                         xCount += 1
@@ -136,13 +141,15 @@ Public Class DetailSOReportWrite
                     residenceCount = DetailLineCounter(basic, residenceDetailInfoList, residenceActiveIndex, RESIDENCENEXTMAXCNT)
                     Dim j As Integer = 0
                     Dim xCount As Integer = 0
-                    For j = residenceActiveIndex To residenceDetailInfoList.Count - 1
+                    Dim lastJ As Integer = residenceDetailInfoList.Count - 1
+                    If residenceCount <> -1 Then lastJ = residenceCount
+                    For j = residenceActiveIndex To lastJ
 
                         residenceInvoiceDetails = CType(styleInvoice.GetResidenceDetailInfoList()(j), DetailInfo)
                         csv.AddRecord(Me.GetResidenceInfoData(xCount, residenceInvoiceDetails, basic))
-                        ' From the 10th row of a pass (xCount 9 exceeds 8), a T4 marker follows
-                        ' each D3 row.
-                        If RESIDENCENEXTMAXCNT < xCount Then
+                        ' The 9th row of a pass (xCount 8) is the last of the page, and a T4
+                        ' marker follows it when another page comes.
+                        If RESIDENCENEXTMAXCNT = xCount AndAlso residenceCount <> -1 Then
                             csv.AddRecord(SetNextPage3())
                         End If
                         xCount += 1
@@ -164,14 +171,16 @@ Public Class DetailSOReportWrite
 
                         Dim j As Integer = 0
                         Dim xCount As Integer = 0
-                        For j = specificActiveIndex To specificImpedPersonList.Count - 1
+                        Dim lastJ As Integer = specificImpedPersonList.Count - 1
+                        If specificCount <> -1 Then lastJ = specificCount
+                        For j = specificActiveIndex To lastJ
 
                             specificRecord = CType(specificImpedPersonList.Item(j), SpecificImprisonedPersonDetail)
                             csv.AddRecord(Me.GetSpecificDetailInfoData(xCount, specificRecord, styleInvoice.GetBasicInfo()))
 
-                            ' From the 21st row of a pass (xCount 20 exceeds 19), a T2 marker
-                            ' follows each D2 row.
-                            If SPECIFICNEXTMAXCNT < xCount Then
+                            ' The 20th row of a pass (xCount 19) is the last of the page, and a
+                            ' T2 marker follows it when another page comes.
+                            If SPECIFICNEXTMAXCNT = xCount AndAlso specificCount <> -1 Then
                                 csv.AddRecord(SetNextPage2())
                             End If
                             xCount += 1
@@ -193,7 +202,7 @@ Public Class DetailSOReportWrite
         Next
 
         ' The whole file is written in one call, after all invoices are added.
-        csv.Write()
+        If isOutput Then csv.Write()
 
     End Sub
 
