@@ -91,11 +91,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 
                                 Else
 
-                                    ' The counter starts at 0 and the test is strict, so D1 rows
-                                    ' are written while it is 0 through 15, and each later invoice
-                                    ' gets a T1 overflow row instead. With 20 such invoices, 16 D1
-                                    ' rows and 4 T1 rows are written.
-                                    If MaxKohiDetailRow < intKohiCount Then
+                                    ' The counter starts at 0, so D1 rows are written while it is
+                                    ' 0 through 14, and each later invoice gets a T1 overflow row
+                                    ' instead. With 20 such invoices, 15 D1 rows and 5 T1 rows
+                                    ' are written.
+                                    If MaxKohiDetailRow <= intKohiCount Then
                                         ' 行数が15行を超えた場合
 
                                         csvWrite.AddRecord(SetOverflowData())
