@@ -85,10 +85,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                                     kohiInvoiceInfo1 = SetPublicExpensePublicAssistanceInvoiceInfoData1(sendinvoiceinfo, _
                                                                                                         publicExpenseInvoiceInfo)
                                 Else
-                                    ' The test is strict, so layoutNo 0 to 15 produce D1 records.
-                                    ' The first 16 rows are detailed, and from the 17th row on
+                                    ' The test is not strict, so layoutNo 0 to 14 produce D1 records.
+                                    ' The first 15 rows are detailed, and from the 16th row on
                                     ' each row writes one T1 overflow record instead.
-                                    If MaxKohiDetailRow < layoutNo Then
+                                    If MaxKohiDetailRow <= layoutNo Then
                                         ' 規定行数をオーバーした場合オーバーフローCSV作成
                                         outcsv.AddRecord(SetOverflowData())
                                         ' 合計行データを退避
@@ -398,7 +398,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
             End If
             Dim array As New ArrayList
             ' The D1 column count varies. Without claimYear the record ends after the claimed
-            ' amount, and the name column appears only when the master has the law number.
+            ' amount, and the name column is blank when the master lacks the law number.
             array.Add("D1")
             '将来的に公費項目が増えるかもしれない。
             array.Add(invoice.GetLawNo)
@@ -415,11 +415,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
             ' 公費名称を取得する
             If Not claimYear Is Nothing Then
                 ' Looks up the master by law number and service month. When Nothing comes back,
-                ' the name column is left out rather than blanked, and the following values take
-                ' its place.
+                ' the name column is written blank so the following values keep their place.
                 Dim publicExpense As PublicExpense = GetPublicExpense(invoice.GetLawNo, claimYear)
                 If Not publicExpense Is Nothing Then
                     array.Add(publicExpense.GetName)
+                Else
+                    array.Add(String.Empty)
                 End If
 
                 ' 特定入所者の公費
