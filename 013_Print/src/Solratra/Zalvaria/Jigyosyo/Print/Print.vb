@@ -340,7 +340,7 @@ Public Class CsvWriter
     ''' <remarks></remarks>
     Public Sub Write()
 
-        Dim fs As FileStream
+        Dim fs As FileStream = Nothing
         Try
             ' File.Create overwrites any existing file. All buffered records are written on each
             ' call, so calling Write twice writes the same content twice.
@@ -352,6 +352,9 @@ Public Class CsvWriter
             fs.Close()
 
         Catch ex As Exception
+            If fs IsNot Nothing Then
+                fs.Close()
+            End If
             Throw ex
         End Try
     End Sub
@@ -518,17 +521,17 @@ Public MustInherit Class PrinterBase
 
         Dim printDelegate As New DoPrintDelegate(AddressOf DoPrintTmp)
 
-        ' DoPrintTmp runs on a thread-pool thread and this method returns at once. DoPrintCallback
-        ' runs on that same worker thread after DoPrintTmp returns or throws. completeMsgCode
-        ' travels through as AsyncState.
-        printDelegate.BeginInvoke(csvName, xmlName, AddressOf DoPrintCallback, completeMsgCode)
-
         ' control must already sit on a form. If FindForm returns Nothing, GetRootForm fails on
         ' form.Owner. The handler goes on the topmost owner, so closing the whole chain is held
         ' back.
         Dim rootForm As Form = Me.GetRootForm(control.FindForm())
         'フォームを閉じる時のイベントを追加する
         AddHandler rootForm.FormClosing, AddressOf RootFormClosing
+
+        ' DoPrintTmp runs on a thread-pool thread and this method returns at once. DoPrintCallback
+        ' runs on that same worker thread after DoPrintTmp returns or throws. completeMsgCode
+        ' travels through as AsyncState.
+        printDelegate.BeginInvoke(csvName, xmlName, AddressOf DoPrintCallback, completeMsgCode)
 
     End Sub
 
@@ -596,15 +599,30 @@ Public MustInherit Class PrinterBase
     ''' <remarks></remarks>
     Protected Sub DoPrintCallback(ByVal ar As IAsyncResult)
         Dim msg As String = CStr(ar.AsyncState)
+        Try
+            DirectCast(DirectCast(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, DoPrintDelegate).EndInvoke(ar)
+        Catch ex As Exception
+            ' A failed print shows its error text instead of the completion message.
+            Dim pe As PrintException = TryCast(ex, PrintException)
+            If pe IsNot Nothing Then
+                MessageBox.Show(pe.ErrMsg)
+            Else
+                MessageBox.Show(ex.Message)
+            End If
+            msg = Nothing
+        End Try
         ' An empty or Nothing message code means no completion message, but completePrint is still
         ' set.
         If msg IsNot Nothing AndAlso Not msg.Equals("") Then
-            MessageBoxViewer.ShowDialog(CStr(ar.AsyncState))
+            MessageBoxViewer.ShowDialog(msg)
         End If
 
         '-- プリント処理を行ったスレッドが完了している場合に
         '-- フォームのクローズ処理を実行できるようにする
         Me.completePrint = True
+
+        Dim rootForm As Form = Me.GetRootForm(control.FindForm())
+        RemoveHandler rootForm.FormClosing, AddressOf RootFormClosing
     End Sub
 
     ''' <summary>
@@ -911,11 +929,11 @@ Public Class PrintFileUnite
 
         Dim printDelegate As New DoPrintDelegate(AddressOf DoPrintTmpXcp)
 
-        ' The delegate shape is shared with DoPrint, so an empty string fills the template slot.
-        printDelegate.BeginInvoke(csvName, String.Empty, AddressOf DoPrintCallback, completeMsgCode)
-
         Dim rootForm As Form = Me.GetRootForm(control.FindForm())
         AddHandler rootForm.FormClosing, AddressOf RootFormClosing
+
+        ' The delegate shape is shared with DoPrint, so an empty string fills the template slot.
+        printDelegate.BeginInvoke(csvName, String.Empty, AddressOf DoPrintCallback, completeMsgCode)
 
     End Sub
 #End Region
