@@ -140,7 +140,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 Dim monthlyOfficeSituation As MonthlyOfficeSituation = CType(monthlyOfficeSituations(i), MonthlyOfficeSituation)
                 If i = 0 Then
                     tempDetailStartMonth = DateUtil.ToJapaneseMonth(monthlyOfficeSituation.GetClaimMonth())
-                ElseIf i = monthlyOfficeSituations.Count - 1 Then
+                End If
+                If i = monthlyOfficeSituations.Count - 1 Then
                     tempDetailEndMonth = DateUtil.ToJapaneseMonth(monthlyOfficeSituation.GetClaimMonth())
                 ElseIf i = DETAILSEIKYUMAXCNT Then
                     Exit For
@@ -217,7 +218,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 record.Add(StringConverter.ToCommaEditZeroToZero(annualOfficeSituation.GetAmountReductionTotalCount())) '減額割合適用割合全体
                 record.Add(StringConverter.ToCommaEditZeroToZero(annualOfficeSituation.GetAmountReductionTotal())) '金額
 
-                record.Add(StringConverter.ToCommaEditZeroToZero(annualOfficeSituation.GetUserWeightedTotal())) '各保険者+計
+                record.Add(StringConverter.ToCommaEditZeroToZero(annualOfficeSituation.GetAmountReductionTotalCount())) '各保険者+計
                 record.Add(StringConverter.ToCommaEditZeroToZero(annualOfficeSituation.GetAmountReductionTotal())) '保険者毎適用割合に応じた調整控除額+計
                 ' The annual office ratio is formatted with one decimal place. The insurer ratios
                 ' in D3 and D4 use two.
