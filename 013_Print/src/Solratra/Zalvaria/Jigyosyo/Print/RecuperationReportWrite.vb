@@ -57,6 +57,8 @@ Public Class RecuperationReportWrite
 
         ' Each item must be an OptionStyleInvoice. Any other type fails the DirectCast, the Catch
         ' ends the method, and nothing is written.
+        ' No file is written when no invoice has an entry.
+        Dim isOutput As Boolean = False
         For Each styleInvoice As Business.Invoice.IStyleInvoice In styleInvoices
             Try
                 OptionStyleInvoice = DirectCast(styleInvoice, Business.Invoice.OptionStyleInvoice)
@@ -64,13 +66,14 @@ Public Class RecuperationReportWrite
                 '緊急時治療管理の明細情報
                 'RecuperationEmergency
                 If OptionStyleInvoice.GetRecuperationEmergencyDetailList Is Nothing Then
-                    ' A missing or empty detail list ends the whole method before Write, so
-                    ' invoices already processed are not written either.
-                    Exit Sub
+                    ' A missing or empty detail list skips this invoice; the others are
+                    ' still written.
+                    Continue For
                 End If
                 If OptionStyleInvoice.GetRecuperationEmergencyDetailList.Count = 0 Then
-                    Exit Sub
+                    Continue For
                 End If
+                isOutput = True
                 list = DirectCast(OptionStyleInvoice.GetRecuperationEmergencyDetailList, IList)
 
                 '出力するページ数
@@ -98,8 +101,8 @@ Public Class RecuperationReportWrite
                         dataWrite.AddRecord(GetHeadLabelData(styleInvoice))
                         '合計情報データ
                         totalList = DirectCast(styleInvoice.GetTotalInfoList, IList)
-                        ' Only the first total is used. An empty total list throws, and the Catch
-                        ' then ends the method without writing.
+                        ' Only the first total is used. An empty total list throws, and the error
+                        ' is passed on to the caller.
                         total = DirectCast(totalList(0), TotalInfo)
                         dataWrite.AddRecord(SetTotalInfoData(total))
 
@@ -132,15 +135,15 @@ Public Class RecuperationReportWrite
                 ' Resetting here makes the next invoice's first entry open a new sheet.
                 j = 0
                 g = 0
-            Catch ex As Exception
-                ' Leaving here skips dataWrite.Write, so no CSV content is produced for any
-                ' invoice.
+            Catch ex As InvalidCastException When Not TypeOf styleInvoice Is Business.Invoice.OptionStyleInvoice
+                ' An invoice of a style without this sheet ends the method, so no file is
+                ' written. Any other error is passed on to the caller.
                 Exit Sub
             End Try
         Next
 
         'CSVの書き込み実行
-        dataWrite.Write()
+        If isOutput Then dataWrite.Write()
     End Sub
 
     '基本情報
