@@ -70,21 +70,23 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 
 
 
+            ' No file is written when no invoice has an entry.
+            Dim isOutput As Boolean = False
             For Each iStyleInvoice As Business.Invoice.IStyleInvoice In styleInvoices
                 Try
 
                     styleInvoice = DirectCast(iStyleInvoice, OptionStyleInvoice)
 
-                    ' An invoice with no detail list, or an empty one, ends the whole method
-                    ' before writer.Write. Then no file is written, even for invoices already
-                    ' processed.
+                    ' An invoice with no detail list, or an empty one, is skipped and the
+                    ' remaining invoices are still processed and written.
                     If styleInvoice.GetRecuperationEmergencySyoteiDetailList Is Nothing Then
-                        Exit Sub
+                        Continue For
                     End If
 
                     If styleInvoice.GetRecuperationEmergencySyoteiDetailList.Count = 0 Then
-                        Exit Sub
+                        Continue For
                     End If
+                    isOutput = True
 
                     emergencydetailList = styleInvoice.GetRecuperationEmergencySyoteiDetailList
 
@@ -147,6 +149,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                     ' The row counter restarts for each invoice, so each invoice starts on its own
                     ' page group.
                     iCountCnt = 0
+                    iPageCnt = 0
 
                 Catch ex As InvalidCastException When Not TypeOf iStyleInvoice Is OptionStyleInvoice
                     ' Only an invoice of a style without this sheet ends the method; any other
@@ -156,7 +159,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 End Try
             Next
 
-            writer.Write()
+            If isOutput Then writer.Write()
         End Sub
 
         ''' <summary>
