@@ -117,6 +117,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                     iDetailRow = 0
 
                     '改ページ情報
+                    pageArray = New ArrayList
                     pageArray.Add("T1")
                     pageArray.Add(nextPageMessage)
                     pageArray.Add(CStr(iSumPage))
