@@ -302,7 +302,7 @@ Public Shared Function GetPrivateProfileString(ByVal lpAppName As String, _
                 If InStr(1, master_URL, vbNullChar) = 0 Then
                     master_URL = master_URL
                 Else
-                    master_URL = master_URL.Substring(1, InStr(1, master_URL, vbNullChar) - 1)
+                    master_URL = master_URL.Substring(0, InStr(1, master_URL, vbNullChar) - 1)
                 End If
             Else
                 master_URL = ""
