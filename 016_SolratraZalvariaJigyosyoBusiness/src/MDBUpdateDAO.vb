@@ -105,6 +105,7 @@ Public Class MDBUpdateDAO
             Dim versionData As Version = Nothing
 
             dataReader = command.ExecuteReader(System.Data.CommandBehavior.SingleResult)
+            Try
 
             ' Only the first matching row is read; with no match the method returns Nothing.
             If dataReader.Read Then
@@ -119,8 +120,10 @@ Public Class MDBUpdateDAO
 
             End If
 
-            dataReader.Close()
-            command.Dispose()
+            Finally
+                dataReader.Close()
+                command.Dispose()
+            End Try
             Return versionData
 
         Catch e As System.Data.OleDb.OleDbException
