@@ -27,7 +27,7 @@ Namespace Business.Master.DAO
             Dim sql As String = CreateFindFoodResidentCostsSql()
 
             Try
-                Dim cmd As IDbCommand = con.CreateCommand()
+                Using cmd As IDbCommand = con.CreateCommand()
                 cmd.CommandText = sql
                 cmd.Connection = con
 
@@ -47,14 +47,15 @@ Namespace Business.Master.DAO
                 ' An empty list, not Nothing, is returned when nothing matches.
                 Dim result As IList = New ArrayList()
                 Dim careService As CareService
-                Dim dr As IDataReader = cmd.ExecuteReader()
+                Using dr As IDataReader = cmd.ExecuteReader()
                 Do While dr.Read()
                     careService = AssembleCareService(dr)
                     result.Add(careService)
                 Loop
-                dr.Close()
+                End Using
 
                 FindFoodResidentCosts = result
+                End Using
 
             Catch e As OleDbException
                 LogUtil.WriteLog(e, sql, "サービス種類コード:" & serviceKindCode & ", 適用開始年月日:" & startDate)
@@ -312,12 +313,13 @@ Namespace Business.Master.DAO
                         ' A fresh command is created for each row, so parameters bound for one row
                         ' never carry over to the next.
                         db = tx.Connection.CreateCommand()
+                        Using db
                         db.Transaction = tx
                         db.CommandText = sql
 
                         SetInsertMasterInfoFromTryParameters(db, currentRecordCount, currentRecord)
                         db.ExecuteNonQuery()
-                        db.Dispose()
+                        End Using
                     Next
                 Catch e As OleDbException
                     LogUtil.WriteLog(e, sql)
@@ -329,13 +331,13 @@ Namespace Business.Master.DAO
 
                     For Each currentRecord2 As DataRow In currentRecordCount2.Rows
                         db = tx.Connection.CreateCommand()
-
+                        Using db
                         db.Transaction = tx
                         db.CommandText = sql2
 
                         SetInsertMasterInfoFromTryParameters(db, currentRecordCount2, currentRecord2)
                         db.ExecuteNonQuery()
-                        db.Dispose()
+                        End Using
                     Next
                 Catch e As OleDbException
                     LogUtil.WriteLog(e, sql2)
@@ -347,12 +349,13 @@ Namespace Business.Master.DAO
 
                     For Each currentRecord3 As DataRow In currentRecordCount3.Rows
                         db = tx.Connection.CreateCommand()
+                        Using db
                         db.Transaction = tx
                         db.CommandText = sql3
 
                         SetInsertMasterInfoFromTryParameters(db, currentRecordCount3, currentRecord3)
                         db.ExecuteNonQuery()
-                        db.Dispose()
+                        End Using
                     Next
                 Catch e As OleDbException
                     LogUtil.WriteLog(e, sql3)

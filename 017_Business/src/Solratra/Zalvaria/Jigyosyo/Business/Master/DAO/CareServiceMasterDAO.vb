@@ -927,13 +927,16 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 Dim datareader As IDataReader = cmd.ExecuteReader()
 
                 'アセンブル
-                Do While datareader.Read()
-                    Dim service As Business.Master.TO.CareService = AssembleCareService(datareader)
-                    result.Add(service)
-                Loop
-
-                'リソースの解放
-                datareader.Close()
+                Try
+                    Do While datareader.Read()
+                        Dim service As Business.Master.TO.CareService = AssembleCareService(datareader)
+                        result.Add(service)
+                    Loop
+                Finally
+                    'リソースの解放
+                    datareader.Close()
+                    cmd.Dispose()
+                End Try
 
                 Return result
 
@@ -1100,13 +1103,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim dt01 As DataTable = dataSet.Tables("TTMST01")
                     For Each recordRow01 As DataRow In dt01.Rows
                         cmd = tx.Connection.CreateCommand
+                        Using cmd
                         cmd.Transaction = tx
                         cmd.CommandText = t1Sql
 
                         Me.SetInsertMasterInfoFromTryParameters(cmd, dt01, recordRow01)
 
                         cmd.ExecuteNonQuery()
-                        cmd.Dispose()
+                        End Using
 
                     Next
                 Catch ex As OleDbException
@@ -1119,13 +1123,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim dt02 As DataTable = dataSet.Tables("TTMST02")
                     For Each recordRow02 As DataRow In dt02.Rows
                         cmd = tx.Connection.CreateCommand
+                        Using cmd
                         cmd.Transaction = tx
                         cmd.CommandText = t2Sql
 
                         Me.SetInsertMasterInfoFromTryParameters(cmd, dt02, recordRow02)
 
                         cmd.ExecuteNonQuery()
-                        cmd.Dispose()
+                        End Using
                     Next
                 Catch ex As OleDbException
                     LogUtil.WriteLog(ex, t2Sql)
@@ -1137,13 +1142,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim dt05 As DataTable = dataSet.Tables("TTMST05")
                     For Each recordRow05 As DataRow In dt05.Rows
                         cmd = tx.Connection.CreateCommand
+                        Using cmd
                         cmd.Transaction = tx
                         cmd.CommandText = t5Sql
 
                         Me.SetInsertMasterInfoFromTryParameters(cmd, dt05, recordRow05)
 
                         cmd.ExecuteNonQuery()
-                        cmd.Dispose()
+                        End Using
                     Next
                 Catch ex As OleDbException
                     LogUtil.WriteLog(ex, t5Sql)
