@@ -42,15 +42,19 @@ Namespace Business.Master.DAO
                 ' bind the raw insurer number.
                 Call SetFindEnterpriseServicesByServiceKindParameters(cmd, yyyymmdd, serviceKindCode, sSHokensyaCD)
                 Dim enterprises As System.Collections.IList = New System.Collections.ArrayList
-                Dim reader As IDataReader
-                reader = cmd.ExecuteReader()
-                Dim eService As EnterpriseService
-                While reader.Read
-                    eService = AssembleCompleteEnterpriseService(reader)
-                    enterprises.Add(eService)
-                End While
-                reader.Close()
-                Return enterprises
+                Dim reader As IDataReader = Nothing
+                Try
+                    reader = cmd.ExecuteReader()
+                    Dim eService As EnterpriseService
+                    While reader.Read
+                        eService = AssembleCompleteEnterpriseService(reader)
+                        enterprises.Add(eService)
+                    End While
+                    Return enterprises
+                Finally
+                    If reader IsNot Nothing Then reader.Close()
+                    cmd.Dispose()
+                End Try
             Catch e As OleDb.OleDbException
                 ' The log records the date only; the kind code and insurer number are not written.
                 LogUtil.WriteLog(e, sqlCmd, "年月日:" + yyyymmdd)
@@ -86,15 +90,19 @@ Namespace Business.Master.DAO
                 sSHokensyaCD = getSixdigitInsureNo(sSHokensyaCD)
                 Call SetFindEnterpriseServicesByServiceKindParameters(cmd, yyyymmdd, serviceKindCode, sSHokensyaCD)
                 Dim enterprises As System.Collections.IList = New System.Collections.ArrayList
-                Dim reader As IDataReader
-                reader = cmd.ExecuteReader()
-                Dim eService As EnterpriseService
-                While reader.Read
-                    eService = AssembleCompleteEnterpriseService(reader)
-                    enterprises.Add(eService)
-                End While
-                reader.Close()
-                Return enterprises
+                Dim reader As IDataReader = Nothing
+                Try
+                    reader = cmd.ExecuteReader()
+                    Dim eService As EnterpriseService
+                    While reader.Read
+                        eService = AssembleCompleteEnterpriseService(reader)
+                        enterprises.Add(eService)
+                    End While
+                    Return enterprises
+                Finally
+                    If reader IsNot Nothing Then reader.Close()
+                    cmd.Dispose()
+                End Try
             Catch e As OleDb.OleDbException
                 LogUtil.WriteLog(e, sqlCmd, "年月日:" + yyyymmdd)
                 Throw New DAOException(Util.Resource.UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage, e)
@@ -168,17 +176,20 @@ Namespace Business.Master.DAO
 
                 Dim enterprises As System.Collections.IList = New System.Collections.ArrayList
 
-                Dim reader As IDataReader
-                reader = cmd.ExecuteReader()
+                Dim reader As IDataReader = Nothing
+                Try
+                    reader = cmd.ExecuteReader()
 
-                Dim eService As EnterpriseService
-                While reader.Read
-                    eService = AssembleEnterpriseService(reader)
-                    enterprises.Add(eService)
-                End While
-                reader.Close()
-                cmd.Dispose()
-                Return enterprises
+                    Dim eService As EnterpriseService
+                    While reader.Read
+                        eService = AssembleEnterpriseService(reader)
+                        enterprises.Add(eService)
+                    End While
+                    Return enterprises
+                Finally
+                    If reader IsNot Nothing Then reader.Close()
+                    cmd.Dispose()
+                End Try
             Catch e As OleDb.OleDbException
                 LogUtil.WriteLog(e, sqlCmd, "提供年月:" + serviceYmm)
                 Throw New DAOException(Util.Resource.UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage, e)
@@ -487,37 +498,33 @@ Namespace Business.Master.DAO
             sql.Append(" S01.DB_YSKNAM1XX_KNJ, ")                                       '---- 要介護状態区分コード
             sql.Append(" R01.DB_NAM_KNJ ")
 
-            sql.Append("FROM ")
-            sql.Append("	T3INF01 N01, ")
-            sql.Append("	T3MEI01 M01, ")
-            sql.Append("	T2JGY01 J01, ")
-            sql.Append("	T0SKB01 S01, ")
-            sql.Append("	T2RYS01 R01, ")
+            sql.Append("FROM ((( ")
+            sql.Append("	T3MEI01 M01 ")
 
             ' 明細ｸﾞﾙｰﾌﾟ外部接続 ---------------------------------------------------
-            sql.Append("M01 INNER JOIN N01 ON  (")
+            sql.Append("INNER JOIN T3INF01 N01 ON  (")
             sql.Append("          M01.DB_JGS_BAN = N01.DB_JGS_BAN ")
             sql.Append("  AND        M01.DB_SVSTKY_YMM = N01.DB_TSY_YMM")
-            sql.Append("   AND       M01.DB_SKYYMMJUN_BAN = N01.DB_SKYYMMJUN_BAN), ")
+            sql.Append("   AND       M01.DB_SKYYMMJUN_BAN = N01.DB_SKYYMMJUN_BAN)) ")
             '-------------------------------------------------------------------------
 
             ' 受給者外部接続 -------------------------------------------------------
-            sql.Append("M01 INNER JOIN J01 ON ")
-            sql.Append("          M01.DB_JGS_BAN = J01.DB_JGS_BAN, ")
+            sql.Append("INNER JOIN T2JGY01 J01 ON ")
+            sql.Append("          M01.DB_JGS_BAN = J01.DB_JGS_BAN) ")
             '-------------------------------------------------------------------------
 
             ' 要介護状態区分グループ外部接続 ---------------------------------------
-            sql.Append("M01 INNER JOIN S01 ON (")
+            sql.Append("INNER JOIN T0SKB01 S01 ON (")
             sql.Append("          M01.DB_YSK_BAN = S01.DB_YSK_BAN ")
             ' Only S01 rows whose end year-month is '999999' join, which gives one name per
             ' YSK_BAN as long as exactly one such row exists.
-            sql.Append("  AND     S01.DB_TKYEND_YMM = '999999' ),")
+            sql.Append("  AND     S01.DB_TKYEND_YMM = '999999' )) ")
             '-------------------------------------------------------------------------
 
             ' 被保険者外部接続グループ
-            sql.Append("M01 INNER JOIN R01 ON ( ")
+            sql.Append("INNER JOIN T2RYS01 R01 ON ( ")
             sql.Append("          M01.DB_HHS_BAN =  R01.DB_HHS_BAN ")
-            sql.Append("  AND     M01.DB_PWI_BAN =  R01.DB_PWI_BAN )")
+            sql.Append("  AND     M01.DB_PWI_BAN =  R01.DB_PWI_BAN ) ")
 
             sql.Append("WHERE ")
             ' There are six placeholders whatever flg is: the N01 year-month, the N01 number,
