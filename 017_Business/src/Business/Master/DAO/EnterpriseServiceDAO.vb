@@ -80,7 +80,6 @@ Namespace Business.Master.DAO
                 Do While dr.Read()
                     Dim toElem As EnterpriseService = AssembleEnterpriseService(dr)
                     ret.Add(toElem)
-                    Exit Do
                 Loop
 
                 dr.Close()
@@ -629,6 +628,9 @@ Namespace Business.Master.DAO
                     Dim masterTO As EnterpriseService = AssembleUnitsMaster(dr)
                     resultList.Add(masterTO)
                 Loop
+
+                dr.Close()
+                cmd.Dispose()
 
                 Return resultList
 
