@@ -143,11 +143,13 @@ Namespace Business.Master.DAO
                 publicExpenses = New ArrayList()
                 Dim dataReader As IDataReader = command.ExecuteReader()
 
-                While dataReader.Read()
-                    publicExpenses.Add(AssemblePublicExpense(dataReader))
-                End While
-
-                dataReader.Close()
+                Try
+                    While dataReader.Read()
+                        publicExpenses.Add(AssemblePublicExpense(dataReader))
+                    End While
+                Finally
+                    dataReader.Close()
+                End Try
             Catch ex As OleDbException
                 Util.Logger.LogUtil.WriteLog(ex, findAllPublicExpensesSql, Nothing)
                 Throw New Global.DAO.DAOException(
