@@ -55,12 +55,12 @@ Namespace Business.Master.DAO
             Try
 
                 'SQL実行
-                Dim command As IDbCommand = con.CreateCommand()
+                Using command As IDbCommand = con.CreateCommand()
                 command.CommandText = selectSql
                 command.Connection = con
 
                 '検索実行
-                Dim dataReader As IDataReader = command.ExecuteReader()
+                Using dataReader As IDataReader = command.ExecuteReader()
 
                 Dim serviceKinds As IList = New ArrayList()
 
@@ -74,6 +74,8 @@ Namespace Business.Master.DAO
                 dataReader.Close()
 
                 Return serviceKinds
+                End Using
+                End Using
             Catch e As OleDb.OleDbException
 
                 ' ログ出力
@@ -100,12 +102,12 @@ Namespace Business.Master.DAO
             Try
 
                 'SQL実行
-                Dim command As IDbCommand = con.CreateCommand()
+                Using command As IDbCommand = con.CreateCommand()
                 command.CommandText = selectSql
                 command.Connection = con
 
                 '検索実行
-                Dim dataReader As IDataReader = command.ExecuteReader()
+                Using dataReader As IDataReader = command.ExecuteReader()
 
                 Dim serviceKinds As IList = New ArrayList()
 
@@ -117,6 +119,8 @@ Namespace Business.Master.DAO
                 dataReader.Close()
 
                 Return serviceKinds
+                End Using
+                End Using
             Catch e As OleDb.OleDbException
 
                 ' ログ出力
