@@ -51,12 +51,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
             ' The SQL is built before the Try block so that the handler can write it to the log.
             Dim sql As String = CreateFindAreaPriceMasterSql()
+            Dim cm As System.Data.IDbCommand = Nothing
+            Dim dr As System.Data.IDataReader = Nothing
 
             Try
                 '------------------------------------
                 '   コマンドを作成する。
                 '------------------------------------
-                Dim cm As System.Data.IDbCommand
 
                 cm = con.CreateCommand
 
@@ -65,7 +66,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
                 Call SetFindAreaPriceMasterParameters(cm, insuranceNo, sSHokensyaCD, serviceKindCode, serviceDate)
 
-                Dim dr As System.Data.IDataReader
                 Dim targetAreaPriceMaster As Business.Master.TO.AreaPriceMaster = Nothing
                 dr = cm.ExecuteReader()
                 ' Only the first row is read. If nothing matches, the method returns Nothing, and
@@ -74,8 +74,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     targetAreaPriceMaster = AssembleAreaPriceMaster(dr)
                 End If
 
-                ' The reader is closed before the command is disposed, and both happen only on the
-                ' normal path.
+                ' The reader is closed before the command is disposed. The Finally block also
+                ' releases both when an error occurs.
                 dr.Close()
                 cm.Dispose()
 
@@ -86,6 +86,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 ' Other exceptions pass through unchanged.
                 Call LogUtil.WriteLog(ex, sql, "施設所在保険者番号:" & insuranceNo)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                If cm IsNot Nothing Then cm.Dispose()
             End Try
 
         End Function
@@ -108,12 +111,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                                           ByVal areaType As String) As Business.Master.TO.AreaPriceMaster Implements IAreaPriceMasterDAO.GetAFAreaPriceMaster
 
             Dim sql As String = CreateFindAFAreaPriceMasterSql()
+            Dim cm As System.Data.IDbCommand = Nothing
+            Dim dr As System.Data.IDataReader = Nothing
 
             Try
                 '------------------------------------
                 '   コマンドを作成する。
                 '------------------------------------
-                Dim cm As System.Data.IDbCommand
 
                 cm = con.CreateCommand
 
@@ -122,7 +126,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
                 Call SetFindAFAreaPriceMasterParameters(cm, insuranceNo, sSHokensyaCD, serviceKindCode, serviceDate, areaType)
 
-                Dim dr As System.Data.IDataReader
                 Dim targetAreaPriceMaster As Business.Master.TO.AreaPriceMaster = Nothing
                 dr = cm.ExecuteReader()
                 ' Only the first row is read. If nothing matches, the method returns Nothing.
@@ -139,6 +142,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 ' Other exceptions pass through unchanged.
                 Call LogUtil.WriteLog(ex, sql, "施設所在保険者番号:" & insuranceNo)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                If cm IsNot Nothing Then cm.Dispose()
             End Try
 
         End Function
@@ -156,12 +162,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             '   SQLを作成する。
             '---------------------------------------
             Dim sql As String = CreateFindMaxUnitPriceMasterSql()
+            Dim cm As System.Data.IDbCommand = Nothing
+            Dim dr As System.Data.IDataReader = Nothing
 
             Try
                 '------------------------------------
                 '   コマンドを作成する。
                 '------------------------------------
-                Dim cm As System.Data.IDbCommand
 
                 cm = con.CreateCommand
 
@@ -173,7 +180,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 '------------------------------------------
                 '   実行及び結果の取得
                 '------------------------------------------
-                Dim dr As System.Data.IDataReader
                 ' An unknown area class yields an empty list, never Nothing.
                 dr = cm.ExecuteReader()
 
@@ -208,6 +214,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             Catch ex As OleDb.OleDbException
                 Call LogUtil.WriteLog(ex, sql, "地域区分:" & areaTypes)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                If cm IsNot Nothing Then cm.Dispose()
             End Try
 
         End Function
@@ -226,12 +235,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             '   SQLを作成する。
             '---------------------------------------
             Dim sql As String = CreateFindAllAreaPriceMasterSql()
+            Dim cm As System.Data.IDbCommand = Nothing
+            Dim dr As System.Data.IDataReader = Nothing
 
             Try
                 '------------------------------------
                 '   コマンドを作成する。
                 '------------------------------------
-                Dim cm As System.Data.IDbCommand
 
                 cm = con.CreateCommand
 
@@ -243,7 +253,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 '------------------------------------------
                 '   実行及び結果の取得
                 '------------------------------------------
-                Dim dr As System.Data.IDataReader
                 Dim targetAreaPriceMaster As Business.Master.TO.AreaPriceMaster = Nothing
                 dr = cm.ExecuteReader()
 
@@ -279,6 +288,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             Catch ex As OleDb.OleDbException
                 Call LogUtil.WriteLog(ex, sql, "地域区分:" & areaTypes)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                If cm IsNot Nothing Then cm.Dispose()
             End Try
 
         End Function
@@ -296,12 +308,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             '   SQLを作成する。
             '---------------------------------------
             Dim sql As String = CreateFindAreaPriceMasterListSql()
+            Dim cm As System.Data.IDbCommand = Nothing
+            Dim dr As System.Data.IDataReader = Nothing
 
             Try
                 '------------------------------------
                 '   コマンドを作成する。
                 '------------------------------------
-                Dim cm As System.Data.IDbCommand
 
                 cm = con.CreateCommand
 
@@ -313,7 +326,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 '------------------------------------------
                 '   実行及び結果の取得
                 '------------------------------------------
-                Dim dr As System.Data.IDataReader
                 Dim targetAreaPriceMaster As Business.Master.TO.AreaPriceMaster = Nothing
                 dr = cm.ExecuteReader()
 
@@ -349,6 +361,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             Catch ex As OleDb.OleDbException
                 Call LogUtil.WriteLog(ex, sql, "地域区分:" & code)
                 Throw New DAOException(ErrorMessageResource.GetInstance().GetMessage("DAO002"), ex)
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                If cm IsNot Nothing Then cm.Dispose()
             End Try
 
         End Function
