@@ -1026,11 +1026,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 Dim datareader As IDataReader = cmd.ExecuteReader()
 
                 'アセンブル
-                If datareader.Read() Then
-                    Return False
-                End If
+                Dim found As Boolean = datareader.Read()
 
-                Return True
+                'リソースの解放
+                datareader.Close()
+
+                Return Not found
 
             Catch ex As OleDbException
                 LogUtil.WriteLog(ex, sql)
@@ -2332,7 +2333,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             command.Parameters.Add(New OleDbParameter("DB_KINDCALC_KBN", DBUtil.ToObj(cc.GetKindNumCalcType())))
             command.Parameters.Add(New OleDbParameter("DB_SVSRYO_KBN", DBUtil.ToObj(cc.GetServiceCondition())))
             command.Parameters.Add(New OleDbParameter("DB_SJGSARAKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
-            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
+            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetScaledivision())))
             command.Parameters.Add(New OleDbParameter("DB_MAMGSVSKSN_KBN", DBUtil.ToObj(sc.GetAreaivision())))
 
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_KBN", DBUtil.ToObj(sc.GetSyoguksn())))
@@ -2482,7 +2483,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             command.Parameters.Add(New OleDbParameter("DB_KINDCALC_KBN", DBUtil.ToObj(cc.GetKindNumCalcType())))
             command.Parameters.Add(New OleDbParameter("DB_SVSRYO_KBN", DBUtil.ToObj(cc.GetServiceCondition())))
             command.Parameters.Add(New OleDbParameter("DB_SJGSARAKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
-            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
+            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetScaledivision())))
             command.Parameters.Add(New OleDbParameter("DB_MAMGSVSKSN_KBN", DBUtil.ToObj(sc.GetAreaivision())))
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_KBN", DBUtil.ToObj(sc.GetSyoguksn())))
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_TNI", DBUtil.ToObj(careService.GetUnitageSyoguksn())))
@@ -2552,7 +2553,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             Else
                 command.Parameters.Add(New OleDbParameter("DB_MSTTNU_KBN", "0"))
             End If
-            command.Parameters.Add(New OleDbParameter("DB_MSTSBT_KBN", serviceType))
+            command.Parameters.Add(New OleDbParameter("DB_MSTSBT_KBN", CStr(serviceType)))
             ' The start-date condition in this SQL is a strict "<" against this fixed literal, so
             ' a row starting on that day itself is excluded.
             command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMD", "20090401"))
