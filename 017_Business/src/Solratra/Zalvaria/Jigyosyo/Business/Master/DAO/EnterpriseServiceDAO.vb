@@ -141,7 +141,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 While dataReader.Read()
                     Dim sItem As EnterpriseService = AssembleEnterpriseService(dataReader)
                     carelist.Add(sItem)
-                    Exit While
                 End While
 
                 dataReader.Close()
@@ -930,6 +929,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim temp As EnterpriseService = AssembleUnitsMaster(dataReader)
                     unitsMasters.Add(temp)
                 End While
+
+                dataReader.Close()
 
                 Return unitsMasters
 
@@ -1827,7 +1828,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             command.Parameters.Add(New OleDb.OleDbParameter("DB_SJGSARAKSN_KBN", _
                                             DBUtil.ToObj(serviceConfig.GetOfficedivision())))
             command.Parameters.Add(New OleDb.OleDbParameter("DB_SJGSSCLKSN_KBN", _
-                                            DBUtil.ToObj(serviceConfig.GetOfficedivision())))
+                                            DBUtil.ToObj(serviceConfig.GetScaledivision())))
             command.Parameters.Add(New OleDb.OleDbParameter("DB_MAMGSVSKSN_KBN", _
                                             DBUtil.ToObj(serviceConfig.GetAreaivision())))
             command.Parameters.Add(New OleDb.OleDbParameter("DB_SYOGUKSN_KBN", _
@@ -2040,7 +2041,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             command.Parameters.Add(New OleDb.OleDbParameter("DB_SJGSARAKSN_KBN", _
                             DBUtil.ToObj(serviceConfig.GetOfficedivision())))
             command.Parameters.Add(New OleDb.OleDbParameter("DB_SJGSSCLKSN_KBN", _
-                            DBUtil.ToObj(serviceConfig.GetOfficedivision())))
+                            DBUtil.ToObj(serviceConfig.GetScaledivision())))
             command.Parameters.Add(New OleDb.OleDbParameter("DB_MAMGSVSKSN_KBN", _
                             DBUtil.ToObj(serviceConfig.GetAreaivision())))
             command.Parameters.Add(New OleDb.OleDbParameter("DB_SYOGUKSN_KBN", _
