@@ -205,11 +205,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 ' All matching rows are read into the list before it is returned; a service kind
                 ' with no rows gives an empty list.
                 Dim dataReader As IDataReader = cmd.ExecuteReader()
-                While dataReader.Read()
-                    medicalCare = AssembleMedicalCare(dataReader)
-                    medicalCares.Add(medicalCare)
-                End While
-                dataReader.Close()
+                Try
+                    While dataReader.Read()
+                        medicalCare = AssembleMedicalCare(dataReader)
+                        medicalCares.Add(medicalCare)
+                    End While
+                Finally
+                    dataReader.Close()
+                End Try
 
                 Return medicalCares
             Catch ex As OleDb.OleDbException
@@ -285,11 +288,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 Dim medicalCares As IList = New ArrayList()
 
                 Dim dataReader As IDataReader = cmd.ExecuteReader()
-                While dataReader.Read()
-                    Dim medicalCare As MedicalCare = AssembleMedicalCare(dataReader)
-                    medicalCares.Add(medicalCare)
-                End While
-                dataReader.Close()
+                Try
+                    While dataReader.Read()
+                        Dim medicalCare As MedicalCare = AssembleMedicalCare(dataReader)
+                        medicalCares.Add(medicalCare)
+                    End While
+                Finally
+                    dataReader.Close()
+                End Try
                 Return medicalCares
 
             Catch ex As OleDb.OleDbException
