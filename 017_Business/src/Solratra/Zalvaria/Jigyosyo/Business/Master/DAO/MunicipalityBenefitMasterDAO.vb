@@ -969,9 +969,12 @@ Public Class MunicipalityBenefitMasterDAO
                                            ByVal yyyymm As String, _
                                            ByVal searchCondition As ServiceMasterSearchCondition, _
                                            ByVal optionSearchCondition As ServiceMasterOptionSearchCondition)
-        ' Both range placeholders receive the same value, giving start <= value <= end. Unlike
-        ' FindMunicipalityBenefit, no "01" is appended here, so the string is compared exactly as
-        ' the caller passes it.
+        ' Both range placeholders receive the same value, giving start <= value <= end. As in
+        ' FindMunicipalityBenefit, a six-character year-month gets "01" appended, so it is
+        ' compared as the first day of that month against the eight-character dates.
+        If Not yyyymm Is Nothing AndAlso yyyymm.Length.Equals(6) Then
+            yyyymm = yyyymm & "01"
+        End If
         command.Parameters.Add(New OleDb.OleDbParameter("DB_TKYSTA_YMD_FROM", yyyymm))
         command.Parameters.Add(New OleDb.OleDbParameter("DB_TKYSTA_YMD_TO", yyyymm))
         ' Every condition here, and its order, must mirror CreateFindMunicipalityBenefitsSql,
