@@ -163,11 +163,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 ' Nothing.
                 Dim publicExpenses As IList = New ArrayList
                 Dim dataReader As IDataReader = command.ExecuteReader
-                While dataReader.Read
-                    publicExpense = AssemblePublicExpense(dataReader)
-                    publicExpenses.Add(publicExpense)
-                End While
-                dataReader.Close()
+                Try
+                    While dataReader.Read
+                        publicExpense = AssemblePublicExpense(dataReader)
+                        publicExpenses.Add(publicExpense)
+                    End While
+                Finally
+                    dataReader.Close()
+                End Try
 
                 Return publicExpenses
 
@@ -309,11 +312,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
 
                 Dim publicExpenseService As PublicExpenseService
                 Dim publicExpenseServices As IList = New ArrayList
-                While dataReader.Read
-                    publicExpenseService = AssemblePublicExpenseService(dataReader)
-                    publicExpenseServices.Add(publicExpenseService)
-                End While
-                dataReader.Close()
+                Try
+                    While dataReader.Read
+                        publicExpenseService = AssemblePublicExpenseService(dataReader)
+                        publicExpenseServices.Add(publicExpenseService)
+                    End While
+                Finally
+                    dataReader.Close()
+                End Try
 
                 ' Services come back sorted by service kind code. The list is empty when the
                 ' programme has none.
