@@ -51,12 +51,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             ' failed.
             Dim sql As String = CreateFindAllServiceKindsSql()
             Try
-                Dim command As IDbCommand = con.CreateCommand()
+                Using command As IDbCommand = con.CreateCommand()
                 command.CommandText = sql
                 command.Connection = con
                 ' Only OleDbException is logged and wrapped in DAOException. Any other exception,
                 ' such as one thrown while assembling a row, reaches the caller unchanged.
-                Dim reader As IDataReader = command.ExecuteReader()
+                Using reader As IDataReader = command.ExecuteReader()
 
                 ' A query that matches no rows returns an empty list, never Nothing.
                 Dim al As New ArrayList
@@ -70,6 +70,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 reader.Close()
 
                 Return al
+                End Using
+                End Using
             Catch ex As OleDbException
                 LogUtil.WriteLog(ex, sql)
                 Throw New DAOException(ErrorMessageResource.GetInstance.GetMessage("DAO002"), ex)
@@ -85,10 +87,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
         Public Function FindSOServiceKinds(ByRef con As System.Data.IDbConnection) As System.Collections.IList Implements IServiceKindMasterDAO.FindSOServiceKinds
             Dim sql As String = CreateFindSOServiceKindsSql()
             Try
-                Dim command As IDbCommand = con.CreateCommand()
+                Using command As IDbCommand = con.CreateCommand()
                 command.CommandText = sql
                 command.Connection = con
-                Dim reader As IDataReader = command.ExecuteReader()
+                Using reader As IDataReader = command.ExecuteReader()
 
                 Dim al As New ArrayList
                 While reader.Read()
@@ -98,6 +100,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 reader.Close()
 
                 Return al
+                End Using
+                End Using
             Catch ex As OleDbException
                 LogUtil.WriteLog(ex, sql)
                 Throw New DAOException(ErrorMessageResource.GetInstance.GetMessage("DAO002"), ex)
