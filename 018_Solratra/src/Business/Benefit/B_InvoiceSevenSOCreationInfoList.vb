@@ -251,7 +251,6 @@ Namespace Business.Benefit
                 Else
                     details = detailDao.FindReferenceDetailBenefit(conn, copyBasic)
                 End If
-                details = detailDao.FindReferenceDetailBenefit(conn, copyBasic)
                 ' Detail lines are appended in the order the DAO returns them, and the CSV export
                 ' keeps that order.
                 For Each det As BenefitDetailInfo In details
@@ -383,6 +382,7 @@ Namespace Business.Benefit
         Public Sub SetTerminalInfo(terminal As BenefitTerminalInfo) _
                                            Implements IStyleBenefit.SetTerminalInfo
             Me.terminal = CType(terminal.Clone(), BenefitTerminalInfo)
+            If Me.detail IsNot Nothing Then Me.detail.SetTerminal(Me.terminal)
         End Sub
 
         ''' <summary>
