@@ -114,7 +114,7 @@ Namespace Business.Benefit
                 trans.Rollback()
                 Throw ex
             Catch ex As Exception
-                trans.Rollback()
+                If trans IsNot Nothing Then trans.Rollback()
                 Util.Logger.LogUtil.WriteLog(ex, Me)
                 Throw New BusinessException(
                  UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), ex)
@@ -149,7 +149,7 @@ Namespace Business.Benefit
                 trans.Rollback()
                 Throw ex
             Catch ex As Exception
-                trans.Rollback()
+                If trans IsNot Nothing Then trans.Rollback()
                 Util.Logger.LogUtil.WriteLog(ex, Me)
                 Throw New BusinessException(
                     UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), ex)

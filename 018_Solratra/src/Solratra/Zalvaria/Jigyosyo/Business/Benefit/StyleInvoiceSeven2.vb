@@ -140,7 +140,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
                 tx.Rollback()
                 Throw ex
             Catch ex As Exception
-                tx.Rollback()
+                If tx IsNot Nothing Then tx.Rollback()
                 LogUtil.WriteLog(ex, Me)
                 Throw New BusinessException(ErrorMessageResource.GetInstance.GetMessage("BSN001"), ex)
             Finally
@@ -173,7 +173,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
                 tx.Rollback()
                 Throw ex
             Catch ex As Exception
-                tx.Rollback()
+                If tx IsNot Nothing Then tx.Rollback()
                 LogUtil.WriteLog(ex, Me)
                 Throw New BusinessException(ErrorMessageResource.GetInstance.GetMessage("BSN001"), ex)
             Finally
