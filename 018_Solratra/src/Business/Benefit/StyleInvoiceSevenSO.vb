@@ -144,7 +144,7 @@ Namespace Business.Benefit
 
                     Dim cservice As EnterpriseService = Nothing
                     ' 利用者独自単位の取得を試みる
-                    If Not wkInfo.GetUserAddress.Equals("000000") OrElse wkInfo.GetUserAddress.Equals("") Then
+                    If Not (wkInfo.GetUserAddress.Equals("000000") OrElse wkInfo.GetUserAddress.Equals("")) Then
                         cservice = wkMaster.GetEnterpriseService(wkInfo.GetServiceKindCode(), wkInfo.GetServiceItemCode(), Me.basicInvoice.GetServiceYmm(), wkInfo.GetUserAddress())
                     End If
 

@@ -109,7 +109,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
                     ' The enterprise service is looked up in a fixed order. It tries the detail's
                     ' own address code first, then the invoice's insurance number, then the
                     ' default "000000". The first lookup that returns a service is used.
-                    If Not detail.GetUserAddress.Equals("000000") OrElse detail.GetUserAddress.Equals("") Then
+                    If Not (detail.GetUserAddress.Equals("000000") OrElse detail.GetUserAddress.Equals("")) Then
                         cs = master.GetEnterpriseService(detail.GetServiceKindCode(), detail.GetServiceItemCode(), basicInvoice.GetServiceYmm(), detail.GetUserAddress)
                     End If
                     If cs Is Nothing Then

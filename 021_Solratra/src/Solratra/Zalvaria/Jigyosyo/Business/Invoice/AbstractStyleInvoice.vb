@@ -205,7 +205,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice
                             ' The lookup order is the detail's own address code (unless it is
                             ' "000000"), then the statement's insurance number, then "000000". The
                             ' first one that finds a service is used.
-                            If Not detail.GetUserAddress.Equals("000000") OrElse detail.GetUserAddress.Equals("") Then
+                            If Not (detail.GetUserAddress.Equals("000000") OrElse detail.GetUserAddress.Equals("")) Then
                                 es = mgr.GetEnterpriseService(detail.GetServiceKindCode, detail.GetServiceItemCode, basicInvoice.GetServiceYmm(), detail.GetUserAddress)
                             End If
                             If es Is Nothing Then
