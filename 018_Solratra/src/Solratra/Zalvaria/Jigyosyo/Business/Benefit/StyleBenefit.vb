@@ -141,7 +141,6 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
                 End If
 
                 '明細情報の詰め替え
-                detailList = detailDao.FindReferenceDetailBenefit(conn, searchCondition)
                 For Each detailInfo As BenefitDetailInfo In detailList
                     Me.detail.AddDetail(detailInfo)
                 Next
@@ -257,7 +256,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
         ''' </summary>
         ''' <param name="terminal">ターミナル情報</param>
         Public Sub SetTerminalInfo(terminal As BenefitTerminalInfo) Implements IStyleBenefit.SetTerminalInfo
-            Me.terminal = terminal.Clone()
+            Me.detail.SetTerminal(terminal.Clone())
         End Sub
 
         ''' <summary>
