@@ -546,7 +546,7 @@ Namespace Business.Benefit
                     For Each total As TotalInfo In totalList
                         If (total.GetPublicExpenseUnitPrice(i) > 0) _
                             OrElse (total.GetPublicExpenseTradingVolumeUnitPrice(i) > 0) _
-                            OrElse (total.GetPublicExpenseUnitPrice(i) > 0) _
+                            OrElse (total.GetPublicExpenseAmountClaimed(i) > 0) _
                             OrElse (total.GetPublicExpenseTradingVolumeAmountClaimed(i) > 0) Then
                             Exit For
                         End If

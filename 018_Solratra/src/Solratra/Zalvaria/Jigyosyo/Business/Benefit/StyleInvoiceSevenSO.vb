@@ -215,10 +215,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
 
                 tran.Commit()
             Catch e As DAO.DAOException
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 Throw e
             Catch e As Exception
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 LogUtil.WriteLog(e, Me)
                 Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN001"), e)
             Finally
@@ -519,7 +523,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
                     For Each tInfo As TotalInfo In total
                         If tInfo.GetPublicExpenseUnitPrice(i) > 0 _
                  OrElse tInfo.GetPublicExpenseTradingVolumeUnitPrice(i) > 0 _
-                 OrElse tInfo.GetPublicExpenseUnitPrice(i) > 0 _
+                 OrElse tInfo.GetPublicExpenseAmountClaimed(i) > 0 _
                  OrElse tInfo.GetPublicExpenseTradingVolumeAmountClaimed(i) > 0 Then
                             flag = True
                             Exit For
@@ -700,10 +704,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
 
                 tran.Commit()
             Catch daoE As DAO.DAOException
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 Throw daoE
             Catch e As Exception
-                tran.Rollback()
+                If tran IsNot Nothing Then
+                    tran.Rollback()
+                End If
                 LogUtil.WriteLog(e, Me)
                 Throw New BusinessException(ErrorMessageResource.GetInstance().GetMessage("BSN001"), e)
             Finally
