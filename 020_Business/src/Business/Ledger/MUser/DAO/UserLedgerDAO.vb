@@ -2508,7 +2508,6 @@ Namespace Business.Ledger.MUser.DAO
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_KYF_PER", publicExpense.GetBenefitRate))
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_JKS_BAN", DBUtil.ToObj(publicExpense.GetBeneficiaryNo)))
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_HNNFTN_GAK", publicExpense.GetOwnBurdenAmount))
-            command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_STDFTN_GAK", publicExpense.GetOwnBurdenAmount))
         End Sub
 
         ''' <summary>
