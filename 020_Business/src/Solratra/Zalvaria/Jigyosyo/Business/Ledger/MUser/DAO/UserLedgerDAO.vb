@@ -1784,6 +1784,7 @@ Public Class UserLedgerDAO
         sql.Append("    T2RYS01 AS RYS1 LEFT OUTER JOIN T2RYS03 AS RYS3 ")
         sql.Append("        ON ((RYS1.DB_SEQ_BAN = RYS3.DB_SEQ_BAN) ")
         sql.Append("             AND (RYS3.DB_TKYSTA_YMD <= ? AND RYS3.DB_TKYEND_YMD >= ?)) ")
+        sql.Append("ORDER BY DB_HHS_BAN, DB_PWI_BAN")
 
         Return sql.ToString
 
@@ -1906,7 +1907,6 @@ Public Class UserLedgerDAO
         command.Parameters.Add(New OleDbParameter("DB_KYF_PER", publicExpense.GetBenefitRate))
         command.Parameters.Add(New OleDbParameter("DB_JKS_BAN", DBUtil.ToObj(publicExpense.GetBeneficiaryNo)))
         command.Parameters.Add(New OleDbParameter("DB_HNNFTN_GAK", publicExpense.GetOwnBurdenAmount))
-        command.Parameters.Add(New OleDbParameter("DB_STDFTN_GAK", publicExpense.GetOwnBurdenAmount))
 
     End Sub
 
