@@ -661,7 +661,7 @@ Namespace Business.Invoice
                     For Each total As TotalInfo In totalList
                         If total.GetPublicExpenseUnitPrice(no) > 0 _
                         OrElse total.GetPublicExpenseTradingVolumeUnitPrice(no) > 0 _
-                        OrElse total.GetPublicExpenseUnitPrice(no) > 0 _
+                        OrElse total.GetPublicExpenseAmountClaimed(no) > 0 _
                         OrElse total.GetPublicExpenseTradingVolumeAmountClaimed(no) > 0 Then
                             is_requert = True
                             Exit For
