@@ -701,11 +701,16 @@ Namespace Business.Invoice
             ' form is left empty, not restored.
             Try
                 '特別診察をクリアする
-                consulation.RemoveAll()
+                If Not consulation Is Nothing Then
+                    consulation.RemoveAll()
+                End If
 
                 Dim specList As IList = InvoiceDAOFactory.GetSpecificConsultationInvoiceDAO().FindCopyConsultationInvoice(conn, basicInvoice, copySource)
 
                 If specList.Count > 0 Then
+                    If consulation Is Nothing Then
+                        consulation = New SpecificConsultationInvoice
+                    End If
                     Dim IsFind As Boolean = False
 
                     ' Rows with a blank identification number are kept only when the last
