@@ -574,6 +574,8 @@ Namespace Business.Invoice
         ''' <remarks></remarks>
         Protected Function AssembleImprisonedPersonDetail(ByVal serviceKindCode As String, ByVal officeCost As Integer, ByVal days As Short, ByVal foodCost As UserLimitCost, ByVal serviceRoomType As String) As SpecificImprisonedPersonDetail
             Dim detail As SpecificImprisonedPersonDetail = New SpecificImprisonedPersonDetail
+            ' 特定入所者介護サービス費のサービス種類コード
+            detail.SetServiceKindCode("59")
             Dim invoiceCombTypeName As String = serviceKindCode
             ' The combination name is the service kind code followed by "11" for the food line, or
             ' by "2" and the room type for a room line. For example, kind "51" gives "5111" for
