@@ -689,7 +689,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice
                         ' BSN025 is thrown with the slot number.
                         If total.GetPublicExpenseUnitPrice(cnt) > 0 OrElse _
                            total.GetPublicExpenseTradingVolumeUnitPrice(cnt) > 0 OrElse _
-                           total.GetPublicExpenseUnitPrice(cnt) > 0 OrElse _
+                           total.GetPublicExpenseAmountClaimed(cnt) > 0 OrElse _
                            total.GetPublicExpenseTradingVolumeAmountClaimed(cnt) > 0 Then
                             checked = True
                             Exit For
