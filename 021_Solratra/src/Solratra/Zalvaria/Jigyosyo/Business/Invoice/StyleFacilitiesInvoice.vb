@@ -345,6 +345,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice
        ByVal days As Short, ByVal foodCost As UserLimitCost, ByVal serviceRoomType As String) As SpecificImprisonedPersonDetail
 
             Dim detail As SpecificImprisonedPersonDetail = New SpecificImprisonedPersonDetail
+            ' 特定入所者介護サービス費のサービス種類コード
+            detail.SetServiceKindCode("59")
 
             ' The detail code is the kind code plus "11" when the room type is empty, otherwise
             ' "2" plus the room type. Example: kind "51" with room "3" gives "5123"; with no room

@@ -240,6 +240,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice
         Protected Function AssembleImprisonedPersonDetail(ByVal serviceKindCode As String, ByVal officeCost As Integer, ByVal days As Short, ByVal cost As UserLimitCost, ByVal serviceRoomType As String) As SpecificImprisonedPersonDetail
 
             Dim detail As New SpecificImprisonedPersonDetail
+            ' 特定入所者介護サービス費のサービス種類コード
+            detail.SetServiceKindCode("59")
             Dim serviceCodeItem As String = serviceKindCode
             ' The item code is the kind code plus two characters: "11" for the food line, or "2"
             ' and the room type for a room line. For kind "21" and room type "3" this gives
