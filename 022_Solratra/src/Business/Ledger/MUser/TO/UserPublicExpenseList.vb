@@ -41,9 +41,14 @@ Namespace Business.Ledger.MUser.TO
             Dim priority As Short = userPublicExpense.GetPublicExpense().GetPriority()
             Dim startMonth = userPublicExpense.GetStartMonth()
             Dim sortKey As PublicExpensSortKey = New PublicExpensSortKey(priority, startMonth) ' キーを作成
-            ' The key is rebuilt from the current priority. If the priority differs from the one
-            ' used at Add, Remove finds nothing and both entries remain.
-            userPublicExpenses.Remove(sortKey)
+            ' A stored entry is found as itself; another object by the key rebuilt from its
+            ' current priority.
+            Dim index As Integer = userPublicExpenses.IndexOfValue(userPublicExpense)
+            If index >= 0 Then
+                userPublicExpenses.RemoveAt(index)
+            Else
+                userPublicExpenses.Remove(sortKey)
+            End If
             userPublicExpenses.Add(sortKey, userPublicExpense)
         End Sub
 
@@ -55,7 +60,12 @@ Namespace Business.Ledger.MUser.TO
             Dim priority As Short = userPublicExpense.GetPublicExpense().GetPriority()
             Dim startMonth = userPublicExpense.GetStartMonth()
             Dim sortKey As PublicExpensSortKey = New PublicExpensSortKey(priority, startMonth) ' キーを作成
-            userPublicExpenses.Remove(sortKey)
+            Dim index As Integer = userPublicExpenses.IndexOfValue(userPublicExpense)
+            If index >= 0 Then
+                userPublicExpenses.RemoveAt(index)
+            Else
+                userPublicExpenses.Remove(sortKey)
+            End If
         End Sub
 
         ''' <summary>

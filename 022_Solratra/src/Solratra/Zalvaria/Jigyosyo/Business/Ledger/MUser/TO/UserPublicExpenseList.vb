@@ -36,7 +36,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.TO
             Dim startMonth As String = userPublicExpense.GetStartMonth
             Dim key As New PublicExpensSortKey(priority, startMonth)
             ' Removing a missing key does nothing, so this acts as add-or-replace.
-            userPublicExpenses.Remove(key)
+            Dim index As Integer = userPublicExpenses.IndexOfValue(userPublicExpense)
+            If index >= 0 Then
+                userPublicExpenses.RemoveAt(index)
+            Else
+                userPublicExpenses.Remove(key)
+            End If
             userPublicExpenses.Add(key, userPublicExpense)
         End Sub
 
@@ -45,7 +50,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.TO
             Dim priority As Short = publicExpense.GetPriority
             Dim startMonth As String = userPublicExpense.GetStartMonth
             Dim key As New PublicExpensSortKey(priority, startMonth)
-            userPublicExpenses.Remove(key)
+            Dim index As Integer = userPublicExpenses.IndexOfValue(userPublicExpense)
+            If index >= 0 Then
+                userPublicExpenses.RemoveAt(index)
+            Else
+                userPublicExpenses.Remove(key)
+            End If
         End Sub
 
         Public Function GetAllUserPublicExpenses() As System.Collections.IList Implements IUserPublicExpenseList.GetAllUserPublicExpenses
