@@ -765,6 +765,7 @@ Namespace Business.Ledger.MOffice.TO
             cost.SetLargeRoomCost(Me.foodResidentCost.GetLargeRoomCost())
             cost.SetLargeRoomDeductCost(Me.foodResidentCost.GetLargeRoomDeductCost())
             service.SetFoodResidentCost(cost)
+            service.SetHasFoodResidentCost(Me.hasFoodResidentCost)
 
             ' An empty riyouTeiinKbn needs no copying, because a new instance already starts with
             ' an empty string.
@@ -852,12 +853,12 @@ Namespace Business.Ledger.MOffice.TO
             m.Append("適用開始年月：").Append(startMonth).Append(vbCrLf)
             m.Append("適用終了年月：").Append(endMonth).Append(vbCrLf)
             m.Append("割引率　　　：").Append(discountRate).Append(vbCrLf)
-            m.Append("地域区分　　：").Append(areaType.GetName()).Append(vbCrLf)
+            m.Append("地域区分　　：").Append(If(areaType Is Nothing, String.Empty, areaType.GetName())).Append(vbCrLf)
             m.Append("社福法人軽減：").Append(socialWelfareReduction).Append(vbCrLf)
             m.Append("特別地域加算：").Append(specialAdder).Append(vbCrLf)
-            m.Append("処遇改善加算：").Append(syogukaizen.GetCode()).Append(vbCrLf)
-            m.Append("特定処遇改善加算：").Append(tokuteiSyogukaizen.GetCode()).Append(vbCrLf)
-            m.Append("ベースアップ等支援加算：").Append(baseupSien.GetCode()).Append(vbCrLf)
+            m.Append("処遇改善加算：").Append(GetSyogukaizen()).Append(vbCrLf)
+            m.Append("特定処遇改善加算：").Append(GetTokuteiSyogukaizen()).Append(vbCrLf)
+            m.Append("ベースアップ等支援加算：").Append(GetBaseupSien()).Append(vbCrLf)
             m.Append("--- 食費・居住費 ---").Append(vbCrLf)
             m.Append(foodResidentCost.ToString()).Append(vbCrLf)
             m.Append("--------------------").Append(vbCrLf)
