@@ -59,6 +59,9 @@ Namespace Business.Ledger.MOffice.TO
             For i = services.Count - 1 To 0 Step -1
                 If CType(services.Item(i), OfficeService).GetStartMonth.CompareTo(officeService.GetStartMonth) > 0 Then
                     'そのデータの開始年月より新しいデータなら無条件に挿入
+                    If i + 1 < services.Count AndAlso CType(services.Item(i + 1), OfficeService).GetStartMonth.CompareTo(officeService.GetStartMonth) = 0 Then
+                        services.RemoveAt(i + 1)
+                    End If
                     services.Insert(i + 1, officeService)
                     Exit Sub
                 End If
