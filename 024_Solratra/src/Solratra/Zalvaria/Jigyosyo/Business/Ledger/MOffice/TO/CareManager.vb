@@ -53,7 +53,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
         ''' <summary>等値比較を行う</summary>
         ''' <param name="obj">比較するオブジェクト</param>
         ''' <returns>True:一致する、False:一致しない</returns>
-        Public Overloads Function Equals(ByVal obj As Object) As Boolean
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
             If Not TypeOf obj Is CareManager Then
                 Return False
             End If
@@ -71,7 +71,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
 
         ''' <summary>ハッシュ値を返す</summary>
         ''' <returns>ハッシュ値</returns>
-        Public Overloads Function GetHashCode() As Integer
+        Public Overrides Function GetHashCode() As Integer
             ' Uses the same field as Equals so equal objects hash alike.
             Dim hashCode As Integer = careManagerNo.GetHashCode()
             Return hashCode
