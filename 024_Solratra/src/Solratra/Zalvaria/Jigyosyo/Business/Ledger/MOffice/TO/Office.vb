@@ -288,7 +288,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
         ''' <summary>等値比較を行う</summary>
         ''' <param name="obj">比較するオブジェクト</param>
         ''' <returns>True:一致、False:一致しない</returns>
-        Public Overloads Function Equals(ByVal obj As Object) As Boolean
+        Public Overloads Overrides Function Equals(ByVal obj As Object) As Boolean
             If Not TypeOf obj Is Office Then
                 Return False
             End If
@@ -306,7 +306,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
 
         ''' <summary>ハッシュ値を返す</summary>
         ''' <returns>ハッシュ値</returns>
-        Public Overloads Function GetHashCode() As Integer
+        Public Overloads Overrides Function GetHashCode() As Integer
             Return Me.officeNo.GetHashCode
         End Function
 
