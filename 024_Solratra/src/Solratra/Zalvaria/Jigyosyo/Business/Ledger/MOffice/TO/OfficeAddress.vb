@@ -25,9 +25,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
         ''' <summary>状態をStringで返す</summary>
         ''' <returns>状態を表すString</returns>
         Public Overloads Function ToString() As String
-            ' Returns only the fax line. Office.ToString prints this for the address section, so
-            ' AddressBase fields do not appear there.
-            Return "FAX番号：" & faxNumber & vbCrLf
+            ' Returns the AddressBase fields followed by the fax line. Office.ToString prints this
+            ' for the address section.
+            Return "郵便番号：" & GetZipCode() & vbCrLf & _
+                   "住所1：" & GetAddress1() & vbCrLf & _
+                   "住所2：" & GetAddress2() & vbCrLf & _
+                   "電話番号：" & GetPhoneNumber() & vbCrLf & _
+                   "FAX番号：" & faxNumber & vbCrLf
         End Function
 
 
