@@ -525,12 +525,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
         ''' <param name="obj"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overloads Function Equals(ByVal obj As Object) As Boolean
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
             ' Identity is only the service kind code plus the start month. Two services with
-            ' different discount rates, area types or costs still compare equal. The method is
-            ' declared Overloads, not Overrides, so it runs only when called through an
-            ' OfficeService reference. Code that holds the instance as Object uses Object.Equals
-            ' instead.
+            ' different discount rates, area types or costs still compare equal. The method
+            ' overrides Object.Equals, so it also runs when the instance is held as Object.
             If TypeOf obj Is OfficeService = False Then
                 Return False
             End If
@@ -548,11 +546,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overloads Function GetHashCode() As Integer
+        Public Overrides Function GetHashCode() As Integer
             ' This must stay consistent with Equals, so it hashes the same two values and nothing
             ' else. For example, two services with the same kind code and the same start month
-            ' give the same XOR result. Like Equals, it is Overloads, so hashing through an Object
-            ' reference does not use it.
+            ' give the same XOR result. Like Equals, it overrides the Object member, so hashing
+            ' through an Object reference uses it.
             Dim serviceKindCodeHash As Integer = Me.serviceKind.GetServiceKindCode.GetHashCode
             Dim startMonthHash As Integer = Me.startMonth.GetHashCode
             Return serviceKindCodeHash Xor startMonthHash
@@ -604,6 +602,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
             costCopy.SetHiyou_shin2(Me.foodResidentCost.GetHiyou_shin2)
             costCopy.SetHiyou_shin3(Me.foodResidentCost.GetHiyou_shin3)
             copy.SetFoodResidentCost(costCopy)
+            copy.SetHasFoodResidentCost(Me.hasFoodResidentCost)
             Return copy
         End Function
 
@@ -673,13 +672,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
             strBuf.Append("適用開始年月：" & Me.startMonth & vbCrLf)
             strBuf.Append("適用終了年月：" & Me.endMonth & vbCrLf)
             strBuf.Append("割引率　　　：" & Me.discountRate & vbCrLf)
-            ' Area type and the staff-pay addition are dereferenced without a Nothing check, so
-            ' both must be set before calling this. Only the area type's stored name is shown
-            ' here, not the overridden name from GetAreaTypeName.
-            strBuf.Append("地域区分　　：" & Me.areaType.GetName & vbCrLf)
+            ' Area type and the staff-pay addition show as empty when they are not set. Only the
+            ' area type's stored name is shown here, not the overridden name from GetAreaTypeName.
+            strBuf.Append("地域区分　　：" & If(Me.areaType IsNot Nothing, Me.areaType.GetName, String.Empty) & vbCrLf)
             strBuf.Append("社福法人軽減：" & Me.socialWelfareReduction & vbCrLf)
             strBuf.Append("特別地域加算：" & Me.specialAdder & vbCrLf)
-            strBuf.Append("処遇改善加算：" & Me.syogukaizen.GetCode & vbCrLf)
+            strBuf.Append("処遇改善加算：" & Me.GetSyogukaizen() & vbCrLf)
             strBuf.Append("--- 食費・居住費 ---" & vbCrLf)
             ' The food and housing cost object must not be Nothing. SetFoodResidentCost accepts
             ' whatever it is given.
