@@ -59,10 +59,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.TO
 			If (services.Count = 1) Then
 				officeServices.Remove(key)
 			ElseIf (services.Count > 1) Then
+				Dim index As Integer = services.IndexOf(officeService)
 				services.Remove(officeService)
-				' The entry now first in the group takes over the removed entry's end month.
-				Dim service As OfficeService = services(0)
-				service.SetEndMonth(officeService.GetEndMonth)
+				' The next older entry, now at the removed entry's position, takes over the
+				' removed entry's end month.
+				If (index >= 0 AndAlso index < services.Count) Then
+					Dim service As OfficeService = services(index)
+					service.SetEndMonth(officeService.GetEndMonth)
+				End If
 			End If
 
 		End Sub
