@@ -73,7 +73,7 @@ Public Class CSVUtil
         If (Not zeroMode AndAlso ret.Equals("0")) Then
             Return """"","    ' "",
         Else
-            Return """" & ret & ""","
+            Return """" & ret.Replace("""", """""") & ""","
         End If
     End Function
 
@@ -82,7 +82,7 @@ Public Class CSVUtil
         If (Not zeroMode AndAlso ret.Equals("0")) Then
             Return """""" ' ""
         Else
-            Return """" & ret & """"
+            Return """" & ret.Replace("""", """""") & """"
         End If
     End Function
 
