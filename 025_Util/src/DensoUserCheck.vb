@@ -13,7 +13,7 @@ Public Class DensoUserCheck
         End If
 
         'ユーザID（KJXXXXX.ID） の判定を行う
-        Dim strFindFile = "KJ" + strMatchNum + LoginNo
+        Dim strFindFile = "KJ" + strMatchNum + LoginNo + ".ID"
         ' GetFiles throws if the config directory does not exist.
         For Each strFile As String In Directory.GetFiles(GetKaigoDensoConfigPath(), strFindFile)
             '存在するKJXXXXX.IDのID情報取り込み
