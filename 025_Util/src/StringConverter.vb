@@ -399,10 +399,13 @@ Public Class StringConverter
     Public Shared Function MidB(ByVal target As String, ByVal start As Integer, ByVal byteSize As Integer) As String
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         Dim allBytes() As Byte = enc.GetBytes(target)
-        ' Only the total byte length is compared with byteSize, and start is not used here. A
-        ' string whose length is under byteSize bytes comes back whole from any start.
-        If allBytes.Length < byteSize Then
-            Return target
+        ' The bytes left from start are compared with byteSize. When fewer remain, everything
+        ' from start to the end comes back.
+        If allBytes.Length - (start - 1) < byteSize Then
+            If start <= 1 Then
+                Return target
+            End If
+            Return enc.GetString(allBytes, Math.Min(start - 1, allBytes.Length), Math.Max(0, allBytes.Length - (start - 1)))
         Else
             ' start is 1-based. In Shift_JIS a full-width character takes two bytes and an
             ' ASCII character one, so "あいう" is 6 bytes. A cut at 4 bytes gives "あい". A cut at
