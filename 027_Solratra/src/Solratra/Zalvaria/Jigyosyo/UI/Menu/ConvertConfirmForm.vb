@@ -29,7 +29,7 @@ Public Class ConvertConfirmForm
     Public Overloads Function ShowDialog(ByVal owner As IWin32Window, ByVal password As String) As DialogResult
         ' Stored so the Continue handler can save it once the user confirms.
         Me.password = password
-        Return MyBase.ShowDialog
+        Return MyBase.ShowDialog(owner)
     End Function
 
     ''' <summary>
