@@ -25,20 +25,23 @@ Public Class ConvertForm
     Private Sub pctbox_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pctbox.Paint
 
         Dim g As Graphics = e.Graphics
-        Dim pen As New Pen(Color.RoyalBlue, 10)
-        Dim brush As New System.Drawing.SolidBrush(Color.LightBlue)
-        ' A 10 px pen is centred on the edge, so about 5 px fall inside; the fill at 5,5 sized
-        ' 210x60 meets that inner edge.
-        g.DrawRectangle(pen, 0, 0, 220, 70)
-        g.FillRectangle(brush, 5, 5, 210, 60)
-        g.DrawString("コンバート中です。", _
-                     New Font(FontFamily.GenericSansSerif, 10), _
-                     New SolidBrush(Color.Black), _
-                     10, 15)
-        g.DrawString("しばらくお待ちください。", _
-                     New Font(FontFamily.GenericSansSerif, 10), _
-                     New SolidBrush(Color.Black), _
-                     10, 35)
+        Using pen As New Pen(Color.RoyalBlue, 10), _
+              brush As New System.Drawing.SolidBrush(Color.LightBlue), _
+              textFont As New Font(FontFamily.GenericSansSerif, 10), _
+              textBrush As New SolidBrush(Color.Black)
+            ' A 10 px pen is centred on the edge, so about 5 px fall inside; the fill at 5,5 sized
+            ' 210x60 meets that inner edge.
+            g.DrawRectangle(pen, 0, 0, 220, 70)
+            g.FillRectangle(brush, 5, 5, 210, 60)
+            g.DrawString("コンバート中です。", _
+                         textFont, _
+                         textBrush, _
+                         10, 15)
+            g.DrawString("しばらくお待ちください。", _
+                         textFont, _
+                         textBrush, _
+                         10, 35)
+        End Using
 
     End Sub
 
