@@ -242,13 +242,18 @@ Public Class MasterMenuForm
             tryError = ex
         End Try
     End Sub
+    ' Enabled state of the special registration button before the toggle work disabled it
+    Private tokuteiEnabled As Boolean = True
     Private Sub ControlButton(ByVal canUse As Boolean)
+        If Not canUse Then
+            tokuteiEnabled = btn_TokuteiMaster.Enabled
+        End If
         btn_Back.Enabled = canUse
         btn_ImportMaster.Enabled = canUse
         btn_ServiceMaster.Enabled = canUse
         btn_ToDisable.Enabled = canUse
         btn_ToEnable.Enabled = canUse
-        btn_TokuteiMaster.Enabled = canUse
+        btn_TokuteiMaster.Enabled = canUse AndAlso tokuteiEnabled
     End Sub
 End Class
 End Namespace
