@@ -132,9 +132,9 @@ Public Class MenuForm
         Dim beforeVersion As String = appInfo.GetZalvariaIniVersion()
         Dim currentVersion As String = appInfo.GetZalvariaVersion()
 
-        ' Versions are compared as text, so "3.9" counts as newer than "3.10". When the stored
+        ' Versions are compared part by part as numbers, so "3.10" counts as newer than "3.9". When the stored
         ' version is newer than the running one, the stored value is written back and used.
-        If beforeVersion.CompareTo(currentVersion) > 0 Then
+        If CompareVersion(beforeVersion, currentVersion) > 0 Then
             'ダウングレードされて旧バージョンを起動した場合
             appInfo.SetZalvariaVersion(beforeVersion)
             currentVersion = appInfo.GetZalvariaVersion()
@@ -362,6 +362,7 @@ Public Class MenuForm
             currentFormID = FormID.Reexamination
             WebBrowser.Hide()
         Catch ex As InvalidDataException
+            Me.Cursor = Cursors.Default
             MessageBoxViewer.ShowDialog(ex.GetCode)
         End Try
     End Sub
@@ -373,13 +374,17 @@ Public Class MenuForm
             Me.checkTimeLimit(btn_SoshinJyunbi)
 
             Me.Cursor = Cursors.WaitCursor
+            Dim prepareControl As UI.Sender.SenderPrepareControl = Nothing
             Try
-                Me.Controls.Add(New UI.Sender.SenderPrepareControl(Me))
+                prepareControl = New UI.Sender.SenderPrepareControl(Me)
+                Me.Controls.Add(prepareControl)
             Catch ex As Exception
                 LogUtil.WriteLog(ex, Nothing)
                 MessageBoxViewer.ShowErrorDialog(ex)
                 Me.Cursor = Cursors.Default
-                Me.Controls.RemoveAt(Me.Controls.Count - 1)
+                If prepareControl IsNot Nothing AndAlso Me.Controls.Contains(prepareControl) Then
+                    Me.Controls.Remove(prepareControl)
+                End If
                 currentFormID = FormID.None
                 Return
             End Try
@@ -777,6 +782,26 @@ Public Class MenuForm
 
     Private Function IsExistUpdateFile() As Boolean
         Return System.IO.File.Exists(ApplicationInfo.GetInstance.GetUpdateDirectory() & "Kaigo_L_Update.xml")
+    End Function
+
+    Private Function CompareVersion(ByVal a As String, ByVal b As String) As Integer
+        Dim pa() As String = a.Split("."c)
+        Dim pb() As String = b.Split("."c)
+        Dim n As Integer = Math.Min(pa.Length, pb.Length)
+        For i As Integer = 0 To n - 1
+            Dim x As Integer
+            Dim y As Integer
+            Dim c As Integer
+            If Integer.TryParse(pa(i), x) AndAlso Integer.TryParse(pb(i), y) Then
+                c = x.CompareTo(y)
+            Else
+                c = pa(i).CompareTo(pb(i))
+            End If
+            If c <> 0 Then
+                Return c
+            End If
+        Next
+        Return pa.Length.CompareTo(pb.Length)
     End Function
 
     ''' <summary>
