@@ -340,7 +340,9 @@ Public Class SupportForm
         Finally
 
             'StreamWriterのクローズ
-            sw.Close()
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
 
         End Try
 
