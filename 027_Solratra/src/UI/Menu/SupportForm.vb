@@ -326,7 +326,9 @@ Public Class SupportForm
             sw = New StreamWriter(File.Create(path), System.Text.Encoding.UTF8)
             sw.Write(html)
         Finally
-            sw.Close()
+            If sw IsNot Nothing Then
+                sw.Close()
+            End If
         End Try
     End Sub
 
@@ -426,7 +428,9 @@ Public Class SupportForm
         '印刷スレッドの作成と開始
         Dim PrintThread As New System.Threading.Thread(AddressOf PrintReport)
         ' Printing runs on a worker thread while ShowDialog below blocks this handler. The worker
-        ' closes the preview form when it is done, which ends the modal wait.
+        ' closes the preview form when it is done, which ends the modal wait. The window handle is
+        ' created first so that the worker always marshals its close onto this thread.
+        Dim previewHandle As IntPtr = PrintPreviewForm.Handle
         PrintThread.Start()
 
         '処理中画面表示(モード[表示]なので、処理は一時停止)
@@ -509,6 +513,7 @@ Public Class SupportForm
 
             '入力画面
             form.ShowDialog(True)
+            form.Dispose()
 
             ' The data is re-read after the dialog closes, so a newly registered serial number and
             ' its cell style show at once.
