@@ -157,7 +157,7 @@ Public Class PublicExpense
     ''' Two schemes are equal when lawNo and startMonth match. Names, rates, flags and the service
     ''' list are ignored.
     ''' </summary>
-    Public Overloads Function Equals(ByVal obj As Object) As Boolean
+    Public Overrides Function Equals(ByVal obj As Object) As Boolean
 
         If Not TypeOf obj Is PublicExpense Then
             Return False
@@ -175,8 +175,8 @@ Public Class PublicExpense
     ''' <summary>
     ''' Uses the same two fields as Equals, so equal schemes give equal hash codes.
     ''' </summary>
-    Public Overloads Function GetHashCode() As Integer
-        Return lawNo.GetHashCode() + startMonth.GetHashCode()
+    Public Overrides Function GetHashCode() As Integer
+        Return lawNo.GetHashCode() Xor startMonth.GetHashCode()
     End Function
 
     ''' <summary>
