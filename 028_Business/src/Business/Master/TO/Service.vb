@@ -330,12 +330,12 @@ Public MustInherit Class Service
         buf.Append("被保険者 要介護4　　　：" + needOfCare4 + vbCrLf)
         buf.Append("被保険者 要介護5　　　：" + needOfCare5 + vbCrLf)
         buf.Append("介護職員処遇改善加算単位数　：" + CStr(unitageSyoguksn) + vbCrLf)
-        buf.Append("DPCコード（疾患コード）記載有無　：" + DPCFlag)
-        buf.Append("感染症特例加算　：" + kaigoKansenTokurei)
-        buf.Append("感染症等対応加算　：" + kansenTiaou)
-        buf.Append("特定事業所加算Ⅴ(訪問介護)　：" + tokuteiV)
-        buf.Append("生活行為向上リハ継続減算　：" + seikatuRiha)
-        buf.Append("移行計画未提出減算　：" + ikouMitei)
+        buf.Append("DPCコード（疾患コード）記載有無　：" + DPCFlag + vbCrLf)
+        buf.Append("感染症特例加算　：" + kaigoKansenTokurei + vbCrLf)
+        buf.Append("感染症等対応加算　：" + kansenTiaou + vbCrLf)
+        buf.Append("特定事業所加算Ⅴ(訪問介護)　：" + tokuteiV + vbCrLf)
+        buf.Append("生活行為向上リハ継続減算　：" + seikatuRiha + vbCrLf)
+        buf.Append("移行計画未提出減算　：" + ikouMitei + vbCrLf)
         Return buf.ToString()
     End Function
 End Class
