@@ -348,7 +348,7 @@ Public Class ServiceKind
 	''' kinds that differ only in end month are therefore equal. Any object that is not a
 	''' ServiceKind, including Nothing, gives False.
 	''' </summary>
-	Public Overloads Function Equals(ByVal obj As Object) As Boolean
+	Public Overrides Function Equals(ByVal obj As Object) As Boolean
 		If Not TypeOf (obj) Is ServiceKind Then
 			Return False
 		End If
@@ -369,7 +369,7 @@ Public Class ServiceKind
 	''' Combines the hashes of the same three fields that Equals compares, so equal kinds give equal
 	''' hash codes.
 	''' </summary>
-	Public Overloads Function GetHashCode() As Integer
+	Public Overrides Function GetHashCode() As Integer
 		Return Me.serviceType.GetHashCode Xor Me.serviceKindCode.GetHashCode Xor Me.startMonth.GetHashCode
 	End Function
 #End Region
@@ -380,7 +380,7 @@ Public Class ServiceKind
 	''' enterpriseOfficeTypeRegionalSticking, haveoffice, baseupsien, sogoRateGakuType and
 	''' areaUnitPriceType are not listed.
 	''' </summary>
-	Public Overloads Function ToString() As String
+	Public Overrides Function ToString() As String
 		Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
 		sb.Append("サービス区分　　　　　　　　　　　　：" & CStr(Me.serviceType) & Chr(13) & Chr(10))
 		sb.Append("サービス種類コード　　　　　　　　　：" & Me.serviceKindCode & Chr(13) & Chr(10))

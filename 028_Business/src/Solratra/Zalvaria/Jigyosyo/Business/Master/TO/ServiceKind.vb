@@ -627,7 +627,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         ''' 文字列化
         ''' </summary>
         ''' <returns>自身の文字列表現</returns>
-        Public Overloads Function ToString() As String
+        Public Overrides Function ToString() As String
             ' Each line is a label padded with full-width spaces, a colon, the value and CrLf, so
             ' values line up in a monospaced view. Only the fields listed below appear in the
             ' text; for example, tokuteiJigyousyo, haveoffice and the two rate-type codes are not
