@@ -189,7 +189,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         End Function
 
 
-        Public Overloads Function Equals(ByVal obj As Object) As Boolean
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
 
             If Not TypeOf obj Is PublicExpense Then
                 Return False
@@ -208,7 +208,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
 
         End Function
 
-        Public Overloads Function GetHashCode() As Integer
+        Public Overrides Function GetHashCode() As Integer
 
             ' The hash uses the same two keys as Equals, so equal records hash alike. Example: two
             ' records with the same law number and start month get the same hash whatever their
