@@ -589,7 +589,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         ''' </summary>
         ''' <param name="obj">検証対象オブジェクト</param>
         ''' <returns>一致する場合true、そうでない場合false</returns>
-        Public Function Equals(ByVal obj As Object) As Boolean
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
             ' TypeOf returns False for Nothing, so Equals(Nothing) returns False instead of
             ' throwing. Objects of a class derived from ServiceKind also pass this check.
             If Not TypeOf obj Is ServiceKind Then
@@ -614,7 +614,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         ''' ハッシュコードの取得
         ''' </summary>
         ''' <returns>ハッシュコード</returns>
-        Public Function GetHashCode() As Integer
+        Public Overrides Function GetHashCode() As Integer
             ' Built from the same three fields that Equals compares, so equal objects always
             ' produce equal hash codes. XOR lets different combinations collide, which does not
             ' affect correctness.
