@@ -16,6 +16,7 @@ Public Class BackupRestoreForm
     Const BackupAction As Integer = 0
     Const RestoreAction As Integer = 1
     Dim action As Integer
+    Private folderToolTip As ToolTip
 
     '------------------------------------------------------------------------------
     '機能：バックアップダイアログの表示
@@ -368,12 +369,22 @@ Public Class BackupRestoreForm
 
     Private Sub lbl_Folder_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_Folder.MouseEnter
         Dim backupDir As String = ApplicationInfo.GetInstance.GetBackupDirectory()
-        Dim tool As ToolTip = New ToolTip
-        tool.ShowAlways = True
-        tool.ReshowDelay = 500
-        tool.AutoPopDelay = 5000
-        tool.InitialDelay = 1000
+        If folderToolTip Is Nothing Then
+            folderToolTip = New ToolTip
+            folderToolTip.ShowAlways = True
+            folderToolTip.ReshowDelay = 500
+            folderToolTip.AutoPopDelay = 5000
+            folderToolTip.InitialDelay = 1000
+        End If
+        Dim tool As ToolTip = folderToolTip
         tool.SetToolTip(Me.lbl_Folder, backupDir)
+    End Sub
+
+    Private Sub BackupRestoreForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If folderToolTip IsNot Nothing Then
+            folderToolTip.Dispose()
+            folderToolTip = Nothing
+        End If
     End Sub
 
 End Class
