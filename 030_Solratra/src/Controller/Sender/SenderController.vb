@@ -186,9 +186,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Controller.Sender
             ' Basic info is fetched for every claim year. The 2104 seven info list is fetched only
             ' when that year's exchange identification number is "7111".
             For Each claimYear As ClaimYear In afterClaimYearList
-                afterBasicInfoList = Business.Sender.ClaimYearInfo.GetInstance().GetClaimYearInvoiceBasicInfoList(claimYear)
+                DirectCast(afterBasicInfoList, ArrayList).AddRange(Business.Sender.ClaimYearInfo.GetInstance().GetClaimYearInvoiceBasicInfoList(claimYear))
                 If claimYear.GetExchangeInfoIdentificationNo().Equals("7111") Then
-                    afterInvoiceSevenInfo2104List = Business.Sender.ClaimYearInfo.GetInstance().GetClaimYearInvoiceSevenInfoList2104(claimYear)
+                    DirectCast(afterInvoiceSevenInfo2104List, ArrayList).AddRange(Business.Sender.ClaimYearInfo.GetInstance().GetClaimYearInvoiceSevenInfoList2104(claimYear))
                 End If
             Next
 
