@@ -66,6 +66,10 @@ Namespace UI.Sender
         End Function
 
         Private Sub btn_select_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_select.Click
+            If Me.rdo_Before.Checked = False AndAlso Me.rdo_After.Checked = False Then
+                Return
+            End If
+
             Try
                 If Me.rdo_After.Checked = True Then
                     ' The corrected notice is built only here, on the UI thread and before the

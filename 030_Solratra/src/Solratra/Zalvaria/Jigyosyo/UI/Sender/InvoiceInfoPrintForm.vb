@@ -122,6 +122,10 @@ Public Class InvoiceInfoPrintForm
             targetInvoiceInfo = afterInvoiceInfo
         End If
 
+        If targetInvoiceInfo Is Nothing Then
+            Return
+        End If
+
         If targetInvoiceInfo.GetClaimYear().GetExchangeInfoIdentificationNo() = "7113" Then
 
             Dim InvoiceInfoSOReportPrint As New InvoiceInfoSOReportPrint()
