@@ -32,10 +32,10 @@ Public Class SenderCommonDialog
             dialogInfo.SetPath(dialog.FileName)
             ' On cancel neither value is set, so the caller gets an empty path and IsResult False.
             dialogInfo.SetResult(True)
-
-            ' ダイアログのインスタンスを破棄する
-            dialog.Dispose()
         End If
+
+        ' ダイアログのインスタンスを破棄する
+        dialog.Dispose()
 
         ' An object is always returned, so check IsResult before using GetPath.
         Return dialogInfo
@@ -63,10 +63,10 @@ Public Class SenderCommonDialog
         If dialog.ShowDialog(control) = DialogResult.OK Then
             dialogInfo.SetPath(dialog.SelectedPath)
             dialogInfo.SetResult(True)
-
-            ' ダイアログのインスタンスを破棄する
-            dialog.Dispose()
         End If
+
+        ' ダイアログのインスタンスを破棄する
+        dialog.Dispose()
 
         Return dialogInfo
     End Function
