@@ -52,8 +52,8 @@ Public Class SenderDataValidator
         Dim info As New FileInfo(fileEditBox.Text)
 
         ' Both sides go through AddSeparator so they are compared in the same form. Equals is
-        ' ordinal and case-sensitive, so a difference in letter case counts as a different folder.
-        If SenderFileManipulator.AddSeparator(info.DirectoryName).Equals(SenderFileManipulator.AddSeparator(folderEditBox.Text)) Then
+        ' ordinal and ignores letter case, so a difference in letter case counts as the same folder.
+        If SenderFileManipulator.AddSeparator(info.DirectoryName).Equals(SenderFileManipulator.AddSeparator(folderEditBox.Text), StringComparison.OrdinalIgnoreCase) Then
             folderEditBox.BackColor = Color.Pink
             Throw New InvalidDataException("W062", folderEditBox)
         End If
