@@ -88,6 +88,9 @@ Namespace UI.Sender
 
                 ' Started before the modal preview opens. ShowDialog below blocks until
                 ' PrintReport closes the preview, whether printing succeeded or failed.
+                ' The preview's window handle is created here on the UI thread, so PrintReport
+                ' always posts back to it through BeginInvoke.
+                Dim previewHandle As IntPtr = Me.PrintPreviewForm.Handle
                 Dim th As New System.Threading.Thread(AddressOf PrintReport)
                 th.Start()
                 Me.PrintPreviewForm.ShowDialog()
