@@ -183,6 +183,7 @@ Public Class InvoiceListPrintForm
             ' The worker builds the report while the modal preview below blocks this handler. The
             ' worker ends by closing the preview, which lets ShowDialog return. The thread has to
             ' start first, because ShowDialog does not return until the preview is closed.
+            Dim previewHandle As IntPtr = PrintPreviewForm.Handle
             Dim threadPrint As New Threading.Thread(AddressOf PrintReport)
             threadPrint.Start()
             PrintPreviewForm.ShowDialog()
@@ -456,6 +457,7 @@ Public Class InvoiceListPrintForm
             ' items without kana keep their own order. Exit For follows every insert, so the
             ' growing list does not upset the index loop.
             For Each item As IStyleInvoice In SortedInvoicesPerServiceStyle
+                Dim countBefore As Integer = SortedInvoicesStyle.Count
                 For i As Integer = 0 To SortedInvoicesStyle.Count - 1
                     Dim insertInvoice1 As IStyleInvoice = DirectCast(SortedInvoicesStyle.Item(i), IStyleInvoice)
                     If i < SortedInvoicesStyle.Count - 1 Then
@@ -473,6 +475,13 @@ Public Class InvoiceListPrintForm
                         End If
                     End If
                 Next
+                If SortedInvoicesStyle.Count = countBefore Then
+                    Dim pos As Integer = 0
+                    While pos < SortedInvoicesStyle.Count AndAlso System.Collections.Comparer.Default.Compare(DirectCast(SortedInvoicesStyle.Item(pos), IStyleInvoice).GetBasicInfo.GetServiceYmm(), item.GetBasicInfo.GetServiceYmm()) <= 0
+                        pos += 1
+                    End While
+                    SortedInvoicesStyle.Insert(pos, item)
+                End If
             Next
 
             ' With no named invoices at all, the list without kana is returned unchanged.
@@ -631,6 +640,7 @@ Public Class InvoiceListPrintForm
                 ' Inserts land after any earlier insert for the same month, keeping unnamed items
                 ' in sorted order. Exit For ends the scan right after the list grows.
                 For Each item As IStyleInvoice In SortedInvoicesPerServiceStyle
+                    Dim countBefore As Integer = SortedInvoicesStyle.Count
                     For i As Integer = 0 To SortedInvoicesStyle.Count - 1
                         Dim insertInvoice1 As IStyleInvoice = DirectCast(SortedInvoicesStyle.Item(i), IStyleInvoice)
                         If i < SortedInvoicesStyle.Count - 1 Then
@@ -648,6 +658,13 @@ Public Class InvoiceListPrintForm
                             End If
                         End If
                     Next
+                    If SortedInvoicesStyle.Count = countBefore Then
+                        Dim pos As Integer = 0
+                        While pos < SortedInvoicesStyle.Count AndAlso System.Collections.Comparer.Default.Compare(DirectCast(SortedInvoicesStyle.Item(pos), IStyleInvoice).GetBasicInfo.GetServiceYmm(), item.GetBasicInfo.GetServiceYmm()) <= 0
+                            pos += 1
+                        End While
+                        SortedInvoicesStyle.Insert(pos, item)
+                    End If
                 Next
 
 
@@ -673,7 +690,7 @@ Public Class InvoiceListPrintForm
             ' gives an empty list.
             If styleNo = ALLSTYLE OrElse styleNo.Equals("12") OrElse styleNo.Equals("24") Then
                 For Each invoiceInfo As ISenderInvoiceInfo In Me.invoiceInfoList
-                    If IsNothing(invoiceInfo.GetInvoiceSevenStyles) OrElse CInt(invoiceInfo.GetClaimYear.GetServiceMonth) >= 200904 Then
+                    If Not IsNothing(invoiceInfo.GetInvoiceSevenStyles) AndAlso CInt(invoiceInfo.GetClaimYear.GetServiceMonth) >= 200904 Then
                         ' Entries come from claims whose exchange-info id is 7111.
                         If invoiceInfo.GetClaimYear.GetExchangeInfoIdentificationNo.Equals("7111") Then
                             For Each styleInvoiceSevenInfo As IStyleInvoiceSeven2 In invoiceInfo.GetInvoiceSevenStyles
@@ -715,6 +732,7 @@ Public Class InvoiceListPrintForm
                 'カナがないデータをソートし、その位置データにあるサービス提供年月と同じデータなら上に、そうでなく新しいものなら下に設置する
                 SortedInvoicesPerServiceStyle = SortedInvoices.GetValueList().Cast(Of Object)().Where(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo.GetUser().GetHurigana().Equals(String.Empty)).OrderBy(Function(obj As IStyleInvoiceSeven2) obj.GetServiceMonth()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo.GetUser.GetHurigana()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo().GetInsuredNo()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo().GetInsuranceNo()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo().GetInvoiceYmmSeqNo()).ToList
                 For Each item As IStyleInvoiceSeven2 In SortedInvoicesPerServiceStyle
+                    Dim countBefore As Integer = SortedInvoicesStyle.Count
                     For i As Integer = 0 To SortedInvoicesStyle.Count - 1
                         Dim insertInvoice1 As IStyleInvoiceSeven2 = DirectCast(SortedInvoicesStyle.Item(i), IStyleInvoiceSeven2)
                         If i < SortedInvoicesStyle.Count - 1 Then
@@ -732,6 +750,13 @@ Public Class InvoiceListPrintForm
                             End If
                         End If
                     Next
+                    If SortedInvoicesStyle.Count = countBefore Then
+                        Dim pos As Integer = 0
+                        While pos < SortedInvoicesStyle.Count AndAlso System.Collections.Comparer.Default.Compare(DirectCast(SortedInvoicesStyle.Item(pos), IStyleInvoiceSeven2).GetServiceMonth(), item.GetServiceMonth()) <= 0
+                            pos += 1
+                        End While
+                        SortedInvoicesStyle.Insert(pos, item)
+                    End If
                 Next
 
                 If SortedInvoicesStyle.Count = 0 Then
@@ -795,6 +820,7 @@ Public Class InvoiceListPrintForm
                 'カナがないデータをソートし、その位置データにあるサービス提供年月と同じデータなら上に、そうでなく新しいものなら下に設置する
                 SortedInvoicesPerServiceStyle = SortedInvoices.GetValueList().Cast(Of Object)().Where(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetUser().GetHurigana().Equals(String.Empty)).OrderBy(Function(obj As IStyleInvoiceSevenSO) obj.GetServiceMonth()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetUser.GetHurigana()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetInsuredNo()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetInsuranceNo()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetInvoiceYmmSeqNo()).ToList
                 For Each item As IStyleInvoiceSevenSO In SortedInvoicesPerServiceStyle
+                    Dim countBefore As Integer = SortedInvoicesStyle.Count
                     For i As Integer = 0 To SortedInvoicesStyle.Count - 1
                         Dim insertInvoice1 As IStyleInvoiceSevenSO = DirectCast(SortedInvoicesStyle.Item(i), IStyleInvoiceSevenSO)
                         If i < SortedInvoicesStyle.Count - 1 Then
@@ -812,6 +838,13 @@ Public Class InvoiceListPrintForm
                             End If
                         End If
                     Next
+                    If SortedInvoicesStyle.Count = countBefore Then
+                        Dim pos As Integer = 0
+                        While pos < SortedInvoicesStyle.Count AndAlso System.Collections.Comparer.Default.Compare(DirectCast(SortedInvoicesStyle.Item(pos), IStyleInvoiceSevenSO).GetServiceMonth(), item.GetServiceMonth()) <= 0
+                            pos += 1
+                        End While
+                        SortedInvoicesStyle.Insert(pos, item)
+                    End If
                 Next
 
                 If SortedInvoicesStyle.Count = 0 Then
@@ -866,7 +899,7 @@ Public Class InvoiceListPrintForm
         ' all-styles choice, 12 or 24 yield entries, taken from claims with exchange-info id 7111.
         If styleNo = ALLSTYLE OrElse styleNo.Equals("12") OrElse styleNo.Equals("24") Then
             For Each invoiceInfo As ISenderInvoiceInfo In Me.afterInvoiceInfoList
-                If IsNothing(invoiceInfo.GetInvoiceSevenStyles) OrElse CInt(invoiceInfo.GetClaimYear.GetServiceMonth) >= 200904 Then
+                If Not IsNothing(invoiceInfo.GetInvoiceSevenStyles) AndAlso CInt(invoiceInfo.GetClaimYear.GetServiceMonth) >= 200904 Then
                     If invoiceInfo.GetClaimYear.GetExchangeInfoIdentificationNo.Equals("7111") Then
                         For Each styleInvoiceSevenInfo As IStyleInvoiceSeven2 In invoiceInfo.GetInvoiceSevenStyles
                             Dim styleKey As New System.Text.StringBuilder
@@ -906,6 +939,7 @@ Public Class InvoiceListPrintForm
             'カナがないデータをソートし、その位置データにあるサービス提供年月と同じデータなら上に、そうでなく新しいものなら下に設置する
             SortedInvoicesPerServiceStyle = SortedInvoices.GetValueList().Cast(Of Object)().Where(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo.GetUser().GetHurigana().Equals(String.Empty)).OrderBy(Function(obj As IStyleInvoiceSeven2) obj.GetServiceMonth()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo.GetUser.GetHurigana()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo().GetInsuredNo()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo().GetInsuranceNo()).ThenBy(Function(obj As IStyleInvoiceSeven2) obj.GetInvoiceSevenBasicInfo().GetInvoiceYmmSeqNo()).ToList
             For Each item As IStyleInvoiceSeven2 In SortedInvoicesPerServiceStyle
+                Dim countBefore As Integer = SortedInvoicesStyle.Count
                 For i As Integer = 0 To SortedInvoicesStyle.Count - 1
                     Dim insertInvoice1 As IStyleInvoiceSeven2 = DirectCast(SortedInvoicesStyle.Item(i), IStyleInvoiceSeven2)
                     If i < SortedInvoicesStyle.Count - 1 Then
@@ -923,6 +957,13 @@ Public Class InvoiceListPrintForm
                         End If
                     End If
                 Next
+                If SortedInvoicesStyle.Count = countBefore Then
+                    Dim pos As Integer = 0
+                    While pos < SortedInvoicesStyle.Count AndAlso System.Collections.Comparer.Default.Compare(DirectCast(SortedInvoicesStyle.Item(pos), IStyleInvoiceSeven2).GetServiceMonth(), item.GetServiceMonth()) <= 0
+                        pos += 1
+                    End While
+                    SortedInvoicesStyle.Insert(pos, item)
+                End If
             Next
 
             If SortedInvoicesStyle.Count = 0 Then
@@ -984,6 +1025,7 @@ Public Class InvoiceListPrintForm
             'カナがないデータをソートし、その位置データにあるサービス提供年月と同じデータなら上に、そうでなく新しいものなら下に設置する
             SortedInvoicesPerServiceStyle = SortedInvoices.GetValueList().Cast(Of Object)().Where(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetUser().GetHurigana().Equals(String.Empty)).OrderBy(Function(obj As IStyleInvoiceSevenSO) obj.GetServiceMonth()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetUser.GetHurigana()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetInsuredNo()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetInsuranceNo()).ThenBy(Function(obj As IStyleInvoiceSevenSO) obj.GetBasicInfo.GetInvoiceYmmSeqNo()).ToList
             For Each item As IStyleInvoiceSevenSO In SortedInvoicesPerServiceStyle
+                Dim countBefore As Integer = SortedInvoicesStyle.Count
                 For i As Integer = 0 To SortedInvoicesStyle.Count - 1
                     Dim insertInvoice1 As IStyleInvoiceSevenSO = DirectCast(SortedInvoicesStyle.Item(i), IStyleInvoiceSevenSO)
                     If i < SortedInvoicesStyle.Count - 1 Then
@@ -1001,6 +1043,13 @@ Public Class InvoiceListPrintForm
                         End If
                     End If
                 Next
+                If SortedInvoicesStyle.Count = countBefore Then
+                    Dim pos As Integer = 0
+                    While pos < SortedInvoicesStyle.Count AndAlso System.Collections.Comparer.Default.Compare(DirectCast(SortedInvoicesStyle.Item(pos), IStyleInvoiceSevenSO).GetServiceMonth(), item.GetServiceMonth()) <= 0
+                        pos += 1
+                    End While
+                    SortedInvoicesStyle.Insert(pos, item)
+                End If
             Next
 
             If SortedInvoicesStyle.Count = 0 Then
