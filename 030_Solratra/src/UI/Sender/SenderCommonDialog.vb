@@ -21,9 +21,9 @@ Public Class SenderCommonDialog
         If dialog.ShowDialog(control) = DialogResult.OK Then
             dialogInfo.SetPath(dialog.FileName)
             dialogInfo.SetResult(True)
-
-            dialog.Dispose()
         End If
+
+        dialog.Dispose()
 
         Return dialogInfo
     End Function
@@ -45,9 +45,9 @@ Public Class SenderCommonDialog
         If dialog.ShowDialog(control) = DialogResult.OK Then
             dialogInfo.SetPath(dialog.SelectedPath)
             dialogInfo.SetResult(True)
-
-            dialog.Dispose()
         End If
+
+        dialog.Dispose()
 
         Return dialogInfo
     End Function
