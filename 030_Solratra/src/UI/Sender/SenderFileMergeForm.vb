@@ -33,6 +33,7 @@ Public Class SenderFileMergeForm
             End If
         End If
 
+        fBrowseDirectoryDialog.Dispose()
         fBrowseDirectoryDialog = Nothing
 
     End Sub
@@ -327,6 +328,7 @@ Public Class SenderFileMergeForm
             If Business.Sender.IO.SenderFileManipulator.IsExistMargeingDirectory() Then
                 ' Runs on success, on a validation error and after a No answer, so the merging
                 ' directory never outlives one merge.
+                Util.IO.FileManipulator.UncheckReadOnly(Business.Sender.IO.SenderFileManipulator.GetMargeingDirectory())
                 Business.Sender.IO.SenderFileManipulator.DeleteMargeingDirectory()
             End If
         End Try

@@ -49,6 +49,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
 
             End If
 
+            selectfolder.Dispose()
             selectfolder = Nothing
 
         End Sub
@@ -393,6 +394,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
                 'マージ用フォルダの削除
                 If SenderFileManipulator.IsExistMargeingDirectory() Then
                     ' This runs on every exit, including a declined overwrite and any exception.
+                    Util.IO.FileManipulator.UncheckReadOnly(SenderFileManipulator.GetMargeingDirectory)
                     SenderFileManipulator.DeleteMargeingDirectory()
                 End If
             End Try
