@@ -36,8 +36,11 @@ Public Class WaitingForm
 
         'テキスト
         Dim f As New Font("ＭＳ ゴシック", 11, FontStyle.Regular, GraphicsUnit.Point, 128)
-        g.DrawString(Me.messageLine1, f, New SolidBrush(Color.Black), 10, 15)
-        g.DrawString(Me.messageLine2, f, New SolidBrush(Color.Black), 10, 35)
+        g.DrawString(Me.messageLine1, f, Brushes.Black, 10, 15)
+        g.DrawString(Me.messageLine2, f, Brushes.Black, 10, 35)
+        f.Dispose()
+        b.Dispose()
+        p.Dispose()
     End Sub
 End Class
 End Namespace
