@@ -32,12 +32,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
                 ' All insurer rows are read and this reader is closed before any service query
                 ' runs. That way only one reader is open on the connection at a time.
-                Dim reader As IDataReader = findCommand.ExecuteReader()
-                While reader.Read()
-                    Dim insuranceItem As Insurance = AssembleInsurance(reader)
-                    instances.Add(insuranceItem)
-                End While
-                reader.Close()
+                Using reader As IDataReader = findCommand.ExecuteReader()
+                    While reader.Read()
+                        Dim insuranceItem As Insurance = AssembleInsurance(reader)
+                        instances.Add(insuranceItem)
+                    End While
+                    reader.Close()
+                End Using
 
                 Dim currentInsuranceNo As String = ""
                 For Each insuranceItem As Insurance In instances
@@ -81,7 +82,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
                 Dim instances As IList = New ArrayList()
 
-                Dim reader As IDataReader = findCommand.ExecuteReader()
+                Using reader As IDataReader = findCommand.ExecuteReader()
 
                 While reader.Read()
                     Dim serviceKindCode As String = DBUtil.ToStr(reader("DB_SVSSYU_COD"))
@@ -94,6 +95,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
                 End While
                 reader.Close()
+                End Using
                 Return instances
 
             Catch oleEx As OleDbException
