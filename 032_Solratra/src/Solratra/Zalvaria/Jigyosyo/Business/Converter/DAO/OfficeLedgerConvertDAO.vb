@@ -48,7 +48,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
             Dim sql As String = CreateFindAllOfficesSql()
             Try
 
-                Dim findCommand As IDbCommand = con.CreateCommand()
+                Using findCommand As IDbCommand = con.CreateCommand()
                 findCommand.CommandText = sql
                 findCommand.Connection = con
 
@@ -56,7 +56,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
                 ' unspecified, so the SQL's office-number order is not kept in the returned list.
                 Dim instances As Hashtable = New Hashtable
 
-                Dim reader As IDataReader = findCommand.ExecuteReader()
+                Using reader As IDataReader = findCommand.ExecuteReader()
 
                 While reader.Read()
 
@@ -75,6 +75,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
                 End While
                 reader.Close()
+                End Using
 
                 For Each officeItem As Office In instances.Keys
                     ' Service queries run only after the office reader is closed, one query per
@@ -85,6 +86,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
                     Next
                 Next
                 Return New ArrayList(instances.Keys)
+                End Using
 
             Catch oleEx As OleDbException
                 Util.Logger.LogUtil.WriteLog(oleEx, sql, Nothing)
@@ -113,7 +115,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
                 Dim instances As IList = New ArrayList()
 
                 Dim tmpServiceType As String = ""
-                Dim reader As IDataReader = findCommand.ExecuteReader()
+                Using reader As IDataReader = findCommand.ExecuteReader()
 
                 While reader.Read()
 
@@ -129,6 +131,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
                 End While
                 reader.Close()
+                End Using
 
                 Return instances
 
