@@ -54,6 +54,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 				' run. Each of those opens its own reader on the same connection, so keep this
 				' order.
 				Dim dr As IDataReader = cmd.ExecuteReader()
+				Try
 				' The sequence number is the zero-based position in the DB_HHS_BAN, DB_PWI_BAN
 				' ordering, so the first user gets 0.
 				Dim i As Integer = 0
@@ -64,7 +65,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 					users.Add(assembled)
 					i = i + 1
 				End While
-				dr.Close()
+				Finally
+					dr.Close()
+				End Try
 				'****利用者情報の取得終了****
 
 				'****ケアの状態の取得****
@@ -139,6 +142,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
 				Dim userCareStates As IList = New ArrayList()
 				Dim dr As IDataReader = cmd.ExecuteReader()
+				Try
 				While dr.Read()
 					'ケア状態区分が旧データ側で登録されている場合のみ、
 					'新データ側に登録する
@@ -146,7 +150,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 						userCareStates.Add(AssembleUserCareState(dr))
 					End If
 				End While
-				dr.Close()
+				Finally
+					dr.Close()
+				End Try
 				Return userCareStates
 
 			Catch ex As OleDbException
@@ -177,6 +183,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
 				Dim result As New OldPublicExpenceInfoHolder()
 				Dim dr As IDataReader = cmd.ExecuteReader()
+				Try
 				While dr.Read()
 
 					Dim hbtBan As String = DBUtil.ToStr(dr.Item("DB_HBT_BAN"))
@@ -224,7 +231,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
 
 				End While
-				dr.Close()
+				Finally
+					dr.Close()
+				End Try
 
 				Return result
 
@@ -256,13 +265,16 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
 				Dim service As UserService = Nothing
 				Dim dr As IDataReader = cmd.ExecuteReader()
+				Try
 				' Every row is assembled but only the last one read is kept. If several rows share
 				' the newest month, the query has no ORDER BY to decide which of them that is.
 				' With no rows, the result stays Nothing.
 				While dr.Read()
 					service = AssembleUserService(dr)
 				End While
-				dr.Close()
+				Finally
+					dr.Close()
+				End Try
 				Return service
 
 			Catch ex As OleDbException
@@ -293,10 +305,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Converter.DAO
 
 				Dim welfareReduction As IList = New ArrayList()
 				Dim dr As IDataReader = cmd.ExecuteReader()
+				Try
 				While dr.Read()
 					welfareReduction.Add(AssembleUserSocialWelfareReduction(dr))
 				End While
-				dr.Close()
+				Finally
+					dr.Close()
+				End Try
 				Return welfareReduction
 
 			Catch ex As OleDbException
