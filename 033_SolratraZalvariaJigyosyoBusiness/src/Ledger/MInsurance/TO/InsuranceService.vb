@@ -494,7 +494,7 @@ Namespace Ledger.MInsurance.TO
         ''' True:一致
         ''' False：不一致
         ''' </returns>
-        Public Overloads Function Equals(ByVal obj As Object) As Boolean
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
 
             ' Returns False for Nothing and for any other type.
             If Not TypeOf (obj) Is InsuranceService Then
@@ -515,7 +515,7 @@ Namespace Ledger.MInsurance.TO
         ''' ハッシュコードを取得します。
         ''' </summary>
         ''' <returns>整数</returns>
-        Public Overloads Function GetHashCode() As Integer
+        Public Overrides Function GetHashCode() As Integer
             ' The hash comes from the same code that Equals compares, so equal instances hash
             ' alike.
             Dim code As Integer = serviceKind.GetServiceKindCode.GetHashCode
