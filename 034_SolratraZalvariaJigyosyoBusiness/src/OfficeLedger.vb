@@ -260,19 +260,19 @@ Public Class OfficeLedger
 
             Dim dao As IOfficeLedgerDAO = OfficeLedgerDAOFactory.GetOfficeLedgerDAO()
             dao.UpdateOffice(tran, office)
+            tran.Commit()
             If Not loginOffice Is Nothing AndAlso _
                 loginOffice.GetOfficeNo().Equals(office.GetOfficeNo()) Then
                 ' The login office becomes the caller's own instance, not a clone, so later
                 ' changes by the caller show through GetLoginOffice.
                 loginOffice = office
             End If
-            ' Only an office already cached is replaced, again with the caller's instance. An
+            ' Only an office already cached is replaced, with a clone of the caller's instance. An
             ' uncached office is read from the database on the next GetOffice.
             If Me.HasCahedOffice(office) Then
                 ' キャッシュにOffice情報を更新する。
-                cachedOffices(office.GetOfficeNo()) = office
+                cachedOffices(office.GetOfficeNo()) = CType(office.Clone(), Office)
             End If
-            tran.Commit()
 
         Catch ex As DAOException
             tran.Rollback()
