@@ -1196,6 +1196,7 @@ Public Class OfficeLedgerDAO
                 ymmStr = DBUtil.ToStr(reader("DB_TKYEND_YMM"))
             End While
             reader.Close()
+            command.Dispose()
             Return ymmStr
         Catch ex As OleDbException 'SQL実行時エラー
             LogUtil.WriteLog(ex, CObj(sql))
