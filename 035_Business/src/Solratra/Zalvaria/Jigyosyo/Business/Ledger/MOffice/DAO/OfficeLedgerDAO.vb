@@ -252,14 +252,17 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.DAO
 
                 ' 結果取得
                 dataReader = command.ExecuteReader()
-                While dataReader.Read()
-                    serviceItem = AssembleOfficeService(dataReader)
-                    resultList.Add(serviceItem)
-                End While
-                ' The reader is closed here, so the connection is free for the next command. An
-                ' office with no services yields an empty list.
-                dataReader.Close()
-                command.Dispose()
+                Try
+                    While dataReader.Read()
+                        serviceItem = AssembleOfficeService(dataReader)
+                        resultList.Add(serviceItem)
+                    End While
+                Finally
+                    ' The reader is closed here, so the connection is free for the next command. An
+                    ' office with no services yields an empty list.
+                    dataReader.Close()
+                    command.Dispose()
+                End Try
 
                 Return resultList
 
@@ -540,18 +543,20 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.DAO
 
                 ' An empty list runs no statement and returns 0. A list of Nothing throws a
                 ' NullReferenceException, which the OleDbException handler does not catch.
-                For i As Integer = 0 To officeServices.Count - 1
-                    serviceItem = CType(officeServices(i), OfficeService)
-                    SetInsertOfficeServiceParameters(command, officeNo, serviceItem)
+                Try
+                    For i As Integer = 0 To officeServices.Count - 1
+                        serviceItem = CType(officeServices(i), OfficeService)
+                        SetInsertOfficeServiceParameters(command, officeNo, serviceItem)
 
-                    ' SQLを実行
-                    command.ExecuteNonQuery()
-                    ' The count only includes rows whose insert completed. After a failure the
-                    ' exception replaces the return value.
-                    count += 1
-                Next
-
-                command.Dispose()
+                        ' SQLを実行
+                        command.ExecuteNonQuery()
+                        ' The count only includes rows whose insert completed. After a failure the
+                        ' exception replaces the return value.
+                        count += 1
+                    Next
+                Finally
+                    command.Dispose()
+                End Try
 
                 ' 登録件数を戻り値に設定
                 InsertOfficeServices = count
