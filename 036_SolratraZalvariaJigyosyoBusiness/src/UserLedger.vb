@@ -18,6 +18,7 @@ Public Class UserLedger
     ''' fields besides this one, so sharing it across callers carries no per-call state.
     ''' </summary>
     Private Shared singleton As UserLedger = New UserLedger()
+    Private Shared ReadOnly registLock As New Object()
     Public Shared Function GetInstance() As UserLedger
         Return singleton
     End Function
@@ -31,6 +32,7 @@ Public Class UserLedger
     ''' <br/>
     ''' </summary>
     Public Sub RegistUser(ByVal user As User)
+        SyncLock registLock
         ' 番号を取得
         Dim seqNo As Integer = GetNextSeqNo()
         ' The number is read on a separate connection that is already closed before the insert
@@ -59,6 +61,7 @@ Public Class UserLedger
                 con.Close()
             End If
         End Try
+        End SyncLock
     End Sub
 
 
