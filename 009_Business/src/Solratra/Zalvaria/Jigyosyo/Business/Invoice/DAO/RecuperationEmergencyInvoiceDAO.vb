@@ -106,6 +106,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' ADO.NET refuses to run a command on a connection with a pending local
                 ' transaction unless the command's Transaction is that transaction.
                 command = tx.Connection.CreateCommand()
+                Using command
 
                 ' SQL文の設定
                 command.CommandText = sqlConsolidating
@@ -152,6 +153,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                     command.ExecuteNonQuery()
 
                 Next
+                End Using
 
             Catch ex As System.Data.OleDb.OleDbException
                 ' ログを出力します。
@@ -182,6 +184,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' パラメータ設定処理
                 Dim command As IDbCommand
                 command = tx.Connection.CreateCommand()
+                Using command
 
                 ' SQL文の設定
                 command.CommandText = sqlConsolidating
@@ -204,6 +207,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' for a key goes through the same path as a resave.
                 command.ExecuteNonQuery()
                 '==========================================================
+                End Using
 
             Catch ex As System.Data.OleDb.OleDbException
                 ' ログを出力します。
