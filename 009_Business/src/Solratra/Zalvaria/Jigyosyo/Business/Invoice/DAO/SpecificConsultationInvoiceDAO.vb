@@ -92,7 +92,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             Try
                 ' The command must carry the transaction. An OLE DB command on a connection with a
                 ' pending local transaction refuses to execute without one.
-                Dim command As IDbCommand = tx.Connection.CreateCommand()
+                Using command As IDbCommand = tx.Connection.CreateCommand()
                 command.CommandText = sql
                 command.Transaction = tx
 
@@ -115,6 +115,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                     SetInsertSpecificConsultationDetailParameters(command, CType(list(i), SpecificConsultation), basic)
                     command.ExecuteNonQuery()
                 Next
+                End Using
 
             Catch oleDbEx As OleDbException
                 LogUtil.WriteLog(oleDbEx, logSql, basic)
@@ -143,9 +144,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
             ' columns in the same order, so one parameter setter serves both.
             Dim insertSql As String = CreateDeleteSpecificConsultationSql()
             Dim insertDetailSql As String = CreateDeleteSpecificConsultationDetailSql()
+            Dim failedSql As String = insertSql
 
             Try
-                Dim sqlCommand As IDbCommand = tx.Connection.CreateCommand()
+                Using sqlCommand As IDbCommand = tx.Connection.CreateCommand()
 
                 sqlCommand.CommandText = insertSql
                 sqlCommand.Transaction = tx
@@ -155,12 +157,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 sqlCommand.ExecuteNonQuery()
 
                 sqlCommand.CommandText = insertDetailSql
+                failedSql = insertDetailSql
                 ' The same six key values are bound again for the detail table.
                 SetDeleteSpecificConsultationParameters(sqlCommand, basic)
                 sqlCommand.ExecuteNonQuery()
+                End Using
 
             Catch oleDbEx As OleDbException
-                LogUtil.WriteLog(oleDbEx, insertSql, basic)
+                LogUtil.WriteLog(oleDbEx, failedSql, basic)
                 Throw New DAOException(ErrorMessageResource.GetInstance.GetMessage("DAO002"), oleDbEx)
             End Try
         End Sub
