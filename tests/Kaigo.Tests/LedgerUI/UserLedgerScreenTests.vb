@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports Kaigo.Tests.Business
@@ -113,6 +114,25 @@ Namespace LedgerUI
                 users.RegistUser(NewUser("0000030301", "00" & "139301", "保険 一郎", "要介護１"))
                 Assert.Equal("台帳市", users.GetUser("0000030301", "00139301").GetInsurance(Month).GetInsuranceName())
             End Using
+        End Sub
+
+        ''' <summary>
+        ''' J32, サービス情報 tab: opening a user with only 様式第二 after one with only the 給付管理票 keeps
+        ''' the second user's support office (UserServiceInfoControl.SetUserService).
+        ''' </summary>
+        <Fact>
+        Public Sub OpeningAUserKeepsItsSupportOffice()
+            Dim first As New User()
+            first.GetUserService().SetTargetForm(UserService.TargetForm.BenefitForm, True)
+            Dim second As New User()
+            second.GetUserService().SetTargetForm(UserService.TargetForm.No2Form, True)
+            second.GetUserService().SetSupportOfficeNo("1310000001")
+            Using control As New UserServiceInfoControl()
+                Dim setUserService As MethodInfo = GetType(UserServiceInfoControl).GetMethod("SetUserService", BindingFlags.NonPublic Or BindingFlags.Instance)
+                setUserService.Invoke(control, {first})
+                setUserService.Invoke(control, {second})
+            End Using
+            Assert.Equal("1310000001", second.GetUserService().GetSupportOfficeNo())
         End Sub
 
 #Region "Steps of the screens"
