@@ -69,6 +69,27 @@ Namespace Print
         End Sub
 
         ''' <summary>
+        ''' J11: the detail sheet of several invoices holds the later invoice's lines after 14 when
+        ''' an earlier invoice needs no detail sheet; that invoice printed alone writes no detail sheet.
+        ''' </summary>
+        <Fact>
+        Public Sub DetailSheetHoldsALaterInvoiceAfterOneWithoutDetailSheet()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice("1300000137")
+                Dim styles As IList = New ArrayList()
+                styles.Add(StyleInvoiceFactory.GetBasicInfoInvoice(Month, 1, "03", NewUser("0000130007", "明細 一郎")))
+                styles.Add(NewInvoice(NewUser("0000130008", "明細 二郎"), 2))
+
+                Call New DetailReportPrint().Print(2, styles)
+
+                Dim detail As String = File.ReadAllText(ReportFolder() & "/Detail.csv", Encoding.GetEncoding(932))
+                Assert.Contains("""11-1211"",""身体介護２"",""258""", detail)
+
+                Call New DetailReportPrint().Print(1, New ArrayList From {styles(0)})
+                Assert.False(File.Exists(ReportFolder() & "/Detail.csv"))
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' J21: the invoice list of an untransmitted claim (InvoiceListPrintForm over the claim's
         ''' SenderInvoiceInfo) holds each invoice's user and totals.
         ''' </summary>
