@@ -48,6 +48,31 @@ Namespace Master
             End Using
         End Sub
 
+        ''' <summary>A modified entry keeps its scale division apart from its office division.</summary>
+        <Fact>
+        Public Sub ModifyingAnEntryKeepsItsScaleDivision()
+            Foundation.UseApplicationDirectory()
+            Using New Business.SavedDatabase()
+                Dim controller As New ServiceMasterController()
+                Dim service As New CareService()
+                service.SetServiceType(ServiceType.BENEFIT_SERVICE)
+                service.SetServiceKindCode("78")
+                service.SetServiceItemCode("9001")
+                service.SetStartDate("20240401")
+                service.SetEndDate("99999999")
+                service.SetServiceName("地域通所介護（手入力）")
+                service.SetUnitage(500)
+                controller.RegistCareService(service)
+                Business.SavedDatabase.Execute("UPDATE T1MST01 SET DB_SJGSARAKSN_KBN = '2', DB_SJGSSCLKSN_KBN = '0' WHERE DB_SVSSYU_COD = '78' AND DB_SVSKMK_COD = '9001'")
+
+                Dim listed As CareService = FindService(controller.GetCareServices(ServiceType.BENEFIT_SERVICE), "78", "9001")
+                listed.SetUnitage(510)
+                controller.ModifyCareService(listed)
+
+                Assert.Equal("0", Business.SavedDatabase.Scalar("SELECT DB_SJGSSCLKSN_KBN FROM T1MST01 WHERE DB_SVSSYU_COD = '78' AND DB_SVSKMK_COD = '9001'"))
+            End Using
+        End Sub
+
         ''' <summary>
         ''' Hand-entered entries of a kind are listed for a month among the loaded ones, in code
         ''' order (ServiceMaster.GetCareServiceMaster, as the invoices' service search reads it).
