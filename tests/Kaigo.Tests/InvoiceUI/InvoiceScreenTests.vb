@@ -165,6 +165,28 @@ Namespace InvoiceUI
             End Using
         End Sub
 
+        ''' <summary>
+        ''' 特定入所者's 自動生成 (CreateImprisonedPersonDetail) on a facility invoice of 3 days: one food line
+        ''' 59-5111 (the office's 1,445 yen a day), which the invoice keeps when saved and opened again.
+        ''' </summary>
+        <Fact>
+        Public Sub GeneratesTheFoodLineOfAFacilityInvoice()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Dim controller As New InvoiceController()
+                Dim user As User = RegisteredUser("0000210801")
+                Dim style As OptionStyleInvoice = CType(NewInvoice(controller, user, "08", "51", 3), OptionStyleInvoice)
+                Dim basic As BasicInfo = style.GetBasicInfo()
+                basic.SetHospitalizationDays(3)
+                style.SetBasicInfo(basic)
+                style.CreateImprisonedPersonDetail()
+                controller.SaveStyle(style)
+
+                Dim line As SpecificImprisonedPersonDetail = CType(Assert.Single(CType(Open(controller, user, "08"), OptionStyleInvoice).GetImprisonedPersonDetailList()), SpecificImprisonedPersonDetail)
+                Assert.Equal("5111", line.GetCareService().GetServiceItemCode())
+                Assert.Equal(4335L, line.GetAmountCost())
+            End Using
+        End Sub
+
         ''' <summary>J11: PrintForm (print mode) prints the user's invoice; the basic sheet holds the user and the line entered.</summary>
         <Fact>
         Public Sub PrintFormPrintsTheInvoice()
