@@ -203,6 +203,23 @@ Namespace LedgerUI
             Assert.Equal(String.Empty, added.GetCommitmentOfficeNo())
         End Sub
 
+        ''' <summary>
+        ''' J29: after 登録 of an opened office (OfficeLedgerController.ModifyOffice), a change the
+        ''' screen makes to that office and does not save stays out of what GetOffice reads.
+        ''' </summary>
+        <Fact>
+        Public Sub AnUnsavedChangeAfterAModifyIsNotRead()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim controller As New OfficeLedgerController()
+                controller.RegistOffice(NewOffice("1300000306", "保存ケアセンター"))
+                Dim found As Office = controller.GetOffice("1300000306")
+                controller.ModifyOffice(found)
+                found.SetOfficeName("未保存ケアセンター")
+                Assert.Equal("保存ケアセンター", controller.GetOffice("1300000306").GetOfficeName())
+            End Using
+        End Sub
+
 #Region "Steps of the screens"
 
         ''' <summary>
