@@ -178,6 +178,27 @@ Namespace Menu
         End Sub
 
         ''' <summary>
+        ''' The start of the menu after an upgrade from 1.9.0 to 1.10.0 (kaigo_l_v.ini still names the
+        ''' old one) keeps the running version: only a newer stored version is a downgrade.
+        ''' </summary>
+        <Fact>
+        Public Sub StartAfterAnUpgradeKeepsTheRunningVersion()
+            Dim info As ApplicationInfo = ApplicationInfo.GetInstance()
+            Dim running As String = info.GetZalvariaVersion()
+            Using ini As New SavedFiles(ApplicationFile("kaigo_l_v.ini")), login As New MenuOffice(), menu As MenuForm = OpenMenu()
+                Try
+                    File.WriteAllText(ApplicationFile("kaigo_l_v.ini"), "[ZALVARIA_VER]" & vbLf & "ID=1.9.0" & vbLf)
+                    info.SetZalvariaVersion("1.10.0")
+                    info.SetLastOptimizationDate(Date.Today.ToString("yyyyMMdd"))
+                    Answering(Sub() menu.InitializeApplication())
+                    Assert.Equal("1.10.0", info.GetZalvariaVersion())
+                Finally
+                    info.SetZalvariaVersion(running)
+                End Try
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' J6: MDB更新 is offered when Application\Update holds Kaigo_L_Update.xml; 実行 applies the
         ''' update (4 / 4) and, once closed, the login office is dropped.
         ''' </summary>
