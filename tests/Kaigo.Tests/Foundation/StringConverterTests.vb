@@ -31,6 +31,13 @@ Namespace Foundation
         End Sub
 
         <Fact>
+        Public Sub CsvFieldsDoubleTheQuotesOfTheirText()
+            ' A text such as 5"x stays one field of the invoice CSV.
+            Assert.Equal("""5""""x"",", CSVUtil.ToCSV("5""x"))
+            Assert.Equal("""5""""x""", CSVUtil.ToEndCSV("5""x"))
+        End Sub
+
+        <Fact>
         Public Sub ServiceMonthsGetTheirReportSuffix()
             Assert.Equal("令和02年04月分", StringConverter.ToServiceSubjectYears("202004"))
             Assert.Equal("平成30年03月審査分", StringConverter.ToExaminationYM("201803"))
