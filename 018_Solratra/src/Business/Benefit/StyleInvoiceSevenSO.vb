@@ -144,7 +144,7 @@ Namespace Business.Benefit
 
                     Dim cservice As EnterpriseService = Nothing
                     ' 利用者独自単位の取得を試みる
-                    If Not wkInfo.GetUserAddress.Equals("000000") OrElse wkInfo.GetUserAddress.Equals("") Then
+                    If Not (wkInfo.GetUserAddress.Equals("000000") OrElse wkInfo.GetUserAddress.Equals("")) Then
                         cservice = wkMaster.GetEnterpriseService(wkInfo.GetServiceKindCode(), wkInfo.GetServiceItemCode(), Me.basicInvoice.GetServiceYmm(), wkInfo.GetUserAddress())
                     End If
 
@@ -546,7 +546,7 @@ Namespace Business.Benefit
                     For Each total As TotalInfo In totalList
                         If (total.GetPublicExpenseUnitPrice(i) > 0) _
                             OrElse (total.GetPublicExpenseTradingVolumeUnitPrice(i) > 0) _
-                            OrElse (total.GetPublicExpenseUnitPrice(i) > 0) _
+                            OrElse (total.GetPublicExpenseAmountClaimed(i) > 0) _
                             OrElse (total.GetPublicExpenseTradingVolumeAmountClaimed(i) > 0) Then
                             Exit For
                         End If

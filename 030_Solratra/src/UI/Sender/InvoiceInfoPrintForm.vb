@@ -66,6 +66,10 @@ Namespace UI.Sender
         End Function
 
         Private Sub btn_select_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_select.Click
+            If Me.rdo_Before.Checked = False AndAlso Me.rdo_After.Checked = False Then
+                Return
+            End If
+
             Try
                 If Me.rdo_After.Checked = True Then
                     ' The corrected notice is built only here, on the UI thread and before the
@@ -84,6 +88,9 @@ Namespace UI.Sender
 
                 ' Started before the modal preview opens. ShowDialog below blocks until
                 ' PrintReport closes the preview, whether printing succeeded or failed.
+                ' The preview's window handle is created here on the UI thread, so PrintReport
+                ' always posts back to it through BeginInvoke.
+                Dim previewHandle As IntPtr = Me.PrintPreviewForm.Handle
                 Dim th As New System.Threading.Thread(AddressOf PrintReport)
                 th.Start()
                 Me.PrintPreviewForm.ShowDialog()

@@ -91,11 +91,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 
                                 Else
 
-                                    ' The counter starts at 0 and the test is strict, so D1 rows
-                                    ' are written while it is 0 through 15, and each later invoice
-                                    ' gets a T1 overflow row instead. With 20 such invoices, 16 D1
-                                    ' rows and 4 T1 rows are written.
-                                    If MaxKohiDetailRow < intKohiCount Then
+                                    ' The counter starts at 0, so D1 rows are written while it is
+                                    ' 0 through 14, and each later invoice gets a T1 overflow row
+                                    ' instead. With 20 such invoices, 15 D1 rows and 5 T1 rows
+                                    ' are written.
+                                    If MaxKohiDetailRow <= intKohiCount Then
                                         ' 行数が15行を超えた場合
 
                                         csvWrite.AddRecord(SetOverflowData())
@@ -429,6 +429,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 ' 公費サービス名
                 If Not pe Is Nothing Then
                     listInvoiceInfo.Add(pe.GetName())
+                Else
+                    listInvoiceInfo.Add(String.Empty)
                 End If
 
                 ' This looks up the same public expense a second time. When that lookup throws a
@@ -550,6 +552,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                 ' 公費情報を取得する
                 Dim senderDC As New SenderDataController()
                 Dim pe As PublicExpense = senderDC.GetPublicExpense(lawNo, claimYear.GetServiceMonth())
+                If pe Is Nothing Then
+                    Return False
+                End If
                 ' Returns True at the first service with the specific-entrance flag; a law with no
                 ' services gives False.
                 For Each peService As PublicExpenseService In pe.GetPublicExpenseServices()

@@ -927,13 +927,16 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 Dim datareader As IDataReader = cmd.ExecuteReader()
 
                 'アセンブル
-                Do While datareader.Read()
-                    Dim service As Business.Master.TO.CareService = AssembleCareService(datareader)
-                    result.Add(service)
-                Loop
-
-                'リソースの解放
-                datareader.Close()
+                Try
+                    Do While datareader.Read()
+                        Dim service As Business.Master.TO.CareService = AssembleCareService(datareader)
+                        result.Add(service)
+                    Loop
+                Finally
+                    'リソースの解放
+                    datareader.Close()
+                    cmd.Dispose()
+                End Try
 
                 Return result
 
@@ -1023,11 +1026,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                 Dim datareader As IDataReader = cmd.ExecuteReader()
 
                 'アセンブル
-                If datareader.Read() Then
-                    Return False
-                End If
+                Dim found As Boolean = datareader.Read()
 
-                Return True
+                'リソースの解放
+                datareader.Close()
+
+                Return Not found
 
             Catch ex As OleDbException
                 LogUtil.WriteLog(ex, sql)
@@ -1100,13 +1104,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim dt01 As DataTable = dataSet.Tables("TTMST01")
                     For Each recordRow01 As DataRow In dt01.Rows
                         cmd = tx.Connection.CreateCommand
+                        Using cmd
                         cmd.Transaction = tx
                         cmd.CommandText = t1Sql
 
                         Me.SetInsertMasterInfoFromTryParameters(cmd, dt01, recordRow01)
 
                         cmd.ExecuteNonQuery()
-                        cmd.Dispose()
+                        End Using
 
                     Next
                 Catch ex As OleDbException
@@ -1119,13 +1124,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim dt02 As DataTable = dataSet.Tables("TTMST02")
                     For Each recordRow02 As DataRow In dt02.Rows
                         cmd = tx.Connection.CreateCommand
+                        Using cmd
                         cmd.Transaction = tx
                         cmd.CommandText = t2Sql
 
                         Me.SetInsertMasterInfoFromTryParameters(cmd, dt02, recordRow02)
 
                         cmd.ExecuteNonQuery()
-                        cmd.Dispose()
+                        End Using
                     Next
                 Catch ex As OleDbException
                     LogUtil.WriteLog(ex, t2Sql)
@@ -1137,13 +1143,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
                     Dim dt05 As DataTable = dataSet.Tables("TTMST05")
                     For Each recordRow05 As DataRow In dt05.Rows
                         cmd = tx.Connection.CreateCommand
+                        Using cmd
                         cmd.Transaction = tx
                         cmd.CommandText = t5Sql
 
                         Me.SetInsertMasterInfoFromTryParameters(cmd, dt05, recordRow05)
 
                         cmd.ExecuteNonQuery()
-                        cmd.Dispose()
+                        End Using
                     Next
                 Catch ex As OleDbException
                     LogUtil.WriteLog(ex, t5Sql)
@@ -2326,7 +2333,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             command.Parameters.Add(New OleDbParameter("DB_KINDCALC_KBN", DBUtil.ToObj(cc.GetKindNumCalcType())))
             command.Parameters.Add(New OleDbParameter("DB_SVSRYO_KBN", DBUtil.ToObj(cc.GetServiceCondition())))
             command.Parameters.Add(New OleDbParameter("DB_SJGSARAKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
-            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
+            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetScaledivision())))
             command.Parameters.Add(New OleDbParameter("DB_MAMGSVSKSN_KBN", DBUtil.ToObj(sc.GetAreaivision())))
 
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_KBN", DBUtil.ToObj(sc.GetSyoguksn())))
@@ -2476,7 +2483,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             command.Parameters.Add(New OleDbParameter("DB_KINDCALC_KBN", DBUtil.ToObj(cc.GetKindNumCalcType())))
             command.Parameters.Add(New OleDbParameter("DB_SVSRYO_KBN", DBUtil.ToObj(cc.GetServiceCondition())))
             command.Parameters.Add(New OleDbParameter("DB_SJGSARAKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
-            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetOfficedivision())))
+            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(sc.GetScaledivision())))
             command.Parameters.Add(New OleDbParameter("DB_MAMGSVSKSN_KBN", DBUtil.ToObj(sc.GetAreaivision())))
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_KBN", DBUtil.ToObj(sc.GetSyoguksn())))
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_TNI", DBUtil.ToObj(careService.GetUnitageSyoguksn())))
@@ -2546,7 +2553,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.DAO
             Else
                 command.Parameters.Add(New OleDbParameter("DB_MSTTNU_KBN", "0"))
             End If
-            command.Parameters.Add(New OleDbParameter("DB_MSTSBT_KBN", serviceType))
+            command.Parameters.Add(New OleDbParameter("DB_MSTSBT_KBN", CStr(serviceType)))
             ' The start-date condition in this SQL is a strict "<" against this fixed literal, so
             ' a row starting on that day itself is excluded.
             command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMD", "20090401"))
