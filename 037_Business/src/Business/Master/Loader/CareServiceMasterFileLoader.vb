@@ -14,10 +14,10 @@ Namespace Business.Master.Loader
         Implements ICareServiceMasterFileLoader
 
         ''' <summary>
-        ''' Minimum field count per row. Longer rows are accepted, and some columns past this count
-        ''' are read only when the row is long enough.
+        ''' Minimum field count per row, one past the highest column read unconditionally. Longer
+        ''' rows are accepted.
         ''' </summary>
-        Private Const ValidTokenCount As Integer = 256
+        Private Const ValidTokenCount As Integer = CSVIndex.KaigoSyokuinBaseup + 1
 
         Private Enum CSVIndex As Integer
             ServiceKindCode = 0
