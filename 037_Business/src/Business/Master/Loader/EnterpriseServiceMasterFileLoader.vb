@@ -20,7 +20,7 @@ Public Class EnterpriseServiceMasterFileLoader
     ''' Minimum number of comma-separated fields a row must have. Rows with more fields are
     ''' accepted, and the extra fields are ignored.
     ''' </summary>
-    Private Const ValidTokenCount As Integer = 263
+    Private Const ValidTokenCount As Integer = CSVIndex.KaigoSyokuinBaseup + 1
 
     ''' <summary>
     ''' Created once, when the class is first used. Load keeps all its state in local variables, so
