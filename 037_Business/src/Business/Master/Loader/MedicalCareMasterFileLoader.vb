@@ -19,7 +19,7 @@ Public Class MedicalCareMasterFileLoader
     ''' <summary>
     ''' Minimum field count per row. Longer rows are accepted.
     ''' </summary>
-    Private Const ValidTokenCount As Integer = 42
+    Private Const ValidTokenCount As Integer = 43
 
     ''' <summary>
     ''' Created once on first use. Load keeps its state in local variables, so nothing carries over
