@@ -81,12 +81,12 @@ Namespace Business.Master.Loader
                 ' no file is written.
                 errorLogFileName = Util.Info.ApplicationInfo.GetInstance().GetLogDirectory() + System.DateTime.Now.ToString("yyyyMMddHHmm") + ".txt"
                 While streamReader.Peek >= 0
-                    ' All double quotes are dropped before the split, so a quoted field that
-                    ' contains a comma becomes two tokens.
-                    Dim line As String = streamReader.ReadLine().Replace("""", "")
+                    ' Double quotes are dropped while splitting, and a comma inside a quoted
+                    ' field stays part of that field.
+                    Dim line As String = streamReader.ReadLine()
 
                     ' CSV のトークン数体チェック
-                    Dim tokens() As String = line.Split(",".ToCharArray)
+                    Dim tokens() As String = SplitCsvLine(line)
                     ' Rows with fewer than 19 fields are logged with LOD008 and not checked
                     ' further.
                     If tokens.Length < ValidTokenCount Then
@@ -159,6 +159,27 @@ Namespace Business.Master.Loader
                 End If
             End Try
 
+        End Function
+
+        ''' <summary>
+        ''' Splits one CSV line at commas outside double quotes and drops the quotes.
+        ''' </summary>
+        Private Shared Function SplitCsvLine(ByVal line As String) As String()
+            Dim fields As New System.Collections.Generic.List(Of String)
+            Dim field As New System.Text.StringBuilder()
+            Dim inQuotes As Boolean = False
+            For Each c As Char In line
+                If c = """"c Then
+                    inQuotes = Not inQuotes
+                ElseIf c = ","c AndAlso Not inQuotes Then
+                    fields.Add(field.ToString())
+                    field.Length = 0
+                Else
+                    field.Append(c)
+                End If
+            Next
+            fields.Add(field.ToString())
+            Return fields.ToArray()
         End Function
 
         ''' <summary>
