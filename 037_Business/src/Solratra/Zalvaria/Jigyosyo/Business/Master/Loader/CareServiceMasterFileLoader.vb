@@ -15,7 +15,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.Loader
         ''' <summary>
         ''' Minimum column count a row must have. Shorter rows, blank lines included, fail the load.
         ''' </summary>
-        Private Const ValidTokenCount As Integer = 256
+        Private Const ValidTokenCount As Integer = CInt(CSVIndex.UnitageSyoguksn) + 1
 
         ''' <summary>
         ''' Zero-based column positions in one row, and only these columns are read. Support1 and
@@ -430,10 +430,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.Loader
             End If
 
             ' 単位数(小黒筋様式)
-            If tokens(ValidTokenCount).Equals(String.Empty) Then
+            If tokens(CSVIndex.UnitageSyoguksn).Equals(String.Empty) Then
                 careServiceItem.SetUnitageSyoguksn(0)
             Else
-                careServiceItem.SetUnitageSyoguksn(Integer.Parse(tokens(ValidTokenCount)))
+                careServiceItem.SetUnitageSyoguksn(Integer.Parse(tokens(CSVIndex.UnitageSyoguksn)))
             End If
 
             Dim search As ServiceSearchConfiguration = careServiceItem.GetSearchConfiguration()
