@@ -19,7 +19,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.Loader
         ''' <summary>
         ''' A line with fewer fields than this is rejected before any field is read.
         ''' </summary>
-        Private Const ValidTokenCount As Integer = 42
+        Private Const ValidTokenCount As Integer = 43
         ''' <summary>
         ''' 医療マスター読込クラスのインスタンスを取得します。
         ''' </summary>
