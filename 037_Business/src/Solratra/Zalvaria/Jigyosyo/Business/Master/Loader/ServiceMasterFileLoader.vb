@@ -116,18 +116,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.Loader
                 ' every row of one load gets the same value.
                 While sr.Peek >= 0
                     Dim csvOn As String = sr.ReadLine()
-                    Dim csv As String = ""
-                    ' Quotes are removed only when the line both starts and ends with one, and
-                    ' then all of them go, so a comma inside a quoted field still splits. A blank
-                    ' line yields one token and fails the count check below.
-                    If csvOn.StartsWith("""") And csvOn.EndsWith("""") Then
-                        csv = csvOn.Replace("""", "")
-                    Else
-                        csv = csvOn
-                    End If
+                    ' Double quotes are dropped while splitting, and a comma inside a quoted field
+                    ' stays part of that field. A blank line yields one token and fails the count
+                    ' check below.
 
                     'カンマで分割
-                    Dim tokens() As String = csv.Split(",".ToCharArray)
+                    Dim tokens() As String = SplitCsvLine(csvOn)
                     ' This is the same array, not a copy, so the trimming and Skulmt replacement
                     ' done by CheckData show in the logged tokens.
                     Dim tokensSub() As String = tokens
@@ -196,6 +190,27 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.Loader
                 End If
             End Try
 
+        End Function
+
+        ''' <summary>
+        ''' Splits one CSV line at commas outside double quotes and drops the quotes.
+        ''' </summary>
+        Private Shared Function SplitCsvLine(ByVal line As String) As String()
+            Dim fields As New System.Collections.Generic.List(Of String)
+            Dim field As New System.Text.StringBuilder()
+            Dim inQuotes As Boolean = False
+            For Each c As Char In line
+                If c = """"c Then
+                    inQuotes = Not inQuotes
+                ElseIf c = ","c AndAlso Not inQuotes Then
+                    fields.Add(field.ToString())
+                    field.Length = 0
+                Else
+                    field.Append(c)
+                End If
+            Next
+            fields.Add(field.ToString())
+            Return fields.ToArray()
         End Function
 
         '----------------------------------------------------------------------
