@@ -726,7 +726,7 @@ Public Class ClaimYearInfo
             Dim benefitsSevenCount As ArrayList = New ArrayList
             For Each targetUser As User In users
                 ' ユーザID指定で業務データを削除
-                benefitsSevenCount = claimyearsDAO.DeleteBusinessDataByUserid(dbTx, targetUser, claimYear)
+                benefitsSevenCount.AddRange(claimyearsDAO.DeleteBusinessDataByUserid(dbTx, targetUser, claimYear))
             Next
 
             dbTx.Commit()
