@@ -948,11 +948,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Sender
 
                 Dim lists As New ArrayList
                 For Each userlist As Ledger.MUser.TO.User In users
-				    lists = dao.DeleteBusinessDataByUserid(trans, userlist)
+				    lists.AddRange(dao.DeleteBusinessDataByUserid(trans, userlist))
 				Next
                 trans.Commit()
                 trans = connection.BeginTransaction()
-                ' lists holds the result of the most recent per-user call. With an empty users
+                ' lists holds the results of all per-user calls. With an empty users
                 ' list it stays empty, and the second transaction commits without deleting.
                 If lists.Count > 0 Then
                     dao.DeleteBusinessDataByUserid(trans, lists)
