@@ -253,6 +253,7 @@ Public Class CustomCmbBoxListView
     Private Sub ListView_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Lv.MouseLeave
         leaveClickFlag = True
         ' After the pointer has left the list, a left-button release on the control closes it.
+        RemoveHandler Me.MouseUp, AddressOf CustomNumber_MouseUp
         AddHandler Me.MouseUp, AddressOf CustomNumber_MouseUp
     End Sub
 
@@ -353,7 +354,7 @@ Public Class CustomCmbBoxListView
         Dim oldSelectedIndex As String = Me._SelectedIndex
         CustomCmbBoxListView_LvColorReSet()
 
-        If Me.Lv.SelectedItems(0).Index Mod 2 <> 0 Then
+        If Lv.SelectedItems.Count > 0 AndAlso Me.Lv.SelectedItems(0).Index Mod 2 <> 0 Then
             _OldColor = _GusuuGyouColor
         Else
             _OldColor = _DefaultColor
@@ -364,8 +365,8 @@ Public Class CustomCmbBoxListView
         End If
         If (_SelectedIndex <> -1) Then
             SetCommboBox_Text(_SelectedIndex)
-            AddHandler CmbBox.TextChanged, AddressOf CustomCmbBoxListView_CmbBoxTextChanged
         End If
+        AddHandler CmbBox.TextChanged, AddressOf CustomCmbBoxListView_CmbBoxTextChanged
 
         Call HidenLV()
 
@@ -504,7 +505,7 @@ Public Class CustomCmbBoxListView
             End If
             ' Button mode jumps to the first row whose first bound column starts with the typed
             ' character. ComboBox.FindString ignores case.
-            findindex = Me._ListDataTB.FindString(e.KeyChar)
+            If Me._ListDataTB IsNot Nothing Then findindex = Me._ListDataTB.FindString(e.KeyChar)
             If findindex <> -1 Then
                 _OldIndex = findindex
                 _OldColor = Me.Lv.Items(findindex).BackColor
@@ -636,6 +637,7 @@ Public Class CustomCmbBoxListView
         Next
     End Sub
     Private Sub HidenLV()
+        _CmbBoxDorpDown = False
         Lv.Visible = False
         Me.Width = DesignCmbWidth
         Me.Height = CtrlHeight
@@ -662,12 +664,12 @@ Public Class CustomCmbBoxListView
         Dim cd As String = String.Empty
         Dim name As String = String.Empty
         ' Item text holds the row number, so SubItems(n) is table column n-1. SubItems(1) and (4)
-        ' therefore match columns 0 and 3 below. Equals against a cell object matches only String
-        ' cells. If no row matches, _SelectedIndex keeps its old value.
+        ' therefore match columns 0 and 3 below; column 3 is used only when the table has it.
+        ' Cells are compared by their text. If no row matches, _SelectedIndex keeps its old value.
         cd = Lv.Items(oldindex).SubItems(1).Text
-        name = Lv.Items(oldindex).SubItems(4).Text
+        If Lv.Items(oldindex).SubItems.Count > 4 Then name = Lv.Items(oldindex).SubItems(4).Text
         For i As Integer = 0 To listViewData.Rows.Count - 1
-            If cd.Equals(listViewData.Rows(i)(0)) AndAlso name.Equals(listViewData.Rows(i)(3)) Then
+            If cd.Equals(listViewData.Rows(i)(0).ToString()) AndAlso (listViewData.Columns.Count < 4 OrElse name.Equals(listViewData.Rows(i)(3).ToString())) Then
                 Me._SelectedIndex = i
                 Exit For
             End If
@@ -687,8 +689,9 @@ Public Class CustomCmbBoxListView
             _SelectedIndex = -1
             If Not String.Empty.Equals(CmbBox.Text) Then
                 ' Find runs on the next Tick, 300 ms later, rather than on each keystroke.
-                ' Timer_Tick disables the timer, so it fires once. findTimer exists only if
-                ' IsNyuuryoku was True when the control loaded.
+                ' Timer_Tick disables the timer, so it fires once. findTimer is created here if
+                ' IsNyuuryoku was False when the control loaded.
+                If findTimer Is Nothing Then findTimer = New Timer()
                 findTimer.Enabled = True
                 findTimer.Interval = 300
             Else
@@ -719,8 +722,9 @@ Public Class CustomCmbBoxListView
     ''' </summary>
     Public Sub Clear()
         ' Lv.Clear removes columns as well as items, so BindDataTB must run again before the list
-        ' is shown.
+        ' is shown. The stored full table goes too, so the next BindDataTB stores its table.
         Me.Lv.Clear()
+        listViewData = Nothing
         RemoveHandler CmbBox.TextChanged, AddressOf CustomCmbBoxListView_CmbBoxTextChanged
         Me.CmbBox.Text = String.Empty
         Me.Button1.Text = String.Empty
@@ -760,6 +764,9 @@ Public Class CustomCmbBoxListView
 
             For i As Integer = 0 To scores.Length - 1
                 Me._Hyoujikey(i) = scores(i)
+            Next
+            For i As Integer = scores.Length To _Hyoujikey.Length - 1
+                Me._Hyoujikey(i) = 0
             Next
         End If
     End Sub
@@ -831,6 +838,7 @@ Public Class CustomCmbBoxListView
 
         e.Graphics.DrawString("6", f, b, rect, sf)
         b.Dispose()
+        f.Dispose()
         sf.Dispose()
     End Sub
 
