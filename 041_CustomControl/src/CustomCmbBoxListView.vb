@@ -845,7 +845,7 @@ Public Class CustomCmbBoxListView
     Private Sub CustomCmbBoxListView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CmbBox.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             'イベントを横取り
-            Me.ContextMenu = New System.Windows.Forms.ContextMenu()
+            If Me.ContextMenu Is Nothing OrElse Me.ContextMenu.MenuItems.Count > 0 Then Me.ContextMenu = New System.Windows.Forms.ContextMenu()
             CType(sender, Control).Capture = True
         End If
     End Sub
