@@ -185,6 +185,8 @@ Public Class CustomComboBox
                     ElseIf "Ｚ".Equals(stFormat) Then
                         If CustomComboBox_GetCharacterCode01(tmpStr) Then
                             tmpStr = StrConv(tmpStr, VbStrConv.Wide)
+                        Else
+                            tmpStr = ""
                         End If
                     ElseIf "9".Equals(stFormat) Then
                         ' Char.IsDigit also accepts full-width digits, so "１" is kept and narrowed
@@ -194,6 +196,8 @@ Public Class CustomComboBox
                         Else
                             tmpStr = ""
                         End If
+                    ElseIf Not String.IsNullOrEmpty(stFormat) Then
+                        tmpStr = ""
                     End If
 
                     strMakeString &= tmpStr
@@ -208,6 +212,7 @@ Public Class CustomComboBox
                     Clipboard.SetText(strMakeString)
                 Else
                     e.Handled = True
+                    beflipboardTxt = String.Empty
                 End If
 
 
@@ -272,10 +277,11 @@ Public Class CustomComboBox
             Return
         End If
 
-        ' Puts the pre-paste clipboard text back after a filtered paste. The saved text stays set
-        ' until the next key press, so any text change before then writes it again.
+        ' Puts the pre-paste clipboard text back after a filtered paste. The saved text is then
+        ' cleared, so later text changes leave the clipboard alone.
         If Not beflipboardTxt Is Nothing AndAlso Not String.Empty.Equals(beflipboardTxt) Then
             Clipboard.SetText(beflipboardTxt)
+            beflipboardTxt = String.Empty
         End If
     End Sub
 
@@ -500,6 +506,7 @@ Public Class CustomComboBox
         Catch ex As Exception
         Finally
             p.Dispose()
+            g.Dispose()
         End Try
     End Sub
 
