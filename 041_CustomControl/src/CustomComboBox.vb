@@ -208,8 +208,10 @@ Public Class CustomComboBox
                 If Not String.Empty.Equals(strMakeString) Then
                     ' The filtered text goes onto the clipboard so the default paste inserts it.
                     ' TextChanged then puts the original text back. For example, with format "9"
-                    ' and Both, "a1 2" pastes as "1 2".
+                    ' and Both, "a1 2" pastes as "1 2". A paste that changes no text raises no
+                    ' TextChanged, so the posted call puts it back.
                     Clipboard.SetText(strMakeString)
+                    Me.BeginInvoke(New MethodInvoker(Sub() CustomComboBox_TextChanged(Me, EventArgs.Empty)))
                 Else
                     e.Handled = True
                     beflipboardTxt = String.Empty
@@ -332,7 +334,7 @@ Public Class CustomComboBox
 
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             ' An empty menu replaces the default edit menu, so a right click shows nothing.
-            Me.ContextMenu = New ContextMenu
+            If Me.ContextMenu Is Nothing OrElse Me.ContextMenu.MenuItems.Count > 0 Then Me.ContextMenu = New ContextMenu
 
             ' Releases the mouse capture taken on mouse down.
             CType(sender, System.Windows.Forms.Control).Capture = False
