@@ -13,6 +13,7 @@ Public Class CustomDecimalNumber
         
         e.Graphics.DrawString(Me.Text,Me.Font,foreCrClr,Me.ClientRectangle,_stringFormat )
         foreCrClr.Dispose()
+        _stringFormat.Dispose()
         
     End Sub
 #End Region
@@ -394,7 +395,7 @@ Public Class CustomDecimalNumber
                                 TextS = StrL
                             Case Else
                                 CharNum = Me.MaxLength - 3
-                                TextS = StrL.Substring(0, CharNum)
+                                TextS = StrL.Substring(0, Math.Min(CharNum, StrL.Length))
                         End Select
                     Else
                         ' Without a point at most MaxLength - 1 digits are kept, e.g. nine when
@@ -410,7 +411,7 @@ Public Class CustomDecimalNumber
                     If String.IsNullOrEmpty(Me.SelectedText) Then
                         ' Without a selection the paste may only fill the room left up to
                         ' MaxLength, counting the separators already shown.
-                        CharNum = Me.MaxLength - Text.Length
+                        CharNum = Math.Max(0, Me.MaxLength - Text.Length)
                         If StrL.Length > CharNum Then
                             TextS = StrL.Substring(0, CharNum)
                         Else
@@ -615,16 +616,24 @@ Public Class CustomDecimalNumber
 
         ' Commas are stripped before Val because Val stops at the first character it cannot read,
         ' so "1,234.5" would give 1; empty text gives 0 and becomes "0.00".
-        Dim strTmp As Double = Val(Replace(Me.Text, ",", ""))
+        Dim strTmp As Decimal = ParseAmount(Replace(Me.Text, ",", ""))
         ' Every edit is shown again with separators and exactly two decimals, e.g. "1234.5"
         ' becomes "1,234.50", and a third decimal is rounded, e.g. 12.534 shows as "12.53".
         Me.Text = Format(strTmp, "###,##0.00")
         ' Value is refreshed only here, from the text already reformatted, so it never holds more
         ' than two decimals.
-        _textValue = Val(Replace(Me.Text, ",", ""))
+        _textValue = ParseAmount(Replace(Me.Text, ",", ""))
 
         AddHandler Me.TextChanged, AddressOf CustomNumber_TextChanged
     End Sub
+
+    Private Shared Function ParseAmount(ByVal s As String) As Decimal
+        Dim amount As Decimal
+        If Decimal.TryParse(s, System.Globalization.NumberStyles.AllowDecimalPoint Or System.Globalization.NumberStyles.AllowLeadingSign, System.Globalization.CultureInfo.InvariantCulture, amount) Then
+            Return amount
+        End If
+        Return CDec(Val(s))
+    End Function
 #End Region
 
 End Class
