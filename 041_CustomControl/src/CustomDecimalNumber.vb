@@ -508,7 +508,7 @@ Public Class CustomDecimalNumber
         If (e.Button = System.Windows.Forms.MouseButtons.Right) Then
             ' An empty ContextMenu replaces the built-in edit menu, whose Paste would not pass
             ' through the KeyPress filtering.
-            Me.ContextMenu = New ContextMenu
+            If Me.ContextMenu Is Nothing OrElse Me.ContextMenu.MenuItems.Count > 0 Then Me.ContextMenu = New ContextMenu
             CType(sender, Control).Capture = False
         End If
 
