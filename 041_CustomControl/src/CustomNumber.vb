@@ -178,6 +178,7 @@ Partial Public Class CustomNumber
         e.Graphics.DrawString(Me.Text, Me.Font, sb, Me.ClientRectangle, _sf)
 
         sb.Dispose()
+        _sf.Dispose()
     End Sub
 #End Region
 
@@ -819,6 +820,7 @@ System.ComponentModel.DefaultValue("")> _
         Dim dText As String = String.Empty  'クリップボードの文字列
         Dim retText As String = String.Empty
         Dim intMaxLen As Integer = 0
+        Dim strPasteOld As String = Me.Text
 
         '小数点を最後に入力した場合
         If Me.TextFormat = DataFormat.SyouSuu AndAlso Not "".Equals(Me.Text) _
@@ -1007,7 +1009,7 @@ System.ComponentModel.DefaultValue("")> _
                     Else
                         intMaxLen = oldMaxLength - Replace(Me.Text, ",", "").Length
                     End If
-                    If Replace(strText, "-", "").Length > intMaxLen Then
+                    If strText.Replace("-", "").Length > intMaxLen Then
                         If strText.Contains("-") Then
                             ' One extra character is kept for a pasted minus sign.
                             retText = strText.Substring(0, intMaxLen + 1)
@@ -1028,7 +1030,7 @@ System.ComponentModel.DefaultValue("")> _
                     Else
                         intMaxLen = oldMaxLength - Replace(Me.Text, ",", "").Length + Replace(Me.SelectedText, ",", "").Length
                     End If
-                    If Replace(strText, "-", "").Length > intMaxLen Then
+                    If strText.Replace("-", "").Length > intMaxLen Then
                         If strText.Contains("-") Then
                             retText = strText.Substring(0, intMaxLen + 1)
                         Else
@@ -1089,8 +1091,13 @@ System.ComponentModel.DefaultValue("")> _
                 ' TextBox pastes from the clipboard when the key is left unhandled.
                 Clipboard.SetText(retText)
             Else
-                ' If nothing usable is left, the paste is suppressed.
+                ' If nothing usable is left, the paste is suppressed and the text is put back.
                 e.Handled = True
+                If Not Me.Text.Equals(strPasteOld) Then
+                    RemoveHandler Me.TextChanged, AddressOf Me.CustomNumber_TextChanged
+                    Me.Text = strPasteOld
+                    AddHandler Me.TextChanged, AddressOf Me.CustomNumber_TextChanged
+                End If
             End If
 
         ElseIf e.KeyChar = ChrW(24) Then 'ctrl+x
@@ -1195,7 +1202,7 @@ System.ComponentModel.DefaultValue("")> _
 
                 oldText = Me.Text
                 oldLenText = oldlen
-                If useNegativeColorFlg AndAlso ((numValue < 0 AndAlso Me.ValueSign = DataType.NoControl) _
+                If useNegativeColorFlg AndAlso (((numValue < 0 OrElse Me.Text.Contains("-")) AndAlso Me.ValueSign = DataType.NoControl) _
                 OrElse Me.ValueSign = DataType.Negative) Then
                     RemoveHandler Me.TextChanged, AddressOf Me.CustomNumber_TextChanged
                     Me.ForeColor = NegativeColor
@@ -1231,7 +1238,7 @@ System.ComponentModel.DefaultValue("")> _
                 End If
 
                 ' Example: "-1234" is formatted as "1,234" and then becomes "-1,234".
-                If Me.ValueSign <> DataType.Positive AndAlso oldText.Contains("-") = True AndAlso InStr(Me.Text, "-") <= 0 Then
+                If Me.ValueSign <> DataType.Positive AndAlso (oldText.Contains("-") = True OrElse Me.ValueSign = DataType.Negative) AndAlso InStr(Me.Text, "-") <= 0 Then
                     Me.Text = "-" & Me.Text
                 End If
 
@@ -1840,7 +1847,7 @@ System.ComponentModel.DefaultValue("")> _
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' An empty menu replaces the default edit menu, so pasting from a menu can't bypass
             ' the Ctrl+V filtering in KeyPress.
-            Me.ContextMenu = New System.Windows.Forms.ContextMenu()
+            If Me.ContextMenu Is Nothing OrElse Me.ContextMenu.MenuItems.Count > 0 Then Me.ContextMenu = New System.Windows.Forms.ContextMenu()
             DirectCast(sender, Control).Capture = False
         End If
     End Sub
