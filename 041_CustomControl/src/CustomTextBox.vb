@@ -187,6 +187,7 @@ Public Class CustomTextBox
                 If String.Empty.Equals(stResult) = False Then
                     beflipboardSetFlg = True
                     Clipboard.SetText(stResult)
+                    Me.BeginInvoke(New MethodInvoker(AddressOf RestoreClipboard))
                 Else
                     e.Handled = True
                 End If
@@ -315,9 +316,10 @@ Public Class CustomTextBox
             beflipboardTxt = String.Empty
         End If
         ' Assigning Text moves the caret, so its position is saved and restored. If narrowing
-        ' lengthens the text, as "ガ" becoming "ｶﾞ", the restored caret lands before the added
+        ' lengthens the text, as "ガ" becoming "ｶﾞ", the restored caret is moved past the added
         ' character.
         Dim tempStart As Integer = Me.SelectionStart
+        Dim tempLen As Integer = Len(Me.Text)
         If Len(stFormat) = 2 AndAlso InStr(stFormat, "H") <> 0 AndAlso InStr(stFormat, "K") <> 0 Then '半角フリガナの場合
             ' The handler is detached while Text is reassigned, so the assignment does not
             ' re-enter this method.
@@ -330,7 +332,15 @@ Public Class CustomTextBox
             Me.Text = StrConv(StrConv(Me.Text, VbStrConv.Katakana), VbStrConv.Narrow)
             AddHandler MyBase.TextChanged, New EventHandler(AddressOf CustomTextBox_TextChanged)
         End If
-        Me.SelectionStart = tempStart
+        Me.SelectionStart = tempStart + Len(Me.Text) - tempLen
+    End Sub
+
+    Private Sub RestoreClipboard()
+        If beflipboardSetFlg AndAlso String.Empty.Equals(beflipboardTxt) = False Then
+            Clipboard.SetText(beflipboardTxt)
+            beflipboardSetFlg = False
+            beflipboardTxt = String.Empty
+        End If
     End Sub
 
     ''' <summary>
