@@ -370,7 +370,7 @@ Public Class CustomTextBox
     Private Sub CustomTextBox_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' An empty ContextMenu replaces the default one, so right-click shows no menu.
-            Me.ContextMenu = New System.Windows.Forms.ContextMenu '右クリックメニューを隠す
+            If Me.ContextMenu Is Nothing OrElse Me.ContextMenu.MenuItems.Count > 0 Then Me.ContextMenu = New System.Windows.Forms.ContextMenu '右クリックメニューを隠す
             CType(sender, Control).Capture = False
         End If
     End Sub
