@@ -253,7 +253,7 @@ Public Class ApplicationInfo
         buffer.Append(".")
         buffer.Append(info.FilePrivatePart)
 
-        Return (buffer.ToString().CompareTo("3.1.0.0") >= 0)
+        Return (New Version(buffer.ToString()).CompareTo(New Version("3.1.0.0")) >= 0)
     End Function
 
 #End Region
