@@ -82,9 +82,11 @@ Public Class EnvironmentInfo
 
         version = Nothing
         objWmiObjSearcher = New ManagementObjectSearcher(OS_WQL)        ' OS情報抽出
+        Using objWmiObjSearcher
 
         ' コレクション生成
         objManagementObjectCollection = objWmiObjSearcher.Get()
+        Using objManagementObjectCollection
 
         ' コレクション管理オブジェ取得
         Dim objManagementObj As ManagementBaseObject
@@ -93,6 +95,8 @@ Public Class EnvironmentInfo
             Return CStr(objManagementObj(KEY_OS_NAME))
 
         Next
+        End Using
+        End Using
 
         Return ""
 
@@ -110,9 +114,11 @@ Public Class EnvironmentInfo
         Dim objManagementObjectCollection As ManagementObjectCollection ' コレクション
 
         objWmiObjSearcher = New ManagementObjectSearcher(OS_WQL)        ' OS情報抽出
+        Using objWmiObjSearcher
 
         ' コレクション生成
         objManagementObjectCollection = objWmiObjSearcher.Get()
+        Using objManagementObjectCollection
 
         ' コレクション管理オブジェ取得
         Dim objManagementObj As ManagementBaseObject
@@ -121,6 +127,8 @@ Public Class EnvironmentInfo
             Return CStr(objManagementObj("Version")) & " " & CStr(objManagementObj(KEY_OS_VERSION))
 
         Next
+        End Using
+        End Using
 
         Return ""
 
@@ -139,6 +147,9 @@ Public Class EnvironmentInfo
 
         Try
             key = Registry.LocalMachine.OpenSubKey(IE_REG_PATH, False)
+            If key Is Nothing Then
+                Return Nothing
+            End If
             Dim version As String = CStr(key.GetValue(KEY_IE_VERSION_X64))
 
             ' 64bitOS下で取得できなかった場合、32bit版の取得を試行する
@@ -148,7 +159,9 @@ Public Class EnvironmentInfo
 
             GetIEVersion = version
         Finally
-            key.Close()
+            If key IsNot Nothing Then
+                key.Close()
+            End If
         End Try
 
     End Function
