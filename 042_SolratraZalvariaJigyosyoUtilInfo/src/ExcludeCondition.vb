@@ -128,12 +128,12 @@ Public Class ExcludeCondition
     Public Sub SetIdentificationNo(ByVal styleNo As String, ByVal identificationNo As String)
 
 
-        Dim backupLoginPw As String = specificConsultationNode(styleNo).SelectSingleNode("identification-no").InnerText
+        Dim backupLoginPw As String = specificConsultationNode("style-" & styleNo).SelectSingleNode("identification-no").InnerText
         Try
-            specificConsultationNode(styleNo).SelectSingleNode("identification-no").InnerText = identificationNo
+            specificConsultationNode("style-" & styleNo).SelectSingleNode("identification-no").InnerText = identificationNo
             Me.SaveXML()
         Catch exception As Exception
-            specificConsultationNode(styleNo).SelectSingleNode("identification-no").InnerText = backupLoginPw
+            specificConsultationNode("style-" & styleNo).SelectSingleNode("identification-no").InnerText = backupLoginPw
             Throw exception
         End Try
     End Sub
