@@ -99,6 +99,19 @@ Namespace Master
         End Sub
 
         ''' <summary>
+        ''' Tab 1: a service name that the file quotes because it holds a comma stays one field, so
+        ''' the rows are imported rather than refused for the shifted columns.
+        ''' </summary>
+        <Fact>
+        Public Sub ImportsAnInsurerMasterWhoseQuotedNameHoldsAComma()
+            Foundation.UseApplicationDirectory()
+            Using New Business.SavedDatabase()
+                Assert.Equal(2, New MasterImportController().ImportUnitsServiceMaster(DataFile("Hoken131016Quoted.csv"), "131016"))
+                Assert.Equal(2, New MasterImportDataController().GetCountOfEnterpriseServices("131016"))
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' Tab 1 on the screen (with no FD or CD drive tab 0's 確認 is off): 確認 reads the file,
         ''' 取込み (C056, I021) lists the insurer and selects its row, and Delete (C057, I002) removes
         ''' it and leaves tab 0's buttons as they were.
