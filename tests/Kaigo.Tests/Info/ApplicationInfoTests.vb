@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Reflection.Emit
 Imports Xunit
 Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 
@@ -6,7 +8,7 @@ Namespace Info
 
     ''' <summary>
     ''' ApplicationInfo (042): the ini file it writes through KERNEL32.DLL (under Mono the stand-in
-    ''' stubs/native/kernel32.c). The test puts back what it changes.
+    ''' stubs/native/kernel32.c), and the old version's check. The tests put back what they change.
     ''' </summary>
     Public Class ApplicationInfoTests
 
@@ -26,6 +28,26 @@ Namespace Info
                 Assert.Contains("SupportLimitmsg=ON" & vbCrLf, File.ReadAllText(path))
             Finally
                 File.WriteAllBytes(path, original)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub OldVersionTenCountsAsInstalled()
+            Dim info As ApplicationInfo = ApplicationInfo.GetInstance()
+            Dim oldRoot As String = Path.GetFullPath(Path.Combine(info.GetKaigoPath(), "..", "Kaigo_K"))
+            Assert.False(Directory.Exists(oldRoot), oldRoot & " is in the way")
+            Try
+                Dim appDir As String = Directory.CreateDirectory(Path.Combine(oldRoot, "Application")).FullName
+                Dim name As New AssemblyName("kaigo_k")
+                name.Version = New Version(10, 0, 0, 0)
+                Dim exe As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(name, AssemblyBuilderAccess.Save, appDir)
+                exe.DefineDynamicModule("kaigo_k.exe", "kaigo_k.exe")
+                exe.DefineVersionInfoResource()
+                exe.Save("kaigo_k.exe")
+
+                Assert.True(info.IsInstalledZalvariaVer31())
+            Finally
+                If Directory.Exists(oldRoot) Then Directory.Delete(oldRoot, True)
             End Try
         End Sub
 
