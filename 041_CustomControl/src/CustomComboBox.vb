@@ -185,6 +185,8 @@ Public Class CustomComboBox
                     ElseIf "Ｚ".Equals(stFormat) Then
                         If CustomComboBox_GetCharacterCode01(tmpStr) Then
                             tmpStr = StrConv(tmpStr, VbStrConv.Wide)
+                        Else
+                            tmpStr = ""
                         End If
                     ElseIf "9".Equals(stFormat) Then
                         ' Char.IsDigit also accepts full-width digits, so "１" is kept and narrowed
@@ -194,6 +196,8 @@ Public Class CustomComboBox
                         Else
                             tmpStr = ""
                         End If
+                    ElseIf Not String.IsNullOrEmpty(stFormat) Then
+                        tmpStr = ""
                     End If
 
                     strMakeString &= tmpStr
@@ -204,10 +208,13 @@ Public Class CustomComboBox
                 If Not String.Empty.Equals(strMakeString) Then
                     ' The filtered text goes onto the clipboard so the default paste inserts it.
                     ' TextChanged then puts the original text back. For example, with format "9"
-                    ' and Both, "a1 2" pastes as "1 2".
+                    ' and Both, "a1 2" pastes as "1 2". A paste that changes no text raises no
+                    ' TextChanged, so the posted call puts it back.
                     Clipboard.SetText(strMakeString)
+                    Me.BeginInvoke(New MethodInvoker(Sub() CustomComboBox_TextChanged(Me, EventArgs.Empty)))
                 Else
                     e.Handled = True
+                    beflipboardTxt = String.Empty
                 End If
 
 
@@ -272,10 +279,11 @@ Public Class CustomComboBox
             Return
         End If
 
-        ' Puts the pre-paste clipboard text back after a filtered paste. The saved text stays set
-        ' until the next key press, so any text change before then writes it again.
+        ' Puts the pre-paste clipboard text back after a filtered paste. The saved text is then
+        ' cleared, so later text changes leave the clipboard alone.
         If Not beflipboardTxt Is Nothing AndAlso Not String.Empty.Equals(beflipboardTxt) Then
             Clipboard.SetText(beflipboardTxt)
+            beflipboardTxt = String.Empty
         End If
     End Sub
 
@@ -326,7 +334,7 @@ Public Class CustomComboBox
 
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             ' An empty menu replaces the default edit menu, so a right click shows nothing.
-            Me.ContextMenu = New ContextMenu
+            If Me.ContextMenu Is Nothing OrElse Me.ContextMenu.MenuItems.Count > 0 Then Me.ContextMenu = New ContextMenu
 
             ' Releases the mouse capture taken on mouse down.
             CType(sender, System.Windows.Forms.Control).Capture = False
@@ -500,6 +508,7 @@ Public Class CustomComboBox
         Catch ex As Exception
         Finally
             p.Dispose()
+            g.Dispose()
         End Try
     End Sub
 
