@@ -89,6 +89,19 @@ Namespace Converter
         End Sub
 
         ''' <summary>
+        ''' The old version's Application\kaigo_k.exe in appDir: an empty assembly with the given
+        ''' file version.
+        ''' </summary>
+        Friend Shared Sub MakeOldExe(ByVal appDir As String, ByVal version As Version)
+            Dim name As New AssemblyName("kaigo_k")
+            name.Version = version
+            Dim exe As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(name, AssemblyBuilderAccess.Save, appDir)
+            exe.DefineDynamicModule("kaigo_k.exe", "kaigo_k.exe")
+            exe.DefineVersionInfoResource()
+            exe.Save("kaigo_k.exe")
+        End Sub
+
+        ''' <summary>
         ''' The old version as ApplicationInfo finds it: Application\kaigo_k.exe with file version
         ''' 3.1.0.0 (an empty assembly made here), Application\kaigo_k.ini with [LASTLOGIN] ID, and
         ''' Db\hotei.mdb made by sqlite3 from db/schema_old.sql, with the rows above.
@@ -99,12 +112,7 @@ Namespace Converter
             Directory.CreateDirectory(appDir)
             Directory.CreateDirectory(dbDir)
 
-            Dim name As New AssemblyName("kaigo_k")
-            name.Version = New Version(3, 1, 0, 0)
-            Dim exe As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(name, AssemblyBuilderAccess.Save, appDir)
-            exe.DefineDynamicModule("kaigo_k.exe", "kaigo_k.exe")
-            exe.DefineVersionInfoResource()
-            exe.Save("kaigo_k.exe")
+            MakeOldExe(appDir, New Version(3, 1, 0, 0))
 
             File.WriteAllText(Path.Combine(appDir, "kaigo_k.ini"), "[LASTLOGIN]" & vbCrLf & "ID=" & loginNo & vbCrLf)
 

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Reflection.Emit
 Imports Xunit
 Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 
@@ -38,12 +36,7 @@ Namespace Info
             Assert.False(Directory.Exists(oldRoot), oldRoot & " is in the way")
             Try
                 Dim appDir As String = Directory.CreateDirectory(Path.Combine(oldRoot, "Application")).FullName
-                Dim name As New AssemblyName("kaigo_k")
-                name.Version = New Version(10, 0, 0, 0)
-                Dim exe As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(name, AssemblyBuilderAccess.Save, appDir)
-                exe.DefineDynamicModule("kaigo_k.exe", "kaigo_k.exe")
-                exe.DefineVersionInfoResource()
-                exe.Save("kaigo_k.exe")
+                Converter.ConvertManagerTests.MakeOldExe(appDir, New Version(10, 0, 0, 0))
 
                 Assert.True(info.IsInstalledZalvariaVer31())
             Finally
