@@ -113,7 +113,7 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 -- T0CTR01: service kinds (national service kind codes), read whole by ServiceKindMasterDAO
 -- (017 ServiceKindMasterDAO.vb:147-201). DB_SVSSYUKBN_COD 1 = 介護, 2 = 予防, 3 = 地域, 4 = 総合
 -- (ServiceKindMasterDAO.vb:158-168, OfficeServiceInfoControl.vb:839-853).
--- Rows: the kinds of the first seed, and the kinds the code names that it lacked: 34 (MeisaiControl.10.vb:147),
+-- Rows: the kinds of the first seed, and the kinds the code names that it lacked: 34 (MeisaiControl.ShisetsuInsurance.vb:147),
 -- 53 (SyukeiShisetsuControl.8.vb:487, CodeNameMaster A037-A039), 54 (StyleFacilitiesInvoice.vb:229),
 -- 73/75/77 (care-support kinds with 43/46: OfficeServiceList.vb:274, OfficeServiceInfoControl.vb:559-582,
 -- type 3 there), 76 (OfficeServiceInfoControl.vb:635, SyukeiHoumonTsuusyoControl.4.vb:52),
@@ -344,7 +344,7 @@ INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_
 
 -- T0TNK01: unit price by service kind and area class (ServiceUnitPriceMasterDAO.FindByServiceMonth,
 -- same month test and scale; ServiceUnitPriceMaster keys it kind & area class, and the invoices take
--- the price of the office service's area class: CalculationInvoiceSeven(2).GetUnitPrice, MeisaiControl.8.vb:
+-- the price of the office service's area class: CalculationInvoiceSeven(2).GetUnitPrice, MeisaiControl.ValidateAndStore.vb:
 -- 401-445). Each kind gets the row of its 人件費割合 in the 告示 above (70%: 訪問介護, 訪問入浴介護,
 -- 訪問看護, 居宅介護支援, 定期巡回・随時対応型訪問介護看護, 夜間対応型訪問介護 and their 予防 kinds, 介護予防支援;
 -- 55%: 訪問リハビリテーション, 通所リハビリテーション, 認知症対応型通所介護, 小規模多機能型居宅介護, 看護小規模多機能型
@@ -353,7 +353,7 @@ INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_
 -- 10円 in every class: 居宅療養管理指導, 福祉用具貸与 and their 予防 kinds). 介護予防ケアマネジメント (AF) takes the
 -- 70% prices of 介護予防支援, and the みなし kinds A1 / A5 the prices of 介護予防訪問介護 (61, 70%) / 介護予防通所介護
 -- (65, 45%), which they copy (those four kinds ended in 平成30年3月; their rows only keep an office service of
--- them priced). The other 総合事業 kinds (A2-AE) take the insurer's price from T0TNK02 (MeisaiControl.8.vb:401-424).
+-- them priced). The other 総合事業 kinds (A2-AE) take the insurer's price from T0TNK02 (MeisaiControl.ValidateAndStore.vb:401-424).
 INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK)
     SELECT K.DB_SVSSYU_COD, P.DB_TIK_KBN, P.DB_TKYSTA_YMM, P.DB_TKYEND_YMM, P.DB_TNI_TNK FROM T0CTR01 K, T0TNK02 P
     WHERE P.DB_JKHWI_KBN = '1' AND K.DB_SVSSYU_COD IN ('11', '12', '13', '43', '46', '61', '62', '63', '71', '76', 'A1', 'AF');
