@@ -116,7 +116,7 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 -- Rows: the kinds of the first seed, and the kinds the code names that it lacked: 34 (MeisaiControl.ShisetsuInsurance.vb:147),
 -- 53 (SyukeiShisetsuControl.8.vb:487, CodeNameMaster A037-A039), 54 (StyleFacilitiesInvoice.vb:229),
 -- 73/75/77 (care-support kinds with 43/46: OfficeServiceList.vb:274, OfficeServiceInfoControl.vb:559-582,
--- type 3 there), 76 (OfficeServiceInfoControl.vb:635, SyukeiHoumonTsuusyoControl.4.vb:52),
+-- type 3 there), 76 (OfficeServiceInfoControl.vb:635, SyukeiHoumonTsuusyoControl.Validation.vb:52),
 -- A1-AE (総合事業: ServiceKindInfo.vb:25-58, type 4 = FindSOServiceKinds) and AF (介護予防ケアマネジメント,
 -- style 7-3: BenefitMenuForm.vb:48-53, StyleInvoiceSevenSO.vb:262-266).
 -- Not known (national master data the code does not state): calculation/days patterns, search
@@ -190,7 +190,7 @@ INSERT INTO T0CTR01 (DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SVSSYUKBN_C
 -- CreationInfoDAO.vb:470, InvoiceController.vb:35), 11 -> style 03 様式第二 (the tests' invoices).
 -- The other kinds follow the groups of the style classes (StyleInvoiceFactory.vb: 03/14 visits and
 -- day care, 04/15/05/16/06/17/22/23/25 short stays, 07/18/19 and 08/09/10 residences, the kinds of
--- SyukeiHoumonTsuusyoControl.4.vb:45-56 on 03/14, 21/24 and 51/54 the 特養 ones of
+-- SyukeiHoumonTsuusyoControl.Validation.vb:45-56 on 03/14, 21/24 and 51/54 the 特養 ones of
 -- StyleShortTermInvoice.vb:170 and StyleFacilitiesInvoice.vb:229), care kinds on the first style of
 -- a group and prevention kinds on its second.
 UPDATE T0CTR01 SET DB_KKNJHOSKB_BAN = '03' WHERE DB_SVSSYU_COD IN ('11', '12', '13', '14', '15', '16', '17', '31', '71', '72', '73', '76', '77', '78');
@@ -234,7 +234,7 @@ UPDATE T0CTR01 SET DB_KJNSVSTNI_FLG = '1' WHERE DB_SVSSYU_COD IN ('43', '46');
 -- and only for such a kind may an office service be marked 社福軽減あり (003 OfficeServiceInfoControl.vb:
 -- 739-747), which the invoice screens then read per office service. Set for the kinds the code names as
 -- reduction kinds: 11, 15, 21, 51 (JoseihiControl.vb:317, the kinds of 2005); 15, 65, 72, 73, 74, 75,
--- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.3.vb:457, which also name 68, 69 and 79:
+-- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.ControlStates.vb:457, which also name 68, 69 and 79:
 -- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.6.vb:389-390) and 51, 54 (SyukeiShisetsuControl.4.vb:
 -- 460-461, RiyousyaControl.vb:257-263, styles 04/15/08).
 UPDATE T0CTR01 SET DB_RED_FLG = '1' WHERE DB_SVSSYU_COD IN ('11', '15', '21', '24', '51', '54', '65', '72', '73', '74', '75', '77');
