@@ -114,7 +114,7 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 -- (017 ServiceKindMasterDAO.vb:147-201). DB_SVSSYUKBN_COD 1 = 介護, 2 = 予防, 3 = 地域, 4 = 総合
 -- (ServiceKindMasterDAO.vb:158-168, OfficeServiceInfoControl.vb:839-853).
 -- Rows: the kinds of the first seed, and the kinds the code names that it lacked: 34 (MeisaiControl.ShisetsuInsurance.vb:147),
--- 53 (SyukeiShisetsuControl.8.vb:487, CodeNameMaster A037-A039), 54 (StyleFacilitiesInvoice.vb:229),
+-- 53 (SyukeiShisetsuControl.SurchargeCombos.vb:487, CodeNameMaster A037-A039), 54 (StyleFacilitiesInvoice.vb:229),
 -- 73/75/77 (care-support kinds with 43/46: OfficeServiceList.vb:274, OfficeServiceInfoControl.vb:559-582,
 -- type 3 there), 76 (OfficeServiceInfoControl.vb:635, SyukeiHoumonTsuusyoControl.Validation.vb:52),
 -- A1-AE (総合事業: ServiceKindInfo.vb:25-58, type 4 = FindSOServiceKinds) and AF (介護予防ケアマネジメント,
@@ -235,7 +235,7 @@ UPDATE T0CTR01 SET DB_KJNSVSTNI_FLG = '1' WHERE DB_SVSSYU_COD IN ('43', '46');
 -- 739-747), which the invoice screens then read per office service. Set for the kinds the code names as
 -- reduction kinds: 11, 15, 21, 51 (JoseihiControl.vb:317, the kinds of 2005); 15, 65, 72, 73, 74, 75,
 -- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.ControlStates.vb:457, which also name 68, 69 and 79:
--- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.6.vb:389-390) and 51, 54 (SyukeiShisetsuControl.4.vb:
+-- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.6.vb:389-390) and 51, 54 (SyukeiShisetsuControl.ControlStates.vb:
 -- 460-461, RiyousyaControl.vb:257-263, styles 04/15/08).
 UPDATE T0CTR01 SET DB_RED_FLG = '1' WHERE DB_SVSSYU_COD IN ('11', '15', '21', '24', '51', '54', '65', '72', '73', '74', '75', '77');
 
