@@ -235,7 +235,7 @@ UPDATE T0CTR01 SET DB_KJNSVSTNI_FLG = '1' WHERE DB_SVSSYU_COD IN ('43', '46');
 -- 739-747), which the invoice screens then read per office service. Set for the kinds the code names as
 -- reduction kinds: 11, 15, 21, 51 (JoseihiControl.vb:317, the kinds of 2005); 15, 65, 72, 73, 74, 75,
 -- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.ControlStates.vb:457, which also name 68, 69 and 79:
--- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.6.vb:389-390) and 51, 54 (SyukeiShisetsuControl.ControlStates.vb:
+-- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.ControlStates.vb:389-390) and 51, 54 (SyukeiShisetsuControl.ControlStates.vb:
 -- 460-461, RiyousyaControl.vb:257-263, styles 04/15/08).
 UPDATE T0CTR01 SET DB_RED_FLG = '1' WHERE DB_SVSSYU_COD IN ('11', '15', '21', '24', '51', '54', '65', '72', '73', '74', '75', '77');
 
