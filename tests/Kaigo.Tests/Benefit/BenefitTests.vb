@@ -17,7 +17,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Sender.TO
 Namespace Benefit
 
     ''' <summary>
-    ''' The benefit-management form (J13) and the care-support invoices style 7-2 (J14) and 7-3 (J15)
+    ''' The benefit-management form and the care-support invoices style 7-2 and 7-3
     ''' through the style classes of 018 as the list screens call them, for a care-support office
     ''' (service 43) and two users with a care level and the benefit form as target in 2024/04. The
     ''' list screens are not in the build: the claim number comes from the claim-year DAO in the order
@@ -29,7 +29,7 @@ Namespace Benefit
         Private Const OfficeNo As String = "1300000180"
         Private Const Month As String = "202404"
 
-        ''' <summary>J13: create, save, open, send-list and delete a benefit-management form (様式 13).</summary>
+        ''' <summary>Create, save, open, send-list and delete a benefit-management form (様式 13).</summary>
         <Fact>
         Public Sub CreateOpenAndDeleteABenefitForm()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
@@ -74,7 +74,7 @@ Namespace Benefit
             End Using
         End Sub
 
-        ''' <summary>J14: create, save, open, send-list and delete a care-support invoice style 7-2 (様式 12).</summary>
+        ''' <summary>Create, save, open, send-list and delete a care-support invoice style 7-2 (様式 12).</summary>
         <Fact>
         Public Sub CreateOpenAndDeleteACareSupportInvoice()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
@@ -119,7 +119,7 @@ Namespace Benefit
         End Sub
 
         ''' <summary>
-        ''' J15: create, save, open and delete a style 7-3 invoice (様式 28) of a 介護予防ケアマネジメント
+        ''' Create, save, open and delete a style 7-3 invoice (様式 28) of a 介護予防ケアマネジメント
         ''' service (AF-1111 of the insurer's master), kept in the invoice tables.
         ''' </summary>
         <Fact>

@@ -7,7 +7,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 Namespace Business
 
     ''' <summary>
-    ''' The unit-count master import (J24) as MasterImportController calls it: ServiceMaster (008)
+    ''' The unit-count master import as MasterImportController calls it: ServiceMaster (008)
     ''' checks a KM file through the loaders (037) before T1MST01 is replaced. The import itself is
     ''' tested through the screen's controllers (Master.MasterImportScreenTests). The files are in
     ''' tests/Kaigo.Tests/Business/Data (Shift_JIS, as the federation's files).

@@ -12,7 +12,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Namespace CarePlan
 
     ''' <summary>
-    ''' サービス提供終了確認 (J37) from the menu: a care-plan registration file of the federation
+    ''' サービス提供終了確認 from the menu: a care-plan registration file of the federation
     ''' (CarePlanRegistrationTarget layout), placed where the transmission software receives it
     ''' (..\kaigo_d\DataRecv\&lt;yyyymm&gt;\), enables the Tool item; CarePlanControl lists the month
     ''' and its plans in insurer order and prints 介護予防サービス計画目標達成情報 per insurer.

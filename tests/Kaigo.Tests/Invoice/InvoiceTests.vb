@@ -15,7 +15,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Sender.TO
 Namespace Invoice
 
     ''' <summary>
-    ''' The invoice (請求明細書) jobs J8-J12 through the style classes (021) and the invoice DAOs (009)
+    ''' The invoices (請求明細書) through the style classes (021) and the invoice DAOs (009)
     ''' as 001's InvoiceController and pages call them, for a home-visit invoice (style 03) of the login
     ''' office: one 訪問介護 line (11-1111 身体介護１, 163 units, from the KM master file) entered as
     ''' MeisaiControl does, totals as SyukeiHoumonTsuusyoControl computes them, save, open, modify,
@@ -28,7 +28,7 @@ Namespace Invoice
         Private Const OfficeNo As String = "1300000030"
         Private Const Month As String = "202404"
 
-        ''' <summary>J8-J10: create, save, open (GetStyle), modify and delete a style-03 invoice.</summary>
+        ''' <summary>Create, save, open (GetStyle), modify and delete a style-03 invoice.</summary>
         <Fact>
         Public Sub CreateOpenModifyAndDeleteAHomeVisitInvoice()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
@@ -38,7 +38,7 @@ Namespace Invoice
                 Dim user As User = UserLedger.GetInstance().GetUser("0000030001", "00131001")
                 Dim claim As ClaimYear = GetPossibleRegisterClaimNo("7111")
 
-                ' J8 (InvoiceController.CreateStyle, MeisaiControl, SyukeiHoumonTsuusyoControl, SaveStyle)
+                ' Create (InvoiceController.CreateStyle, MeisaiControl, SyukeiHoumonTsuusyoControl, SaveStyle)
                 Dim style As IStyleInvoice = StyleInvoiceFactory.GetBasicInfoInvoice(Month, claim.GetInvoiceYmmSeqNo(), "03", user)
                 AddVisits(style, 4)
                 style.CheckDetailList()
@@ -52,7 +52,7 @@ Namespace Invoice
                 Assert.Equal("0000030001", listed.GetInsuredNo())
                 Assert.True(listed.GetUntransmissionData())
 
-                ' J9 (PrintForm lists the claims, InvoiceController.GetStyle)
+                ' Open (PrintForm lists the claims, InvoiceController.GetStyle)
                 Dim info As CreationInfo = CType(Assert.Single(New CreationInfoList().GetCreationInfoList(user, "03", Month)), CreationInfo)
                 Assert.Equal(claim.GetInvoiceYmmSeqNo(), info.GetClaimYmmSeqNo())
                 Dim opened As IStyleInvoice = StyleInvoiceFactory.GetBasicInfoInvoice(info, user)
@@ -74,7 +74,7 @@ Namespace Invoice
                 Assert.Equal(7335L, total.GetInsuranceAmountClaimed())
                 Assert.Equal(815L, total.GetInsuranceUserWeightedAmount())
 
-                ' J10 (InvoiceController.DeleteStyle)
+                ' Delete (InvoiceController.DeleteStyle)
                 StyleInvoiceFactory.GetBasicInfoInvoice("03").DeleteStyle(New CreationInfo(Month, "999999", claim.GetInvoiceYmmSeqNo(), "03", 0L), user)
 
                 Assert.Empty(New CreationInfoList().GetCreationInfoList(user, "03", Month))
@@ -84,7 +84,7 @@ Namespace Invoice
         End Sub
 
         ''' <summary>
-        ''' J12: the untransmitted invoices of a claim come back from the claim-year DAO as basic infos,
+        ''' The untransmitted invoices of a claim come back from the claim-year DAO as basic infos,
         ''' from which SenderInvoiceInfo builds each style (StyleInvoiceFactory) for the batch print.
         ''' </summary>
         <Fact>

@@ -18,7 +18,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 Namespace InvoiceUI
 
     ''' <summary>
-    ''' The invoice jobs J8-J12 of 請求明細書 (001) through InvoiceController and DataController as the
+    ''' The invoices of 請求明細書 (001) through InvoiceController and DataController as the
     ''' screens call them (RiyousyaControl, ScreenControl and its pages, PrintForm), for a registered
     ''' user of the login office: a home-visit (様式 03, 訪問介護), a short-stay (04, 短期入所生活介護)
     ''' and a facility (08, 介護福祉施設) invoice. The business rules under them are in
@@ -33,7 +33,7 @@ Namespace InvoiceUI
         Private Shared ReadOnly StyleKinds As String()() = {New String() {"03", "11"}, New String() {"04", "21"}, New String() {"08", "51"}}
 
         ''' <summary>
-        ''' J8: 新規作成 of the user's invoice in ScreenControl (SetMode, as RiyousyaControl.DoCreation
+        ''' 新規作成 of the user's invoice in ScreenControl (SetMode, as RiyousyaControl.DoCreation
         ''' calls it), then the style's pages as a person works them: the basic page, MeisaiControl's
         ''' line of the kind's 1111 service (確定, 3 times, ↓), the total page (home visit and short
         ''' stay: plan units, 自動計算; the facility: 特定入所者 with one food line, ↓登録, 確定) and
@@ -123,7 +123,7 @@ Namespace InvoiceUI
             End Using
         End Sub
 
-        ''' <summary>J9: PrintForm lists the user's invoice, GetStyle opens it, the pages change it and save it again.</summary>
+        ''' <summary>PrintForm lists the user's invoice, GetStyle opens it, the pages change it and save it again.</summary>
         <Fact>
         Public Sub OpensAShortStayInvoiceAndSavesAChange()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
@@ -146,7 +146,7 @@ Namespace InvoiceUI
         End Sub
 
         ''' <summary>
-        ''' J10: RiyousyaControl deletes the invoice (DeleteStyle); leaving the screen drops the claim
+        ''' RiyousyaControl deletes the invoice (DeleteStyle); leaving the screen drops the claim
         ''' year that no invoice needs any more (DeleteUnnecessaryClaimYears).
         ''' </summary>
         <Fact>
@@ -187,7 +187,7 @@ Namespace InvoiceUI
             End Using
         End Sub
 
-        ''' <summary>J11: PrintForm (print mode) prints the user's invoice; the basic sheet holds the user and the line entered.</summary>
+        ''' <summary>PrintForm (print mode) prints the user's invoice; the basic sheet holds the user and the line entered.</summary>
         <Fact>
         Public Sub PrintFormPrintsTheInvoice()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice()
@@ -212,7 +212,7 @@ Namespace InvoiceUI
         End Sub
 
         ''' <summary>
-        ''' J12: RiyousyaControl (in ScreenControl) with the month and style set, 一括印刷: the invoices
+        ''' RiyousyaControl (in ScreenControl) with the month and style set, 一括印刷: the invoices
         ''' of the untransmitted claim (InvoiceController.GetInvoiceUntransmissionStyles) are printed
         ''' as one capsule, then I009 tells the printing is done.
         ''' </summary>

@@ -7,7 +7,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Ledger.MUser.TO
 Namespace Ledger
 
     ''' <summary>
-    ''' The insurer ledger (J31) and its lookups: InsuranceLedger with InsuranceLedgerDAO on T2HKN01
+    ''' The insurer ledger and its lookups: InsuranceLedger with InsuranceLedgerDAO on T2HKN01
     ''' (insurer periods) and T2HKN03 (the insurer's services), as the user ledger, the invoices
     ''' (User.GetInsurance) and the master import call it.
     ''' </summary>

@@ -14,8 +14,8 @@ Namespace LedgerUI
 
     ''' <summary>
     ''' The office ledger screens (003): OfficeLedgerControl and its service and care-manager parts
-    ''' (J29) through OfficeLedgerController / OfficeLedgerDataController as they call them, the print
-    ''' dialog OfficePrintForm (J30). Each test has its own office numbers, because OfficeLedger keeps
+    ''' through OfficeLedgerController / OfficeLedgerDataController as they call them, the print
+    ''' dialog OfficePrintForm. Each test has its own office numbers, because OfficeLedger keeps
     ''' the offices it has read.
     ''' </summary>
     <Collection("Database")>
@@ -24,7 +24,7 @@ Namespace LedgerUI
         Private Const Month As String = "202404"
 
         ''' <summary>
-        ''' J29: a new office (CreateNewOffice) with 居宅介護支援 and 訪問介護 picked from the service kinds
+        ''' A new office (CreateNewOffice) with 居宅介護支援 and 訪問介護 picked from the service kinds
         ''' that the service part offers, and a care manager (CareManagerForm), is registered, found,
         ''' modified (a second care manager) and, after the checks RemoveOffice makes, deleted.
         ''' </summary>
@@ -58,7 +58,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J30: OfficePrintForm (tlb_Menu 印刷 on the selected office) prints the office ledger
+        ''' OfficePrintForm (tlb_Menu 印刷 on the selected office) prints the office ledger
         ''' (Office, with the own-office mark ○) and the office's care managers (CareManager).
         ''' </summary>
         <Fact>
@@ -135,7 +135,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J29: a stored 短期入所生活介護 (21) with its own meal cost, opened (btn_Right), moved up (btn_Up) and
+        ''' A stored 短期入所生活介護 (21) with its own meal cost, opened (btn_Right), moved up (btn_Up) and
         ''' put back (btn_Down) without the cost dialog, is saved (btn_Left) with that cost, not the master's.
         ''' </summary>
         <Fact>
@@ -174,7 +174,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J29: in CareManagerForm a manager with a commitment office is moved up (btn_Up) and put back
+        ''' In CareManagerForm a manager with a commitment office is moved up (btn_Up) and put back
         ''' (btn_Down); a manager added after it is the office's own, with no commitment office.
         ''' </summary>
         <Fact>
@@ -204,7 +204,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J29: after 登録 of an opened office (OfficeLedgerController.ModifyOffice), a change the
+        ''' After 登録 of an opened office (OfficeLedgerController.ModifyOffice), a change the
         ''' screen makes to that office and does not save stays out of what GetOffice reads.
         ''' </summary>
         <Fact>

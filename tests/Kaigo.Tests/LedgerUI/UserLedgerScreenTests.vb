@@ -12,8 +12,8 @@ Namespace LedgerUI
 
     ''' <summary>
     ''' The user and insurer ledger screens (010): UserLedgerControl with its insurance and care-state
-    ''' tabs (J32) through UserLedgerController / UserLedgerDataController as they call them, the print
-    ''' dialog UserPrintForm (J33), InsuranceLedgerControl (J31) through InsuranceLedgerController.
+    ''' tabs through UserLedgerController / UserLedgerDataController as they call them, the print
+    ''' dialog UserPrintForm, InsuranceLedgerControl through InsuranceLedgerController.
     ''' </summary>
     <Collection("Database")>
     Public Class UserLedgerScreenTests
@@ -21,7 +21,7 @@ Namespace LedgerUI
         Private Const Month As String = "202404"
 
         ''' <summary>
-        ''' J32: two users, each with an insurance row (保険情報 tab) and a care-state row (要介護情報 tab),
+        ''' Two users, each with an insurance row (保険情報 tab) and a care-state row (要介護情報 tab),
         ''' are registered, found, modified (a second care-state row) and deleted.
         ''' </summary>
         <Fact>
@@ -54,7 +54,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J33: UserPrintForm (tlb_Menu 印刷 on the selected user) prints the list of the month's users
+        ''' UserPrintForm (tlb_Menu 印刷 on the selected user) prints the list of the month's users
         ''' (Users) and the selected user's sheet (User), dates in the Japanese era.
         ''' </summary>
         <Fact>
@@ -90,7 +90,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J31: an insurer registered through InsuranceLedgerController (InsuranceLedgerControl) is
+        ''' An insurer registered through InsuranceLedgerController (InsuranceLedgerControl) is
         ''' listed there and in the insurer choice of the user screen (UserLedgerDataController), and a
         ''' user who chose it ("00" and the number, as UserLedgerControl keys it) is insured by it.
         ''' </summary>
@@ -117,7 +117,7 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
-        ''' J32, サービス情報 tab: opening a user with only 様式第二 after one with only the 給付管理票 keeps
+        ''' サービス情報 tab: opening a user with only 様式第二 after one with only the 給付管理票 keeps
         ''' the second user's support office (UserServiceInfoControl.SetUserService).
         ''' </summary>
         <Fact>

@@ -9,7 +9,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 Namespace Maintenance
 
     ''' <summary>
-    ''' Back up (J39) and restore (J40) through the screen BackupRestoreForm (029) as the menu opens it
+    ''' Back up and restore through the screen BackupRestoreForm (029) as the menu opens it
     ''' (ShowBackupDialog / ShowRestoreDialog with the menu as owner). A timer acts as the person at the
     ''' modal dialog: picks the medium (外部媒体, the test's folder standing in for a drive), the file,
     ''' clicks the action button and the first button (はい / OK) of each message box that comes up.

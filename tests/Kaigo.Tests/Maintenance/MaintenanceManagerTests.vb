@@ -13,8 +13,8 @@ Namespace Maintenance
     ''' <summary>
     ''' The maintenance jobs as MenuController and MaintenanceController call them, through
     ''' MaintenanceManager (007), MDBUpdateDAO and MDBOptimizer (016), on the database file
-    ''' Db\ebisu.mdb of the run-time root: optimise (J5), update the MDB (J6), a restore refused
-    ''' (J40; back up and restore themselves are in BackupRestoreFormTests) and the trial-period
+    ''' Db\ebisu.mdb of the run-time root: optimise, update the MDB, a restore refused
+    ''' (back up and restore themselves are in BackupRestoreFormTests) and the trial-period
     ''' check. Each test puts back the database file and the files and settings it changes.
     ''' </summary>
     <Collection("Database")>

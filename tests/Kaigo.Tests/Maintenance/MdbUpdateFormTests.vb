@@ -11,7 +11,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Namespace Maintenance
 
     ''' <summary>
-    ''' The MDB update of the Tool menu (J6, 027 MDBUpdateForm) when the update's SQL fails: the
+    ''' The MDB update of the Tool menu (027 MDBUpdateForm) when the update's SQL fails: the
     ''' update is rolled back, so the login office stays.
     ''' </summary>
     <Collection("Database")>

@@ -12,7 +12,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 Namespace Master
 
     ''' <summary>
-    ''' マスタ > 取込み (J24, J25) as ImportMasterControl (002) drives it: MasterImportController for
+    ''' マスタ > 取込み as ImportMasterControl (002) drives it: MasterImportController for
     ''' the import and removal, MasterImportDataController for the counts and dates it shows, and the
     ''' controllers of the master menu and the registration screens that read the result
     ''' (ServiceMasterController, MedicalCareMasterController). The files are in Master/Data

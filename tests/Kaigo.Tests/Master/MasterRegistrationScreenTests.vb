@@ -7,9 +7,9 @@ Namespace Master
 
     ''' <summary>
     ''' The registration screens of the master menu and the tool menu, through the controllers
-    ''' they call: 単位数マスタ登録 (J26, ServiceMasterControl: T1MST01 and, for 総合事業, T1MST05),
-    ''' 特定診療マスタ登録 (J27, SpecificMasterControl: T1MST02) and 公費マスタ登録 (J34,
-    ''' PublicExpenseMasterControl: T0KHI01/T0KHI02).
+    ''' they call: 単位数マスタ登録 (ServiceMasterControl: T1MST01 and, for 総合事業, T1MST05),
+    ''' 特定診療マスタ登録 (SpecificMasterControl: T1MST02) and 公費マスタ登録
+    ''' (PublicExpenseMasterControl: T0KHI01/T0KHI02).
     ''' </summary>
     <Collection("Database")>
     Public Class MasterRegistrationScreenTests

@@ -6,10 +6,10 @@ Imports Solratra.Zalvaria.Jigyosyo.DAO
 Namespace Master
 
     ''' <summary>
-    ''' マスタ > 試用版単位数マスタ 有効/無効 (J28) as MasterMenuForm drives it through
+    ''' マスタ > 試用版単位数マスタ 有効/無効 as MasterMenuForm drives it through
     ''' ServiceMasterController: the toggle is offered while no standard master newer than the trial
     ''' is imported; 有効 keeps the standard master aside (T9MST*) and brings in the trial rows of
-    ''' Db\ebisu_T.mdb, 無効 brings the standard master back. The support information (J44) reads
+    ''' Db\ebisu_T.mdb, 無効 brings the standard master back. The support information reads
     ''' the same state (IsImportedForTry2).
     ''' </summary>
     <Collection("Database")>

@@ -13,15 +13,15 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Namespace Menu
 
     ''' <summary>
-    ''' The main menu (027 MenuForm) with an own office logged in: choosing the login office (J7),
-    ''' the screens its buttons and Tool items open, version (J43), support information (J44), the
-    ''' optimisation offered at start (J5) and the MDB update of the Tool menu (J6).
+    ''' The main menu (027 MenuForm) with an own office logged in: choosing the login office,
+    ''' the screens its buttons and Tool items open, version, support information, the
+    ''' optimisation offered at start and the MDB update of the Tool menu.
     ''' </summary>
     <Collection("Database")>
     Public Class MenuTests
 
         ''' <summary>
-        ''' J7: MenuController offers the own offices of the ledger, not the others, and keeps no
+        ''' MenuController offers the own offices of the ledger, not the others, and keeps no
         ''' other office as the login office; 事業所切り替え lists the own office and 確定 logs in
         ''' to it (last-login-no and the controller's login office).
         ''' </summary>
@@ -116,7 +116,7 @@ Namespace Menu
             End Using
         End Sub
 
-        ''' <summary>J43: バージョン情報 shows the version of ApplicationInfo and the product name.</summary>
+        ''' <summary>バージョン情報 shows the version of ApplicationInfo and the product name.</summary>
         <Fact>
         Public Sub VersionShowsTheVersionOfApplicationInfo()
             Using login As New MenuOffice(), menu As MenuForm = OpenMenu()
@@ -134,7 +134,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J44: サポート情報 writes Support.html next to the program and shows it; 印刷 prints the
+        ''' サポート情報 writes Support.html next to the program and shows it; 印刷 prints the
         ''' support information (Support.csv through the ReportPrinter stand-in); both name the imported master.
         ''' </summary>
         <Fact>
@@ -163,7 +163,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J5: when the last optimisation is more than a month old, the start of the menu asks C005;
+        ''' When the last optimisation is more than a month old, the start of the menu asks C005;
         ''' はい optimises the database behind the progress dialog (I014) and records today.
         ''' </summary>
         <Fact>
@@ -199,7 +199,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J6: MDB更新 is offered when Application\Update holds Kaigo_L_Update.xml; 実行 applies the
+        ''' MDB更新 is offered when Application\Update holds Kaigo_L_Update.xml; 実行 applies the
         ''' update (4 / 4) and, once closed, the login office is dropped.
         ''' </summary>
         <Fact>

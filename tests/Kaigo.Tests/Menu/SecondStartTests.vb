@@ -7,7 +7,7 @@ Imports Solratra.Zalvaria.Jigyosyo
 Namespace Menu
 
     ''' <summary>
-    ''' J44 (issue 15): a second start while one runs shows W013 and ends. The first start is a real
+    ''' A second start while one runs shows W013 and ends. The first start is a real
     ''' kaigo_l.exe process (it takes the named mutex "KaigoL", then stays at its first window); the
     ''' second is MenuManager.Main in this process, whose message box is answered here. The Mutex of
     ''' kaigo_l.exe is the stand-in stubs/Threading, a POSIX lock on a file, so /proc/locks tells

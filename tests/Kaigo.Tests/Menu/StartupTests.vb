@@ -10,15 +10,15 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Namespace Menu
 
     ''' <summary>
-    ''' Start-up of the program (027) as MenuManager.Main hands on: the support-period screens (J1),
-    ''' the first password (J2), the login (J3), the notice (J4) and the password change (J41), on
+    ''' Start-up of the program (027) as MenuManager.Main hands on: the support-period screens,
+    ''' the first password, the login, the notice and the password change, on
     ''' the password of kaigo_L.xml and the ini files of the Application folder, which are put back.
     ''' </summary>
     <Collection("Database")>
     Public Class StartupTests
 
         ''' <summary>
-        ''' J1: the warning after the support limit closes with 閉じる; the notice before it writes
+        ''' The warning after the support limit closes with 閉じる; the notice before it writes
         ''' kaigo_l.ini [ConfMsg] SupportLimitmsg=OFF when its check box is ticked, the value
         ''' MenuManager.Main skips the notice for, and ON when it is cleared.
         ''' </summary>
@@ -43,7 +43,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J2: with no password LoginController.HasPassword is False (Main opens SetPassWordForm);
+        ''' With no password LoginController.HasPassword is False (Main opens SetPassWordForm);
         ''' two different entries are refused with W006 and nothing is stored; the same 8 characters
         ''' twice are stored, and the menu opens with the notice.
         ''' </summary>
@@ -83,7 +83,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J3: a wrong password is refused with W004 (Authenticator throws AuthenticationException)
+        ''' A wrong password is refused with W004 (Authenticator throws AuthenticationException)
         ''' and the login screen stays; the right one opens the menu and hides the login screen.
         ''' </summary>
         <Fact>
@@ -114,7 +114,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J4: with NoticeFlag "0" the notice (Guide\Notice\Notice&lt;ID&gt;.txt) shows on login;
+        ''' With NoticeFlag "0" the notice (Guide\Notice\Notice&lt;ID&gt;.txt) shows on login;
         ''' ticking 今月はこのメッセージを表示しない writes NoticeFlag 1 and this month, and the next
         ''' login shows no notice.
         ''' </summary>
@@ -150,7 +150,7 @@ Namespace Menu
         End Sub
 
         ''' <summary>
-        ''' J41: パスワード変更 with a wrong current password is refused with W007 and the dialog
+        ''' パスワード変更 with a wrong current password is refused with W007 and the dialog
         ''' stays open; with the right one it asks C006 and stores the new password.
         ''' </summary>
         <Fact>

@@ -32,7 +32,7 @@ Namespace Print
         Private Const Month As String = "202404"
 
         ''' <summary>
-        ''' J11: PrintForm prints an invoice as one capsule of its sheets: the basic sheet (Basic2) holds
+        ''' PrintForm prints an invoice as one capsule of its sheets: the basic sheet (Basic2) holds
         ''' the first 14 service lines, the detail sheet (Detail) the lines after them.
         ''' </summary>
         <Fact>
@@ -69,7 +69,7 @@ Namespace Print
         End Sub
 
         ''' <summary>
-        ''' J11: the detail sheet of several invoices holds the later invoice's lines after 14 when
+        ''' The detail sheet of several invoices holds the later invoice's lines after 14 when
         ''' an earlier invoice needs no detail sheet; that invoice printed alone writes no detail sheet.
         ''' </summary>
         <Fact>
@@ -90,7 +90,7 @@ Namespace Print
         End Sub
 
         ''' <summary>
-        ''' J21: the invoice list of an untransmitted claim (InvoiceListPrintForm over the claim's
+        ''' The invoice list of an untransmitted claim (InvoiceListPrintForm over the claim's
         ''' SenderInvoiceInfo) holds each invoice's user and totals.
         ''' </summary>
         <Fact>
@@ -113,7 +113,7 @@ Namespace Print
             End Using
         End Sub
 
-        ''' <summary>J17: the re-examination request lists each request with the user's name from the ledger.</summary>
+        ''' <summary>The re-examination request lists each request with the user's name from the ledger.</summary>
         <Fact>
         Public Sub ReexaminationRequestHoldsTheRequestEntered()
             Using saved As New Business.SavedDatabase(), login As New LoginOffice("1300000134")
@@ -145,7 +145,7 @@ Namespace Print
         End Sub
 
         ''' <summary>
-        ''' J36: the social-welfare reduction list of a claim month holds each reduced user's burden,
+        ''' The social-welfare reduction list of a claim month holds each reduced user's burden,
         ''' reduction and burden after it (UI.Promotion.UserPrintForm).
         ''' </summary>
         <Fact>

@@ -10,7 +10,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Promotion.TO
 Namespace Promotion
 
     ''' <summary>
-    ''' The municipal subsidy claim (J35) and the social-welfare reduction list (J36) through
+    ''' The municipal subsidy claim and the social-welfare reduction list through
     ''' MunicipalityPromotion, in the order JoseihiControl, RiyousyaFutangakuForm, JoseihiPrintForm and
     ''' UserPrintForm call it. Two users of one insurer have invoices (service month 2024/04, style 21,
     ''' 通所介護) sent in claim month 2024/05 with social-welfare reductions (T3RED01, T3INF01).

@@ -13,8 +13,8 @@ Namespace PromotionUI
 
     ''' <summary>
     ''' 市町村助成費請求書 (004) as the menu opens it: JoseihiControl over PromotionController, the
-    ''' burden editor RiyousyaFutangakuForm, the claim print JoseihiPrintForm (J35) and the
-    ''' reduction-list print UserPrintForm (J36). The office (通所介護, kind 15) sent two users'
+    ''' burden editor RiyousyaFutangakuForm, the claim print JoseihiPrintForm and the
+    ''' reduction-list print UserPrintForm. The office (通所介護, kind 15) sent two users'
     ''' invoices of 2024/04 with social-welfare reductions for insurer 131011 in claim month 2024/05.
     ''' The rules of MunicipalityPromotion are in tests/Kaigo.Tests/Promotion.
     ''' </summary>
@@ -24,7 +24,7 @@ Namespace PromotionUI
         Private Const ClaimInsuranceNo As String = "00131011"
 
         ''' <summary>
-        ''' J35: 設定 (年度 2024, kind 15) lists the month's two users for the insurer; the second
+        ''' 設定 (年度 2024, kind 15) lists the month's two users for the insurer; the second
         ''' user's burden edited in RiyousyaFutangakuForm (登録 ←, 閉じる) is kept; 助成費 creates the
         ''' claim and JoseihiPrintForm prints it: 15,500 reduced of 62,000, 12,090 claimed
         ''' ((6,200 - 620) / 2 + (15,500 - 6,200)).
@@ -85,7 +85,7 @@ Namespace PromotionUI
         End Sub
 
         ''' <summary>
-        ''' J36: UserPrintForm over the year's claim (as 社福一覧表 opens it): a claim month without
+        ''' UserPrintForm over the year's claim (as 社福一覧表 opens it): a claim month without
         ''' reductions (2025/04) gives N104; claim month 2024/05 offers service month 2024/04 and prints
         ''' both users with their burden, reduction and burden after it.
         ''' </summary>

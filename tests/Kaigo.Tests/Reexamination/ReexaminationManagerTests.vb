@@ -12,7 +12,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Business.Reexamination.TO
 Namespace Reexamination
 
     ''' <summary>
-    ''' Re-examination requests (J16, J17) and the unit-count notices they start from, through
+    ''' Re-examination requests and the unit-count notices they start from, through
     ''' ReexaminationManager as ReexaminationController (019) calls it: requests in T3SAI01 under the
     ''' 71B1 claim year (T3INF01) that GetPossibleRegisterClaimNo gives; notices read from the
     ''' transmission software's receive folder ..\kaigo_d\DataRecv\&lt;実請求年月&gt;\.

@@ -9,7 +9,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Info
 Namespace ReexaminationUI
 
     ''' <summary>
-    ''' 審査結果印刷 (J23) as the menu opens it: ExaminationOutcomePrintControl over
+    ''' 審査結果印刷 as the menu opens it: ExaminationOutcomePrintControl over
     ''' ExaminationOutcomePrintController lists the result files in the transmission software's receive
     ''' folder (..\kaigo_d\DataRecv\&lt;実請求年月&gt;\) with the report each one is, and prints the
     ''' checked ones.

@@ -18,13 +18,13 @@ Namespace ReexaminationUI
     ''' <summary>
     ''' 再審査申立書 (019) as the menu opens it: SaishinsaControl over ReexaminationController, the
     ''' requests of the logged-in office (訪問介護) for service 11-1111 of 2024/04 entered with 新規
-    ''' (J16) and printed (J17). The rules of ReexaminationManager are in tests/Kaigo.Tests/Reexamination.
+    ''' and printed. The rules of ReexaminationManager are in tests/Kaigo.Tests/Reexamination.
     ''' </summary>
     <Collection("Database")>
     Public Class ReexaminationScreenTests
 
         ''' <summary>
-        ''' J16: 新規, 確定 (insurer 131011, insured 0000041101, 令和06年04月), kind 11, item 1111, 450
+        ''' 新規, 確定 (insurer 131011, insured 0000041101, 令和06年04月), kind 11, item 1111, 450
         ''' units, target 10; 追加 without a reason is refused with N001 and nothing is kept; with the
         ''' reason the request is registered under the 71B1 claim number and listed; 削除 (C003 はい)
         ''' removes it.
@@ -71,7 +71,7 @@ Namespace ReexaminationUI
         End Sub
 
         ''' <summary>
-        ''' J17: a request registered through ReexaminationController as 追加 does is listed by the
+        ''' A request registered through ReexaminationController as 追加 does is listed by the
         ''' screen, and 印刷 (toolbar 4) prints the list.
         ''' </summary>
         <Fact>

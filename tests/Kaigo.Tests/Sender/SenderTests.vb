@@ -8,7 +8,7 @@ Namespace Sender
 
     ''' <summary>
     ''' The claim years (T3INF01) through ClaimYearInfo (038), as InvoiceController and ScreenControl
-    ''' call it. The transmission file (J18) and its cancellation (J19) are in
+    ''' call it. The transmission file and its cancellation are in
     ''' tests/Kaigo.Tests/SenderUI/SenderControllerTests.vb.
     ''' </summary>
     <Collection("Database")>

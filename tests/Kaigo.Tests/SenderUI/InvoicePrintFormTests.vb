@@ -9,14 +9,14 @@ Namespace SenderUI
 
     ''' <summary>
     ''' The print dialogs of 送付ﾌｧｲﾙ作成 as SenderPrepareControl opens them over the untransmitted
-    ''' invoice list (SenderController.GetSenderInvoiceInfo per claim): 請求情報 (J20,
-    ''' InvoiceInfoPrintForm) and 請求一覧 (J21, InvoiceListPrintForm). A person clicks 印刷, then
+    ''' invoice list (SenderController.GetSenderInvoiceInfo per claim): 請求情報
+    ''' (InvoiceInfoPrintForm) and 請求一覧 (InvoiceListPrintForm). A person clicks 印刷, then
     ''' closes the dialog; the stand-in printer spools what the report (013) hands it.
     ''' </summary>
     <Collection("Database")>
     Public Class InvoicePrintFormTests
 
-        ''' <summary>J20: the invoice information of the untransmitted claim (rdo_Before) holds the office and the totals of both invoices.</summary>
+        ''' <summary>The invoice information of the untransmitted claim (rdo_Before) holds the office and the totals of both invoices.</summary>
         <Fact>
         Public Sub InvoiceInformationOfTheClaimIsPrinted()
             Using saved As New Business.SavedDatabase(), fixture As New SenderUIFixture("1300000303")
@@ -41,7 +41,7 @@ Namespace SenderUI
             End Using
         End Sub
 
-        ''' <summary>J21: the invoice list of style 03 in reading order (rdo_Kana, the default) holds each invoice's user.</summary>
+        ''' <summary>The invoice list of style 03 in reading order (rdo_Kana, the default) holds each invoice's user.</summary>
         <Fact>
         Public Sub InvoiceListIsPrintedInReadingOrder()
             Using saved As New Business.SavedDatabase(), fixture As New SenderUIFixture("1300000304")

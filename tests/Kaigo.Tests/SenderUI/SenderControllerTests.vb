@@ -13,14 +13,14 @@ Namespace SenderUI
 
     ''' <summary>
     ''' 送付ﾌｧｲﾙ作成 (SenderPrepareControl, 030) through SenderController as the screen calls it:
-    ''' creating the transmission file of a claim month into a chosen folder (J18, 指定フォルダ: medium
-    ''' FD, no archive, .csv) and cancelling a transmitted claim (J19).
+    ''' creating the transmission file of a claim month into a chosen folder (指定フォルダ: medium
+    ''' FD, no archive, .csv) and cancelling a transmitted claim.
     ''' </summary>
     <Collection("Database")>
     Public Class SenderControllerTests
 
         ''' <summary>
-        ''' J18: two saved invoices of 2024/04 are one untransmitted claim; btn_SendAction_Click's steps
+        ''' Two saved invoices of 2024/04 are one untransmitted claim; btn_SendAction_Click's steps
         ''' (SetClaimDataToClaimYear, CreateCSVFile, the move to the folder, UpdateClaimYears) write
         ''' SE404405.csv with both invoices into the folder and mark the claim transmitted.
         ''' </summary>
@@ -72,7 +72,7 @@ Namespace SenderUI
         End Sub
 
         ''' <summary>
-        ''' J19: btn_Cancellation_Click on a transmitted claim of an invoice (7111) sets it back to
+        ''' btn_Cancellation_Click on a transmitted claim of an invoice (7111) sets it back to
         ''' untransmitted (claim month 999999, no file name, date or version); its invoice is to be
         ''' sent again.
         ''' </summary>

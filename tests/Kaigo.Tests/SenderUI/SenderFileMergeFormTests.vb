@@ -11,7 +11,7 @@ Imports Solratra.Zalvaria.Jigyosyo.Util.Resource
 Namespace SenderUI
 
     ''' <summary>
-    ''' 給付管理票用CSVﾌｧｲﾙ結合 (J38) through the screen SenderFileMergeForm (030) as the menu opens it:
+    ''' 給付管理票用CSVﾌｧｲﾙ結合 through the screen SenderFileMergeForm (030) as the menu opens it:
     ''' a person picks 指定フォルダ and the output folder, the two files, and clicks 結合 (DoMerg).
     ''' The files are made as the program writes them (CSVFileCreator): benefit files KY100405.csv
     ''' of the login office for claim month 2024/05, each with the record of another service office.
