@@ -118,13 +118,13 @@ Public Class KohiInformationForm
             Dim existTwelve As Boolean = False
             Dim existSeventy As Boolean = False
             Dim publicExpenseNum As Integer = 0
-            Dim addSteelForkPubEx As Integer = 0
+            Dim lifeInsuranceCount As Integer = 0
             For i As Integer = 0 To spr_KohiSelect.RowCount - 1
                 If CBool(spr_KohiSelect.Rows(i).Cells(0).Value) Then
                     publicExpenseNum += 1
                     If spr_KohiSelect.Rows(i).Cells(1).Value.Equals("12") Then
                         existTwelve = True
-                        addSteelForkPubEx = addSteelForkPubEx + 1
+                        lifeInsuranceCount = lifeInsuranceCount + 1
                     End If
                     If spr_KohiSelect.Rows(i).Cells(1).Value.Equals("12") _
                         OrElse spr_KohiSelect.Rows(i).Cells(1).Value.Equals("54") Then
@@ -167,7 +167,7 @@ Public Class KohiInformationForm
 
                 End If
             End If
-            If bi.GetUser().IsLifeInsurance AndAlso (addSteelForkPubEx > 2) Then
+            If bi.GetUser().IsLifeInsurance AndAlso (lifeInsuranceCount > 2) Then
 
                 If MessageBoxViewer.ShowDialog("WKN080") = DialogResult.OK Then
                     Exit Sub
@@ -175,7 +175,7 @@ Public Class KohiInformationForm
 
             End If
             ' Three or more checked rows with law number 12 are rejected for every user.
-            If (addSteelForkPubEx >= 3) Then
+            If (lifeInsuranceCount >= 3) Then
 
                 If MessageBoxViewer.ShowDialog("WKN080") = DialogResult.OK Then
                     Exit Sub
