@@ -120,10 +120,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Sender
                 '未送信分を取得する
                 claimYears = dao.FindByUntransmissionClaimYears(connection, office, True, "7111")
                 'あんま情報を取得する
-                Dim deliveryCharges As IList = dao.FindByUntransmissionClaimYears(connection, office, True, "7113")
+                Dim sevenThreeInfoList As IList = dao.FindByUntransmissionClaimYears(connection, office, True, "7113")
                 ' The 7113 and 8121 results are appended to the list returned for 7111. That list
                 ' must be non-null and growable, and every item must be a HasUntransmission.
-                For Each claimYear2 As HasUntransmission In deliveryCharges
+                For Each claimYear2 As HasUntransmission In sevenThreeInfoList
                     claimYears.Add(claimYear2)
                 Next
                 ' 8121 is queried with False as the third argument, unlike 7111 and 7113.
