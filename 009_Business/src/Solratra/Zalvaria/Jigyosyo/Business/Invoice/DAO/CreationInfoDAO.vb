@@ -185,33 +185,33 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
         ''' <return>検索用SQL文字列</return>
         Private Function CreateFindUserSql(ByVal styleNo As String, ByVal sorttype As Integer) As String
 
-            Dim sweepb As New StringBuilder
-            sweepb.Append("SELECT ")
-            sweepb.Append("	RYS.DB_HHS_BAN, ")
-            sweepb.Append("	RYS.DB_PWI_BAN, ")
-            sweepb.Append("    RYS.DB_FGN_KNA, ")
-            sweepb.Append("    RYS.DB_NAM_KNJ, ")
+            Dim sql As New StringBuilder
+            sql.Append("SELECT ")
+            sql.Append("	RYS.DB_HHS_BAN, ")
+            sql.Append("	RYS.DB_PWI_BAN, ")
+            sql.Append("    RYS.DB_FGN_KNA, ")
+            sql.Append("    RYS.DB_NAM_KNJ, ")
             ' MSS and SSZ are left joined, so a user with no matching claim still appears with a
             ' null key on that side. The null becomes '0' and a match becomes '1', and
             ' AssembleCreationUser turns these into the unsent and sent flags.
-            sweepb.Append("	IIF(IsNull(MSS.DB_HHS_BAN) = True, '0', '1') AS DB_MAK_COD, ")
-            sweepb.Append("	IIF(IsNull(SSZ.DB_HHS_BAN) = True, '0', '1') AS DB_SED_COD ")
-            sweepb.Append("FROM ")
-            sweepb.Append("    (SELECT ")
-            sweepb.Append("        DISTINCT ")
-            sweepb.Append("        RYS1.DB_HHS_BAN, ")
-            sweepb.Append("        RYS1.DB_PWI_BAN, ")
-            sweepb.Append("        RYS1.DB_SEQ_BAN, ")
-            sweepb.Append("        RYS1.DB_FGN_KNA, ")
-            sweepb.Append("        RYS1.DB_NAM_KNJ ")
-            sweepb.Append("    FROM ")
-            sweepb.Append("        T2RYS01 AS RYS1, ")
-            sweepb.Append("        T2RYS03 AS RYS3, ")
-            sweepb.Append("        T2RYS05 AS RYS5, ")
-            sweepb.Append("        RYS1 INNER JOIN RYS3 ON ( RYS1.DB_SEQ_BAN = RYS3.DB_SEQ_BAN ), ")
-            sweepb.Append("        RYS1 INNER JOIN RYS5 ON ( RYS1.DB_SEQ_BAN = RYS5.DB_SEQ_BAN ) ")
-            sweepb.Append("    WHERE ")
-            sweepb.Append("        RYS3.DB_TKYSTA_YMD <= ? AND RYS3.DB_TKYEND_YMD >= ? ")
+            sql.Append("	IIF(IsNull(MSS.DB_HHS_BAN) = True, '0', '1') AS DB_MAK_COD, ")
+            sql.Append("	IIF(IsNull(SSZ.DB_HHS_BAN) = True, '0', '1') AS DB_SED_COD ")
+            sql.Append("FROM ")
+            sql.Append("    (SELECT ")
+            sql.Append("        DISTINCT ")
+            sql.Append("        RYS1.DB_HHS_BAN, ")
+            sql.Append("        RYS1.DB_PWI_BAN, ")
+            sql.Append("        RYS1.DB_SEQ_BAN, ")
+            sql.Append("        RYS1.DB_FGN_KNA, ")
+            sql.Append("        RYS1.DB_NAM_KNJ ")
+            sql.Append("    FROM ")
+            sql.Append("        T2RYS01 AS RYS1, ")
+            sql.Append("        T2RYS03 AS RYS3, ")
+            sql.Append("        T2RYS05 AS RYS5, ")
+            sql.Append("        RYS1 INNER JOIN RYS3 ON ( RYS1.DB_SEQ_BAN = RYS3.DB_SEQ_BAN ), ")
+            sql.Append("        RYS1 INNER JOIN RYS5 ON ( RYS1.DB_SEQ_BAN = RYS5.DB_SEQ_BAN ) ")
+            sql.Append("    WHERE ")
+            sql.Append("        RYS3.DB_TKYSTA_YMD <= ? AND RYS3.DB_TKYEND_YMD >= ? ")
 
             ' 様式番号による対象フラグの条件
             Select Case styleNo
@@ -220,86 +220,86 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
                 ' adds no flag filter, and every user whose validity period covers the month is
                 ' listed.
                 Case "03", "14", "27"
-                    sweepb.Append("            AND RYS5.DB_Y02TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y02TSY_FLG = '1' ")
                 Case "04", "15"
-                    sweepb.Append("            AND RYS5.DB_Y03TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y03TSY_FLG = '1' ")
                 Case "05", "16"
-                    sweepb.Append("            AND RYS5.DB_Y04TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y04TSY_FLG = '1' ")
                 Case "06", "17"
-                    sweepb.Append("            AND RYS5.DB_Y05TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y05TSY_FLG = '1' ")
                 Case "07", "18", "19", "20", "21", "22", "23", "25"
-                    sweepb.Append("            AND RYS5.DB_Y06TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y06TSY_FLG = '1' ")
                 Case "08"
-                    sweepb.Append("            AND RYS5.DB_Y08TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y08TSY_FLG = '1' ")
                 Case "09"
-                    sweepb.Append("            AND RYS5.DB_Y09TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y09TSY_FLG = '1' ")
                 Case "10"
-                    sweepb.Append("            AND RYS5.DB_Y10TSY_FLG = '1' ")
+                    sql.Append("            AND RYS5.DB_Y10TSY_FLG = '1' ")
             End Select
 
             ' Comparing NULL with <> is not true in SQL, so without the IS NULL branch users with
             ' no furigana would drop out. Only the one literal value is excluded.
-            sweepb.Append("        AND (RYS1.DB_FGN_KNA <> '○×△' OR RYS1.DB_FGN_KNA IS NULL) ")
-            sweepb.Append("    ) AS RYS, ")
-            sweepb.Append("    ( SELECT ")
-            sweepb.Append("        DISTINCT ")
-            sweepb.Append("        KHN2.DB_JGS_BAN, ")
-            sweepb.Append("        KHN2.DB_SVSTKY_YMM, ")
-            sweepb.Append("        KHN2.DB_HHS_BAN, ")
-            sweepb.Append("        KHN2.DB_PWI_BAN ")
-            sweepb.Append("    FROM ")
-            sweepb.Append("        T3KHN01 AS KHN2, ")
-            sweepb.Append("        T3INF01 AS INF2, ")
-            sweepb.Append("        KHN2 INNER JOIN INF2 ON (KHN2.DB_JGS_BAN = INF2.DB_JGS_BAN ")
-            sweepb.Append("            AND KHN2.DB_SKYYMMJUN_BAN = INF2.DB_SKYYMMJUN_BAN ")
-            sweepb.Append("            AND KHN2.DB_SVSTKY_YMM = INF2.DB_TSY_YMM) ")
-            sweepb.Append("    WHERE ")
+            sql.Append("        AND (RYS1.DB_FGN_KNA <> '○×△' OR RYS1.DB_FGN_KNA IS NULL) ")
+            sql.Append("    ) AS RYS, ")
+            sql.Append("    ( SELECT ")
+            sql.Append("        DISTINCT ")
+            sql.Append("        KHN2.DB_JGS_BAN, ")
+            sql.Append("        KHN2.DB_SVSTKY_YMM, ")
+            sql.Append("        KHN2.DB_HHS_BAN, ")
+            sql.Append("        KHN2.DB_PWI_BAN ")
+            sql.Append("    FROM ")
+            sql.Append("        T3KHN01 AS KHN2, ")
+            sql.Append("        T3INF01 AS INF2, ")
+            sql.Append("        KHN2 INNER JOIN INF2 ON (KHN2.DB_JGS_BAN = INF2.DB_JGS_BAN ")
+            sql.Append("            AND KHN2.DB_SKYYMMJUN_BAN = INF2.DB_SKYYMMJUN_BAN ")
+            sql.Append("            AND KHN2.DB_SVSTKY_YMM = INF2.DB_TSY_YMM) ")
+            sql.Append("    WHERE ")
             ' MSS and SSZ differ only in INF2.DB_SKY_YMM = ? against INFSSZ3.DB_SKY_YMM <> ?, and
             ' both are bound to "999999". A claim with that claim month counts as unsent and any
             ' other counts as sent, so one claim never sets both flags. DISTINCT keeps one row per
             ' user and office so the left joins below do not multiply users.
-            sweepb.Append("        KHN2.DB_YSK_BAN = ? ")
-            sweepb.Append("            AND KHN2.DB_SVSTKY_YMM = ? ")
-            sweepb.Append("            AND KHN2.DB_JGS_BAN = ? ")
-            sweepb.Append("            AND INF2.DB_SKY_YMM = ? ")
-            sweepb.Append("            AND INF2.DB_KKNJHOSKB_BAN = ? ")
-            sweepb.Append("    ) AS MSS, ")
-            sweepb.Append("    ( SELECT ")
-            sweepb.Append("        DISTINCT ")
-            sweepb.Append("        KHNSSZ3.DB_JGS_BAN, ")
-            sweepb.Append("        KHNSSZ3.DB_SVSTKY_YMM, ")
-            sweepb.Append("        KHNSSZ3.DB_HHS_BAN, ")
-            sweepb.Append("        KHNSSZ3.DB_PWI_BAN ")
-            sweepb.Append("    FROM ")
-            sweepb.Append("        T3KHN01 AS KHNSSZ3, ")
-            sweepb.Append("        T3INF01 AS INFSSZ3, ")
-            sweepb.Append("        KHNSSZ3 INNER JOIN INFSSZ3 ON (KHNSSZ3.DB_JGS_BAN = INFSSZ3.DB_JGS_BAN ")
-            sweepb.Append("            AND KHNSSZ3.DB_SKYYMMJUN_BAN = INFSSZ3.DB_SKYYMMJUN_BAN ")
-            sweepb.Append("            AND KHNSSZ3.DB_SVSTKY_YMM = INFSSZ3.DB_TSY_YMM) ")
-            sweepb.Append("    WHERE ")
-            sweepb.Append("        KHNSSZ3.DB_YSK_BAN = ? ")
-            sweepb.Append("            AND KHNSSZ3.DB_SVSTKY_YMM = ? ")
-            sweepb.Append("            AND KHNSSZ3.DB_JGS_BAN = ? ")
-            sweepb.Append("            AND INFSSZ3.DB_SKY_YMM <> ? ")
-            sweepb.Append("            AND INFSSZ3.DB_KKNJHOSKB_BAN = ? ")
-            sweepb.Append("    ) AS SSZ, ")
-            sweepb.Append("    RYS LEFT JOIN MSS ON (RYS.DB_HHS_BAN = MSS.DB_HHS_BAN ")
-            sweepb.Append("        AND RYS.DB_PWI_BAN = MSS.DB_PWI_BAN ), ")
-            sweepb.Append("    RYS LEFT JOIN SSZ ON (RYS.DB_HHS_BAN = SSZ.DB_HHS_BAN ")
-            sweepb.Append("        AND RYS.DB_PWI_BAN = SSZ.DB_PWI_BAN ) ")
-            sweepb.Append("ORDER BY ")
+            sql.Append("        KHN2.DB_YSK_BAN = ? ")
+            sql.Append("            AND KHN2.DB_SVSTKY_YMM = ? ")
+            sql.Append("            AND KHN2.DB_JGS_BAN = ? ")
+            sql.Append("            AND INF2.DB_SKY_YMM = ? ")
+            sql.Append("            AND INF2.DB_KKNJHOSKB_BAN = ? ")
+            sql.Append("    ) AS MSS, ")
+            sql.Append("    ( SELECT ")
+            sql.Append("        DISTINCT ")
+            sql.Append("        KHNSSZ3.DB_JGS_BAN, ")
+            sql.Append("        KHNSSZ3.DB_SVSTKY_YMM, ")
+            sql.Append("        KHNSSZ3.DB_HHS_BAN, ")
+            sql.Append("        KHNSSZ3.DB_PWI_BAN ")
+            sql.Append("    FROM ")
+            sql.Append("        T3KHN01 AS KHNSSZ3, ")
+            sql.Append("        T3INF01 AS INFSSZ3, ")
+            sql.Append("        KHNSSZ3 INNER JOIN INFSSZ3 ON (KHNSSZ3.DB_JGS_BAN = INFSSZ3.DB_JGS_BAN ")
+            sql.Append("            AND KHNSSZ3.DB_SKYYMMJUN_BAN = INFSSZ3.DB_SKYYMMJUN_BAN ")
+            sql.Append("            AND KHNSSZ3.DB_SVSTKY_YMM = INFSSZ3.DB_TSY_YMM) ")
+            sql.Append("    WHERE ")
+            sql.Append("        KHNSSZ3.DB_YSK_BAN = ? ")
+            sql.Append("            AND KHNSSZ3.DB_SVSTKY_YMM = ? ")
+            sql.Append("            AND KHNSSZ3.DB_JGS_BAN = ? ")
+            sql.Append("            AND INFSSZ3.DB_SKY_YMM <> ? ")
+            sql.Append("            AND INFSSZ3.DB_KKNJHOSKB_BAN = ? ")
+            sql.Append("    ) AS SSZ, ")
+            sql.Append("    RYS LEFT JOIN MSS ON (RYS.DB_HHS_BAN = MSS.DB_HHS_BAN ")
+            sql.Append("        AND RYS.DB_PWI_BAN = MSS.DB_PWI_BAN ), ")
+            sql.Append("    RYS LEFT JOIN SSZ ON (RYS.DB_HHS_BAN = SSZ.DB_HHS_BAN ")
+            sql.Append("        AND RYS.DB_PWI_BAN = SSZ.DB_PWI_BAN ) ")
+            sql.Append("ORDER BY ")
 
             ' ソートによるSQL変更
             If sorttype = 0 Then
                 ' With sortType 0 the list is ordered by furigana first; any other value orders by
                 ' insured number and insurer number only. Those two keys always close the list, so
                 ' users with the same furigana keep a fixed order.
-                sweepb.Append("    RYS.DB_FGN_KNA, ")
+                sql.Append("    RYS.DB_FGN_KNA, ")
             End If
-            sweepb.Append("    RYS.DB_HHS_BAN, ")
-            sweepb.Append("    RYS.DB_PWI_BAN ")
+            sql.Append("    RYS.DB_HHS_BAN, ")
+            sql.Append("    RYS.DB_PWI_BAN ")
 
-            Return sweepb.ToString
+            Return sql.ToString
         End Function
 
         ''' <summary>
@@ -308,46 +308,46 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
         ''' <return>検索用SQL文字列</return>
         Private Function CreateFindInfoSql() As String
 
-            Dim sweepb As New StringBuilder
-            sweepb.Append("SELECT ")
-            sweepb.Append("    SYU.DB_JGS_BAN, ")
-            sweepb.Append("    SYU.DB_SVSTKY_YMM, ")
-            sweepb.Append("    SYU.DB_SKYYMMJUN_BAN, ")
-            sweepb.Append("    SYU.DB_YSK_BAN, ")
-            sweepb.Append("    SYU.DB_HHS_BAN, ")
-            sweepb.Append("    SYU.DB_PWI_BAN, ")
+            Dim sql As New StringBuilder
+            sql.Append("SELECT ")
+            sql.Append("    SYU.DB_JGS_BAN, ")
+            sql.Append("    SYU.DB_SVSTKY_YMM, ")
+            sql.Append("    SYU.DB_SKYYMMJUN_BAN, ")
+            sql.Append("    SYU.DB_YSK_BAN, ")
+            sql.Append("    SYU.DB_HHS_BAN, ")
+            sql.Append("    SYU.DB_PWI_BAN, ")
             ' Amounts are summed per claim month and claim sequence, so each returned item is one
             ' claim and not one detail row.
-            sweepb.Append("    SUM(SYU.DB_HKNSKY_GAK) AS DB_SUMHKNSKY_GAK, ")
-            sweepb.Append("    INF.DB_SKY_YMM ")
-            sweepb.Append("FROM ")
-            sweepb.Append("    T3SYU01 AS SYU, ")
-            sweepb.Append("    T3INF01 AS INF, ")
-            sweepb.Append("    SYU INNER JOIN INF ON (SYU.DB_JGS_BAN = INF.DB_JGS_BAN ")
-            sweepb.Append("        AND SYU.DB_SVSTKY_YMM = INF.DB_TSY_YMM ")
-            sweepb.Append("        AND SYU.DB_SKYYMMJUN_BAN = INF.DB_SKYYMMJUN_BAN) ")
-            sweepb.Append("WHERE ")
-            sweepb.Append("    SYU.DB_JGS_BAN = ? ")
-            sweepb.Append("    AND SYU.DB_SVSTKY_YMM = ? ")
-            sweepb.Append("    AND SYU.DB_HHS_BAN = ? ")
-            sweepb.Append("    AND SYU.DB_PWI_BAN = ? ")
-            sweepb.Append("    AND SYU.DB_YSK_BAN = ? ")
-            sweepb.Append("    AND INF.DB_KKNJHOSKB_BAN = ? ")
-            sweepb.Append("GROUP BY ")
-            sweepb.Append("    SYU.DB_JGS_BAN, ")
-            sweepb.Append("    SYU.DB_SVSTKY_YMM, ")
-            sweepb.Append("    SYU.DB_SKYYMMJUN_BAN, ")
-            sweepb.Append("    SYU.DB_YSK_BAN, ")
-            sweepb.Append("    SYU.DB_HHS_BAN, ")
-            sweepb.Append("    SYU.DB_PWI_BAN, ")
-            sweepb.Append("    INF.DB_SKY_YMM ")
-            sweepb.Append("ORDER BY ")
+            sql.Append("    SUM(SYU.DB_HKNSKY_GAK) AS DB_SUMHKNSKY_GAK, ")
+            sql.Append("    INF.DB_SKY_YMM ")
+            sql.Append("FROM ")
+            sql.Append("    T3SYU01 AS SYU, ")
+            sql.Append("    T3INF01 AS INF, ")
+            sql.Append("    SYU INNER JOIN INF ON (SYU.DB_JGS_BAN = INF.DB_JGS_BAN ")
+            sql.Append("        AND SYU.DB_SVSTKY_YMM = INF.DB_TSY_YMM ")
+            sql.Append("        AND SYU.DB_SKYYMMJUN_BAN = INF.DB_SKYYMMJUN_BAN) ")
+            sql.Append("WHERE ")
+            sql.Append("    SYU.DB_JGS_BAN = ? ")
+            sql.Append("    AND SYU.DB_SVSTKY_YMM = ? ")
+            sql.Append("    AND SYU.DB_HHS_BAN = ? ")
+            sql.Append("    AND SYU.DB_PWI_BAN = ? ")
+            sql.Append("    AND SYU.DB_YSK_BAN = ? ")
+            sql.Append("    AND INF.DB_KKNJHOSKB_BAN = ? ")
+            sql.Append("GROUP BY ")
+            sql.Append("    SYU.DB_JGS_BAN, ")
+            sql.Append("    SYU.DB_SVSTKY_YMM, ")
+            sql.Append("    SYU.DB_SKYYMMJUN_BAN, ")
+            sql.Append("    SYU.DB_YSK_BAN, ")
+            sql.Append("    SYU.DB_HHS_BAN, ")
+            sql.Append("    SYU.DB_PWI_BAN, ")
+            sql.Append("    INF.DB_SKY_YMM ")
+            sql.Append("ORDER BY ")
             ' Newest claim month comes first. A row with claim month 999999 sorts before any
             ' six-digit YYYYMM month.
-            sweepb.Append("    INF.DB_SKY_YMM       DESC, ")
-            sweepb.Append("    SYU.DB_SKYYMMJUN_BAN DESC ")
+            sql.Append("    INF.DB_SKY_YMM       DESC, ")
+            sql.Append("    SYU.DB_SKYYMMJUN_BAN DESC ")
 
-            Return sweepb.ToString
+            Return sql.ToString
         End Function
 
         ''' <summary>
@@ -356,49 +356,49 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
         ''' <return> SQL文字列</return>
         Private Function CreateFindCopySourceSql() As String
 
-            Dim sweepb As New StringBuilder
-            sweepb.Append("SELECT ")
-            sweepb.Append("	KHN.DB_JGS_BAN, ")
-            sweepb.Append("	KHN.DB_SVSTKY_YMM, ")
-            sweepb.Append("	KHN.DB_SKYYMMJUN_BAN, ")
-            sweepb.Append("	KHN.DB_YSK_BAN,	 ")
-            sweepb.Append("	KHN.DB_HHS_BAN,	 ")
-            sweepb.Append("	KHN.DB_PWI_BAN,	 ")
-            sweepb.Append("	SKY.DB_SKY_YMM,	 ")
+            Dim sql As New StringBuilder
+            sql.Append("SELECT ")
+            sql.Append("	KHN.DB_JGS_BAN, ")
+            sql.Append("	KHN.DB_SVSTKY_YMM, ")
+            sql.Append("	KHN.DB_SKYYMMJUN_BAN, ")
+            sql.Append("	KHN.DB_YSK_BAN,	 ")
+            sql.Append("	KHN.DB_HHS_BAN,	 ")
+            sql.Append("	KHN.DB_PWI_BAN,	 ")
+            sql.Append("	SKY.DB_SKY_YMM,	 ")
             ' The constant 0 supplies the column that AssembleCreationInfo reads, so the copy
             ' source always carries an amount of 0. DB_SKB_BAN is selected but not read there.
-            sweepb.Append("    0 AS DB_SUMHKNSKY_GAK, ")
-            sweepb.Append("	KKS.DB_SKB_BAN ")
-            sweepb.Append("FROM ")
-            sweepb.Append("	T3INF01 AS SKY, ")
-            sweepb.Append("	T3KHN01 AS KHN, ")
-            sweepb.Append("	T0SKB01 AS KKS, ")
+            sql.Append("    0 AS DB_SUMHKNSKY_GAK, ")
+            sql.Append("	KKS.DB_SKB_BAN ")
+            sql.Append("FROM ")
+            sql.Append("	T3INF01 AS SKY, ")
+            sql.Append("	T3KHN01 AS KHN, ")
+            sql.Append("	T0SKB01 AS KKS, ")
             ' This join keeps only identification rows whose validity range covers the claim's
             ' service month. A claim from a month outside every range for the given number is
             ' never a copy source.
-            sweepb.Append("	KHN INNER JOIN KKS ON( KHN.DB_YSK_BAN = KKS.DB_YSK_BAN ")
-            sweepb.Append("		AND KHN.DB_SVSTKY_YMM >= KKS.DB_TKYSTA_YMM ")
-            sweepb.Append("		AND KHN.DB_SVSTKY_YMM <= KKS.DB_TKYEND_YMM ")
-            sweepb.Append("	), ")
-            sweepb.Append("	KHN INNER JOIN SKY ON( KHN.DB_JGS_BAN = SKY.DB_JGS_BAN ")
-            sweepb.Append("	AND KHN.DB_SKYYMMJUN_BAN = SKY.DB_SKYYMMJUN_BAN ")
-            sweepb.Append("	AND KHN.DB_SVSTKY_YMM = SKY.DB_TSY_YMM ")
-            sweepb.Append("	) ")
-            sweepb.Append("WHERE ")
-            sweepb.Append("	KHN.DB_JGS_BAN = ?  ")
-            sweepb.Append("	AND KHN.DB_HHS_BAN = ? ")
-            sweepb.Append("	AND KHN.DB_PWI_BAN = ? ")
+            sql.Append("	KHN INNER JOIN KKS ON( KHN.DB_YSK_BAN = KKS.DB_YSK_BAN ")
+            sql.Append("		AND KHN.DB_SVSTKY_YMM >= KKS.DB_TKYSTA_YMM ")
+            sql.Append("		AND KHN.DB_SVSTKY_YMM <= KKS.DB_TKYEND_YMM ")
+            sql.Append("	), ")
+            sql.Append("	KHN INNER JOIN SKY ON( KHN.DB_JGS_BAN = SKY.DB_JGS_BAN ")
+            sql.Append("	AND KHN.DB_SKYYMMJUN_BAN = SKY.DB_SKYYMMJUN_BAN ")
+            sql.Append("	AND KHN.DB_SVSTKY_YMM = SKY.DB_TSY_YMM ")
+            sql.Append("	) ")
+            sql.Append("WHERE ")
+            sql.Append("	KHN.DB_JGS_BAN = ?  ")
+            sql.Append("	AND KHN.DB_HHS_BAN = ? ")
+            sql.Append("	AND KHN.DB_PWI_BAN = ? ")
             ' With <= the claim for serviceYmm itself can be the source. With <> against "999999",
             ' unsent claims never qualify, so only sent claims are copied.
-            sweepb.Append("	AND KHN.DB_SVSTKY_YMM <= ? ")
-            sweepb.Append("	AND KKS.DB_SKB_BAN = ? ")
-            sweepb.Append("	AND SKY.DB_SKY_YMM <> ? ")
-            sweepb.Append("    AND SKY.DB_KKNJHOSKB_BAN = ? ")
-            sweepb.Append("ORDER BY ")
-            sweepb.Append("	KHN.DB_SVSTKY_YMM DESC,  ")
-            sweepb.Append("	KHN.DB_SKYYMMJUN_BAN DESC ")
+            sql.Append("	AND KHN.DB_SVSTKY_YMM <= ? ")
+            sql.Append("	AND KKS.DB_SKB_BAN = ? ")
+            sql.Append("	AND SKY.DB_SKY_YMM <> ? ")
+            sql.Append("    AND SKY.DB_KKNJHOSKB_BAN = ? ")
+            sql.Append("ORDER BY ")
+            sql.Append("	KHN.DB_SVSTKY_YMM DESC,  ")
+            sql.Append("	KHN.DB_SKYYMMJUN_BAN DESC ")
 
-            Return sweepb.ToString
+            Return sql.ToString
         End Function
 
         ''' <summary>
@@ -407,32 +407,32 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Invoice.DAO
         ''' <return>検索用SQL文字列</return>
         Private Function CreateFindUserAddressSql() As String
 
-            Dim sweepb As New StringBuilder
-            sweepb.Append("SELECT ")
-            sweepb.Append("	R08.DB_SSPWI_BAN, ")
-            sweepb.Append("	N01.DB_HKSNAM_KNJ ")
-            sweepb.Append("FROM ")
-            sweepb.Append("	T2RYS01 AS R01, ")
-            sweepb.Append("	T2RYS08 AS R08, ")
-            sweepb.Append("	T2HKN01 AS N01 ")
-            sweepb.Append("WHERE ")
-            sweepb.Append("	R08.DB_TKYSTA_YMM <= ? ")
-            sweepb.Append("	AND R08.DB_TKYEND_YMM >= ? ")
-            sweepb.Append("	AND R08.DB_SEQ_BAN = ? ")
+            Dim sql As New StringBuilder
+            sql.Append("SELECT ")
+            sql.Append("	R08.DB_SSPWI_BAN, ")
+            sql.Append("	N01.DB_HKSNAM_KNJ ")
+            sql.Append("FROM ")
+            sql.Append("	T2RYS01 AS R01, ")
+            sql.Append("	T2RYS08 AS R08, ")
+            sql.Append("	T2HKN01 AS N01 ")
+            sql.Append("WHERE ")
+            sql.Append("	R08.DB_TKYSTA_YMM <= ? ")
+            sql.Append("	AND R08.DB_TKYEND_YMM >= ? ")
+            sql.Append("	AND R08.DB_SEQ_BAN = ? ")
             ' In this SQL, + joins the strings. A row whose insurer number with "00" in front
             ' equals the user's own insurer number is excluded, so only other insurers are
             ' returned.
-            sweepb.Append("	AND '00'+R08.DB_SSPWI_BAN <> R01.DB_PWI_BAN ")
-            sweepb.Append("	AND R08.DB_SSPWI_BAN = N01.DB_PWI_BAN ")
-            sweepb.Append("	AND R08.DB_SEQ_BAN = R01.DB_SEQ_BAN ")
-            sweepb.Append("	AND N01.DB_TKYSTA_YMM <= ? ")
-            sweepb.Append("	AND N01.DB_TKYEND_YMM >= ? ")
-            sweepb.Append("ORDER BY ")
+            sql.Append("	AND '00'+R08.DB_SSPWI_BAN <> R01.DB_PWI_BAN ")
+            sql.Append("	AND R08.DB_SSPWI_BAN = N01.DB_PWI_BAN ")
+            sql.Append("	AND R08.DB_SEQ_BAN = R01.DB_SEQ_BAN ")
+            sql.Append("	AND N01.DB_TKYSTA_YMM <= ? ")
+            sql.Append("	AND N01.DB_TKYEND_YMM >= ? ")
+            sql.Append("ORDER BY ")
             ' Rows come earliest validity start first, which gives the caller the list in period
             ' order.
-            sweepb.Append("	R08.DB_TKYSTA_YMM  ")
+            sql.Append("	R08.DB_TKYSTA_YMM  ")
 
-            Return sweepb.ToString
+            Return sql.ToString
         End Function
 
         ''' <summary>
