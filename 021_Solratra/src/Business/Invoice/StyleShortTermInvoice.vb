@@ -271,20 +271,20 @@ Namespace Business.Invoice
                 '支給限度額
                 sid.SetAmountLoadLimit(cost.GetCost)
                 'ユニットタイプ（個室）
-                Dim comaah As Integer = sid.GetCostUnitPrice
+                Dim limit As Integer = sid.GetCostUnitPrice
                 '支給限度額より大きい時は支給限度額で切り捨て
-                If comaah > sid.GetAmountLoadLimit Then
+                If limit > sid.GetAmountLoadLimit Then
                     ' The per-day cost used below is capped at the user's limit.
-                    comaah = sid.GetAmountLoadLimit
+                    limit = sid.GetAmountLoadLimit
                 End If
                 '日数
                 sid.SetDays(days)
                 'ユニットタイプ（個室）
-                Dim cwob As Long = officeCost * days
-                sid.SetAmountCost(cwob)
+                Dim amountCost As Long = officeCost * days
+                sid.SetAmountCost(amountCost)
 
                 'Ｃ.被保険者に係る保険請求額
-                sid.SetInsuranceAmountClaimed((officeCost - comaah) * days)
+                sid.SetInsuranceAmountClaimed((officeCost - limit) * days)
                 'D.被保険者が支払うべき額
                 'A - B - C
                 sid.SetUserWeightedAmount(sid.GetAmountCost - sid.GetInsuranceAmountClaimed)
