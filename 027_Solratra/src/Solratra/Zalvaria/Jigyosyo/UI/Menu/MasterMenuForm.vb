@@ -63,10 +63,10 @@ Public Class MasterMenuForm
                 lbl_BgUnitMaster.Visible = False
                 lbl_Back7.Visible = False
             Else
-                Dim harf As Boolean = serviceController.IsImportedForTry()
+                Dim isImportedTry As Boolean = serviceController.IsImportedForTry()
                 ' When the trial table is in use, only the "disable" button is active, and the
                 ' reverse when it is not.
-                If harf Then
+                If isImportedTry Then
                     btn_ToEnable.Enabled = False
                     btn_ToEnable.BackgroundImage = My.Resources.disEnabled
                     btn_ToDisable.Enabled = True
