@@ -186,7 +186,7 @@ INSERT INTO T0CTR01 (DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SVSSYUKBN_C
 -- its style without a Nothing check (OfficeServiceList.vb:117-122, InvoiceDataValidator.vb:506).
 -- From the code: 43 -> style 12 様式第七, 46 -> style 24 様式第七の二 (OfficeServiceList.vb of the other
 -- version, 361-401), AF -> style 28 様式第七の三 (BenefitMenuForm.vb:48, StyleInvoiceSevenSO.vb:262-266),
--- A1-AE (総合事業) -> style 27 様式第二の三 (styles 27/28 are the 総合事業 ones: EnterpriseServiceDAO.2.vb:533-540,
+-- A1-AE (総合事業) -> style 27 様式第二の三 (styles 27/28 are the 総合事業 ones: EnterpriseServiceDAO.FindersAndSql.vb:533-540,
 -- CreationInfoDAO.vb:470, InvoiceController.vb:35), 11 -> style 03 様式第二 (the tests' invoices).
 -- The other kinds follow the groups of the style classes (StyleInvoiceFactory.vb: 03/14 visits and
 -- day care, 04/15/05/16/06/17/22/23/25 short stays, 07/18/19 and 08/09/10 residences, the kinds of
