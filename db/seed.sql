@@ -102,7 +102,7 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '16', '16', 7);
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '17', '17', 8);
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '20', '20', 9);
--- B003 申立理由 (SaishinsaControl icmb_RequestReason, a required entry: SaishinsaControl.3.vb:480;
+-- B003 申立理由 (SaishinsaControl icmb_RequestReason, a required entry: SaishinsaControl.RegistrationAndEvents.vb:480;
 -- CodeNameMaster.GetMotionResons reads the Code2 list B003 unfiltered, CodeNameMaster.vb:568-576).
 -- No code names a reason code (it is only written after the target code into the request record,
 -- ReexaminationRequest.vb:153, and its name printed on the report, ReexaminationReportWrite.vb:135-141):
