@@ -162,8 +162,8 @@ namespace Solratra.Zalvaria.Jigyosyo.Util.Resource {
     }
 
     private XmlNode GetTargetNode(string code) {
-      string apth = "//message[@code='" + code + "']";
-      return root.SelectSingleNode(apth);
+      string xpath = "//message[@code='" + code + "']";
+      return root.SelectSingleNode(xpath);
     }
 
     public string GetUIMessageOnly(string code, string[] @params) {
