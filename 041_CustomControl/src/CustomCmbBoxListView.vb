@@ -47,7 +47,7 @@ Public Class CustomCmbBoxListView
     Private isShow As Boolean
 
     Private listNew As DataTable '表示されるDataTable
-    Private bindScores() As Integer 'Bind時選択されるカラム
+    Private bindColumns() As Integer 'Bind時選択されるカラム
     Private listViewData As DataTable 'CmbBoxList用DataTable
 
     Public Event SelectTextChanged() 'CmbBox選択文字列が変更されると発生
@@ -300,10 +300,10 @@ Public Class CustomCmbBoxListView
                             '選択されたデータのIndex値を取得
                             CustomCmbBoxListView_GetNewIndex(_SelectedIndex)
                             '検索ステップをクリア
-                            BindDataTB(listViewData, bindScores)
+                            BindDataTB(listViewData, bindColumns)
                             ' BindDataTB builds a new _KensakuComboBoxList, so SetData must run
                             ' after it to point _ListDataTB and the display keys at the new lists.
-                            SetData(bindScores)
+                            SetData(bindColumns)
                             SetListView_Selected(_SelectedIndex)
                         Else
                             'CmbBox入力中クリック（誤入力）
@@ -400,7 +400,7 @@ Public Class CustomCmbBoxListView
     ''' <param name="scores"></param>
     Public Sub BindDataTB(ByVal DataTB As DataTable, ByVal ParamArray scores() As Integer)
         If DataTB Is Nothing Then Exit Sub
-        bindScores = scores
+        bindColumns = scores
         ' The full table is stored only on the first bind. Later binds from Find pass the filtered
         ' listNew and must not overwrite it, or clearing the text could not restore every row.
         If IsNothing(listViewData) OrElse listViewData.Rows.Count = 0 Then
@@ -423,18 +423,18 @@ Public Class CustomCmbBoxListView
         If DataTB.Rows.Count > 0 Then
 
             For intRowIndex = 0 To DataTB.Rows.Count - 1
-                Dim lvlten As New ListViewItem
+                Dim lvItem As New ListViewItem
 
-                lvlten.SubItems.Clear()
+                lvItem.SubItems.Clear()
                 ' Column 0 is the "No" column and holds the row number. The data columns start at
                 ' SubItems(1).
-                lvlten.Text = CStr(intRowIndex) '行
+                lvItem.Text = CStr(intRowIndex) '行
 
                 For intColIndex = 0 To DataTB.Columns.Count - 1
-                    lvlten.SubItems.Add(DataTB.Rows(intRowIndex)(intColIndex).ToString) 'セル
+                    lvItem.SubItems.Add(DataTB.Rows(intRowIndex)(intColIndex).ToString) 'セル
 
                 Next intColIndex
-                Me.Lv.Items.Add(lvlten)
+                Me.Lv.Items.Add(lvItem)
                 ' Rows with odd 0-based index are shaded. Index 1 is the second, even-numbered row
                 ' on screen.
                 If intRowIndex Mod 2 <> 0 Then
@@ -553,13 +553,13 @@ Public Class CustomCmbBoxListView
         ' column starts with the typed text.
         listNew = listViewData.Clone
         For i As Integer = 0 To listViewData.Rows.Count - 1
-            If listViewData.Rows(i)(bindScores(0) - 1).ToString().StartsWith(findtext) Then
+            If listViewData.Rows(i)(bindColumns(0) - 1).ToString().StartsWith(findtext) Then
                 listNew.ImportRow(listViewData.Rows(i))
             End If
         Next
 
-        BindDataTB(listNew, bindScores)
-        SetData(bindScores)
+        BindDataTB(listNew, bindColumns)
+        SetData(bindColumns)
         RaiseEvent Datachanged(listNew)
 
         ' With no matching rows, the list is closed before the index lookup below.
@@ -696,8 +696,8 @@ Public Class CustomCmbBoxListView
                 findTimer.Interval = 300
             Else
                 'CmbBox内容クリア
-                BindDataTB(listViewData, bindScores)
-                SetData(bindScores)
+                BindDataTB(listViewData, bindColumns)
+                SetData(bindColumns)
                 Me.Width = Me.CmbBox.Width
                 Me.Height = CmbBox.Height
                 Me.Lv.Visible = False
@@ -759,7 +759,7 @@ Public Class CustomCmbBoxListView
             Me._ListDataTB = New ComboBox
             ' Both scores(0) and the _Hyoujikey entries must be keys that BindDataTB added to
             ' _KensakuComboBoxList.
-            bindScores = scores
+            bindColumns = scores
             Me._ListDataTB = _KensakuComboBoxList.Item(scores(0))
 
             For i As Integer = 0 To scores.Length - 1
