@@ -442,16 +442,16 @@ Public Class UserCareStateInfoControl
 
         If Me.icmb_KaigoCondition.SelectedItem.SubItems(1).Value.ToString <> "06" Then
             Dim Edate As Date
-            Dim Namari As Date
+            Dim Sdate As Date
             Dim culture As New System.Globalization.CultureInfo("ja-JP", True)
                 culture.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
-                Namari = DateTime.ParseExact(Me.idt_HajimeNengetsu.Text, "ggyy年MM月dd日", culture)
+                Sdate = DateTime.ParseExact(Me.idt_HajimeNengetsu.Text, "ggyy年MM月dd日", culture)
                 Edate = DateTime.ParseExact(Me.idt_OwariNengatsu.Text, "ggyy年MM月dd日", culture)
                 ' Apart from code "06", the end may be at most 25 months after the start. Example:
                 ' start 2009-04-01 gives 2011-05-01, so an end of 2011-04-30 passes and 2011-05-31
                 ' raises N022.
-                Namari = Namari.AddMonths(25)
-                If Namari < Edate Then
+                Sdate = Sdate.AddMonths(25)
+                If Sdate < Edate Then
                     Me.idt_OwariNengatsu.BackColor = Color.Pink
                     Throw New InvalidDataException("N022", Me.idt_OwariNengatsu)
                 End If
