@@ -40,11 +40,11 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
         ''' <remarks></remarks>
         Private Sub pctbox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pctbox.Paint
             Dim g As Graphics = e.Graphics
-            Dim shadowColor As New Pen(Color.RoyalBlue, 10)
+            Dim pen As New Pen(Color.RoyalBlue, 10)
             Dim fillColor As New SolidBrush(Color.LightBlue)
             ' The pen is 10 wide and centred on the edge, so 5 px fall inside the 220x70 box. The
             ' fill starts at 5,5 and is 210x60, reaching 215 = 220 - 5 and 65 = 70 - 5.
-            g.DrawRectangle(shadowColor, 0, 0, 220, 70)
+            g.DrawRectangle(pen, 0, 0, 220, 70)
             g.FillRectangle(fillColor, 5, 5, 210, 60)
             Dim msgFont As New Font("ＭＳ ゴシック", 11, FontStyle.Regular, GraphicsUnit.Point, 128)
             ' The two lines are drawn 20 px apart, at y 15 and y 35.
@@ -52,7 +52,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
             g.DrawString(messageLine2, msgFont, Brushes.Black, 10, 35)
             msgFont.Dispose()
             fillColor.Dispose()
-            shadowColor.Dispose()
+            pen.Dispose()
         End Sub
 
     End Class
