@@ -107,12 +107,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
             Friend Shared Function GetClaimMonths() As System.Collections.IList
                 Dim controller As New SenderController
 
-                Dim routing As IList = controller.GetTransmissions()
+                Dim claimYears As IList = controller.GetTransmissions()
                 ' Newest month first. The key is checked before adding, so each month appears
                 ' once.
                 Dim months As New SortedList(New DescendingComparer)
 
-                For Each claimYear As ClaimYear In routing
+                For Each claimYear As ClaimYear In claimYears
                     If Not months.Contains(claimYear.GetClaimMonth()) Then
                         months.Add(claimYear.GetClaimMonth(), claimYear.GetClaimMonth())
                     End If
@@ -132,9 +132,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
                 Dim years As New SortedList(New DescendingComparer)
 
                 Dim controller As New SenderController
-                Dim routing As IList = controller.GetTransmissions()
+                Dim claimYears As IList = controller.GetTransmissions()
 
-                For Each claimYear As ClaimYear In routing
+                For Each claimYear As ClaimYear In claimYears
                     If claimYear.GetClaimMonth().Equals(claimMonth) Then
 
                         ' Types other than 7111 and 7113 keep the literal "YYYYMM" and an all-zero
@@ -220,8 +220,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
                             ' Column 0 holds the row title and column 9 the invoice object. A
                             ' title that is not the first character of "総合" means a
                             ' SenderInvoiceInfo; otherwise it is a SenderSOInvoiceInfo.
-                            Dim tit = CType(senderInvoiceSheet.Cells(i, 0).Value, String)
-                            If tit <> "総合"(0) Then
+                            Dim gyoukataOld = CType(senderInvoiceSheet.Cells(i, 0).Value, String)
+                            If gyoukataOld <> "総合"(0) Then
                                 senderInvoice = CType(senderInvoiceSheet.Cells(i, 9).Value, SenderInvoiceInfo)
                             Else
                                 senderInvoice = CType(senderInvoiceSheet.Cells(i, 9).Value, SenderSOInvoiceInfo)
@@ -256,8 +256,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Sender
 
                         Dim senderInvoice As ISenderInvoiceInfo = Nothing
                         For i As Integer = 0 To senderInvoiceSheet.RowCount - 1
-                            Dim tit = CType(senderInvoiceSheet.Cells(i, 0).Value, String)
-                            If tit <> "総合"(0) Then
+                            Dim gyoukataOld = CType(senderInvoiceSheet.Cells(i, 0).Value, String)
+                            If gyoukataOld <> "総合"(0) Then
                                 senderInvoice = CType(senderInvoiceSheet.Cells(i, 9).Value, SenderInvoiceInfo)
                             Else
                                 senderInvoice = CType(senderInvoiceSheet.Cells(i, 9).Value, SenderSOInvoiceInfo)
