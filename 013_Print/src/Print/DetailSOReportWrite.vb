@@ -226,13 +226,13 @@ Public Class DetailSOReportWrite
     ''' </summary>
     Public Function GetHead(ByVal basic As Invoice.TO.BasicInfo) As ArrayList
         Dim line As New ArrayList
-        Dim biller As New InvoiceSevenSO()
+        Dim sevenSO As New InvoiceSevenSO()
 
         Dim office As Business.Ledger.MOffice.TO.Office = basic.GetOffice()
         Dim user As Business.Ledger.MUser.TO.User = basic.GetUser()
 
         'インデックス項目設定
-        Dim identificationNo As Business.ControlMaster.TO.IdentificationNo = biller.GetIdentificationNo(basic.GetStyleNo(), basic.GetServiceYmm())
+        Dim identificationNo As Business.ControlMaster.TO.IdentificationNo = sevenSO.GetIdentificationNo(basic.GetStyleNo(), basic.GetServiceYmm())
 
         line.Add("H1")
         '請求書宛名
@@ -318,7 +318,7 @@ Public Class DetailSOReportWrite
         ' Builds a D1 row: code pair, name cut by LeftB to 64, unit, count and units, three
         ' public-expense pairs, then the remark.
         Dim line As New ArrayList
-        Dim biller As New DetailSO()
+        Dim detailSOInfo As New DetailSO()
 
         line.Add("D1")
 
@@ -370,7 +370,7 @@ Public Class DetailSOReportWrite
                                        ByVal basic As Invoice.TO.BasicInfo) As ArrayList
 
         Dim line As New ArrayList
-        Dim biller As New DetailSO()
+        Dim detailSOInfo As New DetailSO()
 
         line.Add("D2")
         ' Style 28 gets 14 empty columns, matching the 14 filled in the other branch: code, name,
@@ -598,10 +598,10 @@ Public Class DetailSOReportWrite
 
         ' D3 rows match D1 but add the user's address before the remark.
         Dim line As New ArrayList
-        Dim biller As New InvoiceSevenSO()
+        Dim sevenSO As New InvoiceSevenSO()
 
         '住所地特例対象者の情報
-        biller.GetCareService(residenceDetail.GetServiceKindCode, residenceDetail.GetServiceItemCode, basic.GetServiceYmm, basic.GetInsuranceNo)
+        sevenSO.GetCareService(residenceDetail.GetServiceKindCode, residenceDetail.GetServiceItemCode, basic.GetServiceYmm, basic.GetInsuranceNo)
 
         'サービス種類コード－サービス項目コード
         line.Add("D3")
