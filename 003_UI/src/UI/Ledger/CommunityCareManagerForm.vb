@@ -484,20 +484,20 @@ Public Class CommunityCareManagerForm
         ' ケアマネージャーリストを設定する
         SetCareManagerList(currentCareManagers.GetValueList)
         ' ケアマネージャー選択処理
-        For inch As Integer = 0 To Me.spr_CareManager.RowCount - 1
-            Dim careManager As Business.Ledger.MOffice.TO.CareManager = DirectCast(Me.spr_CareManager.Rows(inch).Cells(3).Value, Business.Ledger.MOffice.TO.CareManager)
+        For i As Integer = 0 To Me.spr_CareManager.RowCount - 1
+            Dim careManager As Business.Ledger.MOffice.TO.CareManager = DirectCast(Me.spr_CareManager.Rows(i).Cells(3).Value, Business.Ledger.MOffice.TO.CareManager)
             ' After a delete the removed entry matches no row, so the selection stays on row 0.
             If iCareManager.GetCareManagerNo.Equals(careManager.GetCareManagerNo) _
             AndAlso iCareManager.GetCommitmentOfficeNo = careManager.GetCommitmentOfficeNo Then
                 ' ケアマネージャーリストの該当行を選択状態にする
-                SelectCareManagerRow(inch)
+                SelectCareManagerRow(i)
 
                 btn_Delete.Enabled = True
                 btn_Up.Enabled = True
 
                 '＜1.0.1.1＞スプレッドの選択行を表示する
-                Me.spr_CareManager.Rows(inch).Cells(0).Selected = True
-                Me.spr_CareManager.FirstDisplayedScrollingRowIndex = inch
+                Me.spr_CareManager.Rows(i).Cells(0).Selected = True
+                Me.spr_CareManager.FirstDisplayedScrollingRowIndex = i
                 Exit For
             End If
         Next
@@ -536,9 +536,9 @@ Public Class CommunityCareManagerForm
             iCommitmentOfficeNo = String.Empty
         End If
         ' ケアマネージャーリストにイベント
-        For inch As Integer = 0 To Me.spr_CareManager.RowCount - 1
-            Dim tmpCareManaberNo As String = CStr(Me.spr_CareManager.Rows(inch).Cells(0).Value)
-            tmpCommitmentOfficeNo = CStr(Me.spr_CareManager.Rows(inch).Cells(2).Value)
+        For i As Integer = 0 To Me.spr_CareManager.RowCount - 1
+            Dim tmpCareManaberNo As String = CStr(Me.spr_CareManager.Rows(i).Cells(0).Value)
+            tmpCommitmentOfficeNo = CStr(Me.spr_CareManager.Rows(i).Cells(2).Value)
             ' VB string "=" treats Nothing and "" as equal, so a cell with no office matches the
             ' blank combo choice.
             If tmpCareManaberNo.Equals(careManagerNo) AndAlso tmpCommitmentOfficeNo = iCommitmentOfficeNo Then
@@ -571,9 +571,9 @@ Public Class CommunityCareManagerForm
         ied_CareManagerName.Text = careManager.GetCareManagerName
 
         ' 委託先を設定する
-        For inch As Integer = 1 To icmb_Office.Items.Count - 1
-            If DirectCast(icmb_Office.SubItems.Item(inch), Business.Ledger.MOffice.TO.Office).GetOfficeNo.Equals(careManager.GetCommitmentOfficeNo) Then
-                icmb_Office.SelectedIndex = inch
+        For i As Integer = 1 To icmb_Office.Items.Count - 1
+            If DirectCast(icmb_Office.SubItems.Item(i), Business.Ledger.MOffice.TO.Office).GetOfficeNo.Equals(careManager.GetCommitmentOfficeNo) Then
+                icmb_Office.SelectedIndex = i
                 Exit For
             End If
         Next
