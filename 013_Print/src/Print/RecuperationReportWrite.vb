@@ -107,8 +107,8 @@ Namespace Print
                         iAllCnt = emergencyList.Count \ 4 + 1
                     End If
                     'レコード追加
-                    Dim all As RecuperationEmergencyDetail
-                    For Each all In emergencyList
+                    Dim eDetail As RecuperationEmergencyDetail
+                    For Each eDetail In emergencyList
 
                         ' Detail indexes 0, 4, 8, ... open a new page, and each page repeats H1,
                         ' H5, H2, H3, H4 and T1 before its details.
@@ -140,7 +140,7 @@ Namespace Print
                         End If
                         ' iDataCnt is the label number, so labels run 1頁目, 2頁目, ... across all
                         ' pages of one invoice.
-                        csvWrite.AddRecord(Me.SetEmergencyConData(iDataCnt, all))
+                        csvWrite.AddRecord(Me.SetEmergencyConData(iDataCnt, eDetail))
 
                         iDataCnt += 1
 
