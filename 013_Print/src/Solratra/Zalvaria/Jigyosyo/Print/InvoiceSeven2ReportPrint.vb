@@ -171,15 +171,15 @@ Public Class InvoiceSeven2ReportWrite
     ''' <remarks></remarks>
     Public Function GetDetail(ByVal basicInfo As Benefit.TO.InvoiceSevenBasicInfo2, ByVal iCount As Integer) As System.Collections.ArrayList
 
-        Dim factory As Business.Benefit.IStyleInvoiceSeven2
+        Dim style As Business.Benefit.IStyleInvoiceSeven2
         Dim list As IList
         Dim basic As Benefit.TO.InvoiceSevenBasicInfo2
         Dim data As DataInvoiceSeven2 = New DataInvoiceSeven2()
 
         ' Detail fields come from the rebuilt form object, not from the record passed in.
-        factory = data.GetStyleInvoiceSeven2(basicInfo)
-        list = factory.GetInvoiceSevenInfoList
-        basic = factory.GetInvoiceSevenBasicInfo()
+        style = data.GetStyleInvoiceSeven2(basicInfo)
+        list = style.GetInvoiceSevenInfoList
+        basic = style.GetInvoiceSevenBasicInfo()
 
         Dim arrData As New ArrayList()
         Dim Counter As Integer = 0
