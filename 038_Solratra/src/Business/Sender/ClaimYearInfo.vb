@@ -650,7 +650,7 @@ Public Class ClaimYearInfo
         Dim sortKey As IList(Of String) = (From key As String In AllKeys Order By key).ToList()
         ' Service months are compared as stored values. Chronological order holds only when that
         ' form sorts year before month.
-        Dim sorks As IList = (From serviceYmm In serviceYmmList Order By serviceYmm).ToList()
+        Dim sortedServiceYmmList As IList = (From serviceYmm In serviceYmmList Order By serviceYmm).ToList()
         For Each officeNoAndOfficeName As String In sortKey
             '表示件数が上限を超えた場合ループを抜ける
             If tempListCount > 8 Then
@@ -659,7 +659,7 @@ Public Class ClaimYearInfo
             End If
             hasUntransmissionsMessage += diamond & officeNoAndOfficeName & newLine
             tempListCount += 1
-            For Each ymm As String In sorks
+            For Each ymm As String In sortedServiceYmmList
                 For Each obj As Object In untransmissionList(officeNoAndOfficeName)
                     ' Entries are added only while fewer than 10 lines exist, and the inner Exit
                     ' For stops once 10 is reached. For example, three offices with five entries
