@@ -589,7 +589,7 @@ Namespace Business.Ledger.MOffice.TO
         ''' </summary>
         Public Function GetOfficeEnterpriseServices(ByVal styleNo As String) As IList Implements IOfficeServiceList.GetOfficeEnterpriseServices
             Dim result As IList = New ArrayList
-            Dim efficerresult As New ArrayList
+            Dim result2 As New ArrayList
             Dim item As IList
             Dim service As OfficeService
 
@@ -608,7 +608,7 @@ Namespace Business.Ledger.MOffice.TO
 
         Public Function GetOfficeStyleTwoServices(ByVal styleNo As String, ByVal serviceYmm As String) As IList Implements IOfficeServiceList.GetOfficeStyleTwoServices
             Dim result As IList = New ArrayList
-            Dim efficerresult As New ArrayList
+            Dim result2 As New ArrayList
             Dim item As IList
             Dim service As OfficeService
 
