@@ -656,8 +656,8 @@ Namespace UI.Invoice
                                                     ' OptionStyleInvoice, and the Catch below discards
                                                     ' that like a calculation failure, leaving the slot
                                                     ' Nothing.
-                                                    Dim hoge As Business.Invoice.OptionStyleInvoice = StyleInvoice
-                                                    baseUpDetailInfoList.Item(no).Item(index) = hoge.CalcBaseUpksn(totalInfo, selectItem)
+                                                    Dim optStyleInvoice As Business.Invoice.OptionStyleInvoice = StyleInvoice
+                                                    baseUpDetailInfoList.Item(no).Item(index) = optStyleInvoice.CalcBaseUpksn(totalInfo, selectItem)
 
                                                 Catch baseUpEx As Exception
                                                 End Try
@@ -813,8 +813,8 @@ Namespace UI.Invoice
                                                     ' As for month 2, a failed conversion here is
                                                     ' discarded by the Catch below and the slot stays
                                                     ' Nothing.
-                                                    Dim hoge As Business.Invoice.OptionStyleInvoice = StyleInvoice
-                                                    baseUpDetailInfoList.Item(no).Item(index) = hoge.CalcBaseUpksn(totalInfo, selectItem)
+                                                    Dim optStyleInvoice As Business.Invoice.OptionStyleInvoice = StyleInvoice
+                                                    baseUpDetailInfoList.Item(no).Item(index) = optStyleInvoice.CalcBaseUpksn(totalInfo, selectItem)
 
                                                 Catch baseUpEx As Exception
                                                 End Try
