@@ -47,16 +47,16 @@ Namespace UI.Invoice
             '請求先または作成元によって項目制御する
             If IsOfficeSyoguksn() = True OrElse IsOfficeTktSyoguksn() = True OrElse IsOfficeBaseUpksn() = True Then
 
-                Dim Zenw As Long = 0
+                Dim limitAmount As Long = 0
                 ' lbl_ILmtIn must already hold a number, as SetReDataToControl1 leaves it. After
                 ' ResetClearDisplayData it is empty, and CLng of an empty string raises
                 ' InvalidCastException.
-                Zenw = CLng(lbl_ILmtIn.Text)
+                limitAmount = CLng(lbl_ILmtIn.Text)
 
                 ' When the planned units exceed the limit-managed units, nothing on the screen
                 ' changes, including lbl_ILmtOut. Equal values still fill the fields. For example,
                 ' plan 1,000 against limit 1,000 passes, but 1,001 does not.
-                If inm_IKeikakuTani.Value <= Zenw Then
+                If inm_IKeikakuTani.Value <= limitAmount Then
                     Dim liDetailInfoHoken As Business.Invoice.TO.DetailInfo = Nothing
                     Dim liDetailInfoKouhi1 As Business.Invoice.TO.DetailInfo = Nothing
                     Dim liDetailInfoKouhi2 As Business.Invoice.TO.DetailInfo = Nothing
