@@ -116,7 +116,7 @@ Public Class KohiInformationForm
 
             Dim bi As Business.Invoice.TO.BasicInfo = styleInvoice.GetBasicInfo()
             Dim existTwelve As Boolean = False
-            Dim existSeventy As Boolean = False
+            Dim existTwelveOrFiftyFour As Boolean = False
             Dim publicExpenseNum As Integer = 0
             Dim lifeInsuranceCount As Integer = 0
             For i As Integer = 0 To spr_KohiSelect.RowCount - 1
@@ -128,7 +128,7 @@ Public Class KohiInformationForm
                     End If
                     If spr_KohiSelect.Rows(i).Cells(1).Value.Equals("12") _
                         OrElse spr_KohiSelect.Rows(i).Cells(1).Value.Equals("54") Then
-                        existSeventy = True
+                        existTwelveOrFiftyFour = True
                     End If
                 End If
                 ' The count is checked on every row, so the dialog appears as soon as the limit is
@@ -149,7 +149,7 @@ Public Class KohiInformationForm
             OrElse bi.GetStyleNo.Equals("14") _
             OrElse bi.GetStyleNo.Equals("31") OrElse bi.GetStyleNo.Equals("10") Then
 
-                If bi.GetUser().IsLifeInsurance AndAlso (existSeventy = False) Then
+                If bi.GetUser().IsLifeInsurance AndAlso (existTwelveOrFiftyFour = False) Then
 
                     If MessageBoxViewer.ShowDialog("WK0030") = DialogResult.OK Then
                         spr_KohiSelect.Focus()
