@@ -489,10 +489,10 @@ Partial Public Class RiyousyaControl
 
             Dim vList As IList = New ArrayList
             Dim hsekiList As IList
-            Dim belAkUser As IList
+            Dim noKanaUsers As IList
 
             hsekiList = New ArrayList
-            belAkUser = New ArrayList
+            noKanaUsers = New ArrayList
 
             '昇順の場合
             If sortItem = 0 Then
@@ -511,7 +511,7 @@ Partial Public Class RiyousyaControl
                             .ToList
 
                 '振り仮名が設定されていない利用者をListに詰める
-                belAkUser = vList _
+                noKanaUsers = vList _
                             .Cast(Of Object) _
                             .Where(Function(obj) DirectCast(obj, CreationUser).GetHurigana.Equals(String.Empty)) _
                             .OrderBy(Function(obj) DirectCast(obj, CreationUser).GetHurigana) _
@@ -520,7 +520,7 @@ Partial Public Class RiyousyaControl
                             .ToList
 
                 '振り仮名が設定されていない利用者を後ろに追加
-                For Each noKanaUser As CreationUser In belAkUser
+                For Each noKanaUser As CreationUser In noKanaUsers
                     hsekiList.Add(noKanaUser)
                 Next
 
