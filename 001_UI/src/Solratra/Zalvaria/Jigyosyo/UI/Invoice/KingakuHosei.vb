@@ -198,10 +198,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             ' The first two public-expense day counts are added and cast to Short before the third
             ' is added. For example, unit price 500 and days 10, 5 and 0 give 500 × 15 = 7,500.
             Dim amountPublic As Long = CLng(backUpIpi.GetCostUnitPrice * (CType(backUpIpi.GetPublicExpenseDays(1) + backUpIpi.GetPublicExpenseDays(2), Short) + backUpIpi.GetPublicExpenseDays(3)))
-            Dim amountLoady As Long
+            Dim futan As Long
             ' Insurance part plus the limit-priced public part. For example, unit price 1,000,
             ' limit 300, 10 days and public days 4, 0, 0 give 700 × 10 + 300 × 4 = 8,200.
-            amountLoady = CLng((backUpIpi.GetCostUnitPrice - backUpIpi.GetAmountLoadLimit) * backUpIpi.GetDays) _
+            futan = CLng((backUpIpi.GetCostUnitPrice - backUpIpi.GetAmountLoadLimit) * backUpIpi.GetDays) _
                         + CLng(backUpIpi.GetAmountLoadLimit * backUpIpi.GetPublicExpenseDays(1)) _
                         + CLng(backUpIpi.GetAmountLoadLimit * backUpIpi.GetPublicExpenseDays(2)) _
                         + CLng(backUpIpi.GetAmountLoadLimit * backUpIpi.GetPublicExpenseDays(3))
@@ -215,7 +215,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                     inm_RiyosyaFtn.Value = CDec(CInt(inm_HiyoGaku.Value) - amountPublic)
                 Else
                     '保険請求情報が対象となる場合
-                    inm_RiyosyaFtn.Value = CDec(CInt(inm_HiyoGaku.Value) - amountLoady)
+                    inm_RiyosyaFtn.Value = CDec(CInt(inm_HiyoGaku.Value) - futan)
                 End If
             End If
 
