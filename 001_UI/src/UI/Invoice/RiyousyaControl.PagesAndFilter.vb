@@ -89,14 +89,14 @@ Partial Public Class RiyousyaControl
         Dim totalMaxPage As Integer = 0
         Dim detaillist As IList = Nothing
         Dim Inpatientlist As IList = New ArrayList()
-        Dim Diaperlist As IList = Nothing
-        Dim rowsPerInv As Integer = 0
+        Dim recidenceInfoList As IList = Nothing
+        Dim cntRecidence As Integer = 0
 
         For Each styleInvoice As Business.Invoice.IStyleInvoice In styleInvoiceList
 
             styleInvoice.GetBasicInfo()
             detaillist = styleInvoice.GetPrintDetailInfoList
-            Diaperlist = styleInvoice.GetResidenceDetailInfoList()
+            recidenceInfoList = styleInvoice.GetResidenceDetailInfoList()
 
             ' Only OptionStyleInvoice supplies inpatient rows; for other types the cast throws,
             ' the exception is swallowed and Inpatientlist is left empty.
@@ -107,16 +107,16 @@ Partial Public Class RiyousyaControl
                 Inpatientlist = New ArrayList()
             End Try
 
-            ' The first 14 detail rows, 5 diaper rows and 6 inpatient rows fit on the base sheet;
+            ' The first 14 detail rows, 5 residence rows and 6 inpatient rows fit on the base sheet;
             ' only the surplus needs extra pages.
             detailMax = detaillist.Count - BASICDETAILCNT
-            rowsPerInv = Diaperlist.Count - 5
+            cntRecidence = recidenceInfoList.Count - 5
             InpatientMaxPage = Inpatientlist.Count - 6
 
             ' Runs only when at least one of the three lists overflows; otherwise this invoice
             ' adds no pages. A surplus of zero or below still yields at most 1 here, never more
             ' than an overflowing list does, so the maximum is unchanged.
-            If Not detailMax <= 0 Or Not InpatientMaxPage <= 0 Or Not rowsPerInv <= 0 Then
+            If Not detailMax <= 0 Or Not InpatientMaxPage <= 0 Or Not cntRecidence <= 0 Then
                 '詳細ページを求める場合
                 If detailMax Mod DETAILCNT = 0 Then
                     DetailMaxPage = detailMax / DETAILCNT
@@ -135,16 +135,16 @@ Partial Public Class RiyousyaControl
                 End If
 
 
-                If rowsPerInv Mod 9 = 0 Then
-                    rowsPerInv = rowsPerInv / 9
+                If cntRecidence Mod 9 = 0 Then
+                    cntRecidence = cntRecidence / 9
                 Else
-                    ' Diaper surplus is paged 9 rows at a time: 10 rows gives 2 pages.
-                    rowsPerInv = ((rowsPerInv - (rowsPerInv Mod 9)) \ 9) + 1
+                    ' Residence surplus is paged 9 rows at a time: 10 rows gives 2 pages.
+                    cntRecidence = ((cntRecidence - (cntRecidence Mod 9)) \ 9) + 1
                 End If
 
                 ' The three sections print side by side, so each invoice needs as many pages as
                 ' its longest section, not their sum.
-                totalMaxPage = totalMaxPage + getMax(DetailMaxPage, InpatientPage, rowsPerInv)
+                totalMaxPage = totalMaxPage + getMax(DetailMaxPage, InpatientPage, cntRecidence)
             End If
         Next
         Return totalMaxPage
