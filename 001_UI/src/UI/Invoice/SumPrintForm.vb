@@ -650,19 +650,19 @@ Public Class SumPrintForm
     Public Function getMax(ByVal ParamArray scores As Integer()) As Integer
 
         ' At least one argument is required, because scores(0) is read without a check.
-        Dim maxScore As Integer = scores(0)
+        Dim maxValue As Integer = scores(0)
 
         For i As Integer = 1 To UBound(scores)
 
-            If maxScore < scores(i) Then
+            If maxValue < scores(i) Then
 
-                maxScore = scores(i)
+                maxValue = scores(i)
 
             End If
 
         Next
 
-        Return maxScore
+        Return maxValue
 
     End Function
 
