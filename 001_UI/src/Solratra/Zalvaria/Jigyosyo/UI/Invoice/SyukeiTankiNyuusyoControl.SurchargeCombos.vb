@@ -32,8 +32,8 @@ Partial Public Class SyukeiTankiNyuusyoControl
         Dim detailInfoSyoku3 As DetailInfo = CType(detailInfoList(3)(i), DetailInfo)
         Dim kindCode As String = curTotalInfo.GetServiceKindCode()
         Dim serviceKindDetailCode As String = ""
-        Dim miss As Int32 = -1
-        Dim nou As Int32 = -1
+        Dim syoguksnIndex As Int32 = -1
+        Dim listCount As Int32 = -1
         Dim j As Int32
         Try
             '加算項目コンボボックスのイベント無効化
@@ -105,10 +105,10 @@ Partial Public Class SyukeiTankiNyuusyoControl
             End If
 
             '１件目
-            nou += 1
-            If facilityTypeList.Count >= nou + 1 AndAlso GetSyoguksnSubName(kindCode, CStr(facilityTypeList(nou))).Count > 0 Then
-                Dim coulist2 As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(nou)))
-                Dim wklist2 As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(nou)))
+            listCount += 1
+            If facilityTypeList.Count >= listCount + 1 AndAlso GetSyoguksnSubName(kindCode, CStr(facilityTypeList(listCount))).Count > 0 Then
+                Dim coulist2 As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(listCount)))
+                Dim wklist2 As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(listCount)))
                 If Not IsNothing(coulist2) Then
                     For k As Integer = 0 To coulist2.Count - 1
                         icmb_Kasan_m1.Items.Add(CType(coulist2(k), CodeName).GetName())
@@ -121,19 +121,19 @@ Partial Public Class SyukeiTankiNyuusyoControl
                         ' fixed six-digit year-and-month text.
                         If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                             If CType(wklist2(k), CareService).GetSearchConfiguration().GetSyoguksn = "5" Then
-                                miss = 0
+                                syoguksnIndex = 0
                             Else
-                                miss = CInt(CType(wklist2(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 1
+                                syoguksnIndex = CInt(CType(wklist2(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 1
                             End If
                         Else
-                            miss = CInt(CType(wklist2(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 2
+                            syoguksnIndex = CInt(CType(wklist2(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 2
                         End If
                         ' The index must match the order of the names added from
                         ' GetSyoguksnSubName. From 201504 on, code "5" goes to item 0 and code "3"
                         ' to item 2; before 201504, code "3" goes to item 1. The service is
                         ' attached as an extra sub-item on that name, so one name can carry more
                         ' than one service.
-                        icmb_Kasan_m1.Items(miss).SubItems.Add(wklist2(k))
+                        icmb_Kasan_m1.Items(syoguksnIndex).SubItems.Add(wklist2(k))
                     Next
                 End If
 
@@ -142,25 +142,25 @@ Partial Public Class SyukeiTankiNyuusyoControl
                 If Not IsNothing(detailInfoSyoku1) Then
                     If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                         If detailInfoSyoku1.GetCareService().GetSearchConfiguration().GetSyoguksn() = "5" Then
-                            miss = 0
+                            syoguksnIndex = 0
                         Else
-                            miss = CInt(detailInfoSyoku1.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 1
+                            syoguksnIndex = CInt(detailInfoSyoku1.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 1
                         End If
                     Else
-                        miss = CInt(detailInfoSyoku1.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 2
+                        syoguksnIndex = CInt(detailInfoSyoku1.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 2
                     End If
-                    icmb_Kasan_m1.SelectedIndex = miss
+                    icmb_Kasan_m1.SelectedIndex = syoguksnIndex
                 Else
                     If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                         If officeSvc.GetSyogukaizen() = "5" Then
-                            miss = 0
+                            syoguksnIndex = 0
                         Else
-                            miss = CInt(officeSvc.GetSyogukaizen()) - 1
+                            syoguksnIndex = CInt(officeSvc.GetSyogukaizen()) - 1
                         End If
                     Else
-                        miss = CInt(officeSvc.GetSyogukaizen()) - 2
+                        syoguksnIndex = CInt(officeSvc.GetSyogukaizen()) - 2
                     End If
-                    icmb_Kasan_m1.SelectedIndex = miss
+                    icmb_Kasan_m1.SelectedIndex = syoguksnIndex
                 End If
                 ' Editing is allowed only outside reference mode and only when names were listed.
                 If icmb_Kasan_m1.Items.Count > 0 And Me.currentMode <> PageMode.Reference Then
@@ -169,10 +169,10 @@ Partial Public Class SyukeiTankiNyuusyoControl
             End If
 
             '２件目
-            nou += 1
-            If facilityTypeList.Count >= nou + 1 Then
-                Dim wklist1 As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(nou)))
-                Dim coulist1 As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(nou)))
+            listCount += 1
+            If facilityTypeList.Count >= listCount + 1 Then
+                Dim wklist1 As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(listCount)))
+                Dim coulist1 As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(listCount)))
                 If Not IsNothing(coulist1) Then
                     For k As Integer = 0 To coulist1.Count - 1
                         icmb_Kasan_m2.Items.Add(CType(coulist1(k), CodeName).GetName())
@@ -183,14 +183,14 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     For k As Integer = 0 To wklist1.Count - 1
                         If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                             If CType(wklist1(k), CareService).GetSearchConfiguration().GetSyoguksn = "5" Then
-                                miss = 0
+                                syoguksnIndex = 0
                             Else
-                                miss = CInt(CType(wklist1(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 1
+                                syoguksnIndex = CInt(CType(wklist1(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 1
                             End If
                         Else
-                            miss = CInt(CType(wklist1(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 2
+                            syoguksnIndex = CInt(CType(wklist1(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 2
                         End If
-                        icmb_Kasan_m2.Items(miss).SubItems.Add(wklist1(k))
+                        icmb_Kasan_m2.Items(syoguksnIndex).SubItems.Add(wklist1(k))
                     Next
                 End If
 
@@ -198,25 +198,25 @@ Partial Public Class SyukeiTankiNyuusyoControl
                 If Not IsNothing(detailInfoSyoku2) Then
                     If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                         If detailInfoSyoku2.GetCareService().GetSearchConfiguration().GetSyoguksn() = "5" Then
-                            miss = 0
+                            syoguksnIndex = 0
                         Else
-                            miss = CInt(detailInfoSyoku2.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 1
+                            syoguksnIndex = CInt(detailInfoSyoku2.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 1
                         End If
                     Else
-                        miss = CInt(detailInfoSyoku2.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 2
+                        syoguksnIndex = CInt(detailInfoSyoku2.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 2
                     End If
-                    icmb_Kasan_m2.SelectedIndex = miss
+                    icmb_Kasan_m2.SelectedIndex = syoguksnIndex
                 Else
                     If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                         If officeSvc.GetSyogukaizen() = "5" Then
-                            miss = 0
+                            syoguksnIndex = 0
                         Else
-                            miss = CInt(officeSvc.GetSyogukaizen()) - 1
+                            syoguksnIndex = CInt(officeSvc.GetSyogukaizen()) - 1
                         End If
                     Else
-                        miss = CInt(officeSvc.GetSyogukaizen()) - 2
+                        syoguksnIndex = CInt(officeSvc.GetSyogukaizen()) - 2
                     End If
-                    icmb_Kasan_m2.SelectedIndex = miss
+                    icmb_Kasan_m2.SelectedIndex = syoguksnIndex
                 End If
                 If icmb_Kasan_m2.Items.Count > 0 And Me.currentMode <> PageMode.Reference Then
                     icmb_Kasan_m2.Enabled = True
@@ -224,10 +224,10 @@ Partial Public Class SyukeiTankiNyuusyoControl
             End If
 
             '３件目
-            nou += 1
-            If facilityTypeList.Count >= nou + 1 Then
-                Dim wklist As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(nou)))
-                Dim coulist As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(nou)))
+            listCount += 1
+            If facilityTypeList.Count >= listCount + 1 Then
+                Dim wklist As IList = GetSyoguksnService(kindCode, CStr(facilityTypeList(listCount)))
+                Dim coulist As IList = GetSyoguksnSubName(kindCode, CStr(facilityTypeList(listCount)))
                 If Not IsNothing(coulist) Then
                     For k As Integer = 0 To coulist.Count - 1
                         icmb_Kasan_m3.Items.Add(CType(coulist(k), CodeName).GetName())
@@ -238,39 +238,39 @@ Partial Public Class SyukeiTankiNyuusyoControl
                     For k As Integer = 0 To wklist.Count - 1
                         If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                             If CType(wklist(k), CareService).GetSearchConfiguration().GetSyoguksn = "5" Then
-                                miss = 0
+                                syoguksnIndex = 0
                             Else
-                                miss = CInt(CType(wklist(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 1
+                                syoguksnIndex = CInt(CType(wklist(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 1
                             End If
                         Else
-                            miss = CInt(CType(wklist(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 2
+                            syoguksnIndex = CInt(CType(wklist(k), CareService).GetSearchConfiguration().GetSyoguksn()) - 2
                         End If
-                        icmb_Kasan_m3.Items(miss).SubItems.Add(wklist(k))
+                        icmb_Kasan_m3.Items(syoguksnIndex).SubItems.Add(wklist(k))
                     Next
                 End If
 
                 If Not IsNothing(detailInfoSyoku3) Then
                     If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                         If detailInfoSyoku3.GetCareService().GetSearchConfiguration().GetSyoguksn() = "5" Then
-                            miss = 0
+                            syoguksnIndex = 0
                         Else
-                            miss = CInt(detailInfoSyoku3.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 1
+                            syoguksnIndex = CInt(detailInfoSyoku3.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 1
                         End If
                     Else
-                        miss = CInt(detailInfoSyoku3.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 2
+                        syoguksnIndex = CInt(detailInfoSyoku3.GetCareService().GetSearchConfiguration().GetSyoguksn()) - 2
                     End If
-                    icmb_Kasan_m3.SelectedIndex = miss
+                    icmb_Kasan_m3.SelectedIndex = syoguksnIndex
                 Else
                     If StyleInvoice.GetBasicInfo().GetServiceYmm.CompareTo("201504") >= 0 Then
                         If officeSvc.GetSyogukaizen() = "5" Then
-                            miss = 0
+                            syoguksnIndex = 0
                         Else
-                            miss = CInt(officeSvc.GetSyogukaizen()) - 1
+                            syoguksnIndex = CInt(officeSvc.GetSyogukaizen()) - 1
                         End If
                     Else
-                        miss = CInt(officeSvc.GetSyogukaizen()) - 2
+                        syoguksnIndex = CInt(officeSvc.GetSyogukaizen()) - 2
                     End If
-                    icmb_Kasan_m3.SelectedIndex = miss
+                    icmb_Kasan_m3.SelectedIndex = syoguksnIndex
                 End If
                 If icmb_Kasan_m3.Items.Count > 0 And Me.currentMode <> PageMode.Reference Then
                     icmb_Kasan_m3.Enabled = True
