@@ -148,13 +148,13 @@ Partial Public Class SyukeiShisetsuControl
             ' Each facility type found gets its own selector in sorted order, for example types
             ' "B" and "A" give m1 = "A" and m2 = "B"; types after the third get no selector.
             Dim detailInfoList As IList = StyleInvoice.GetDetailInfoList()
-            Dim til As DetailInfo = Nothing
+            Dim detailInfo As DetailInfo = Nothing
             Dim fcltTypeList As New ArrayList
             If StyleInvoice.ExistsFacilityTypeBaseUpksnDetail() Then
                 For k As Integer = 0 To detailInfoList.Count - 1
-                    til = CType(detailInfoList(k), DetailInfo)
-                    If til.GetCareService.IsFacilityTypeSyoguksnByFacilityType Then
-                        val = til.GetCareService.GetSearchConfiguration().GetFacilityType
+                    detailInfo = CType(detailInfoList(k), DetailInfo)
+                    If detailInfo.GetCareService.IsFacilityTypeSyoguksnByFacilityType Then
+                        val = detailInfo.GetCareService.GetSearchConfiguration().GetFacilityType
                         If Not fcltTypeList.Contains(val) Then
                             fcltTypeList.Add(val)
                             ' Sorting after every add leaves the same order as sorting once at the
