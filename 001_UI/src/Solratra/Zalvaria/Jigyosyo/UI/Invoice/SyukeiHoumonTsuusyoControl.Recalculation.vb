@@ -261,10 +261,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             End If
 
             serviceKindTotalData.SetSummaryPattern(serviceKindMasters.GetSummaryPattern())
-            For Each tems As TotalInfo In serviceKindTotalData.GetSubTotalInfoList()
-                tems.SetSummaryPattern(serviceKindMasters.GetSummaryPattern())
-                For Each temsSub As TotalInfo In tems.GetSubTotalInfoList()
-                    temsSub.SetSummaryPattern(serviceKindMasters.GetSummaryPattern())
+            For Each firstGroup As TotalInfo In serviceKindTotalData.GetSubTotalInfoList()
+                firstGroup.SetSummaryPattern(serviceKindMasters.GetSummaryPattern())
+                For Each secondGroup As TotalInfo In firstGroup.GetSubTotalInfoList()
+                    secondGroup.SetSummaryPattern(serviceKindMasters.GetSummaryPattern())
                 Next
             Next
             ' 諸加算計算処理
