@@ -453,14 +453,14 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
         ''' </summary>
         Public Shared Sub Checkdigits(ByVal numberBox As GcNumber, ByVal numberValidator As GrapeCity.Win.Editors.GcNumberValidator)
             numberBox.BackColor = Color.White
-            Dim kout As Integer = 0
+            Dim maxDigits As Integer = 0
             Dim intmyval As Decimal = CType(numberValidator.GetValidateItems(numberBox)(0), GrapeCity.Win.Editors.GcNumberValidator.InvalidRange).MaxValue
-            kout = intmyval.ToString.Length
+            maxDigits = intmyval.ToString.Length
             Dim myval As Decimal? = numberBox.Value
             ' Example: a MaxValue of 100000 has six characters, so values of up to five characters
             ' pass. A minus sign or a decimal point counts as a character. An empty value gives an
             ' empty string and passes.
-            If myval.ToString.Length > kout - 1 Then
+            If myval.ToString.Length > maxDigits - 1 Then
                 numberBox.BackColor = Color.Pink
                 Throw New InvalidDataException("N088", numberBox)
             End If
