@@ -322,9 +322,9 @@ Public Class KihonHoumonTsuusyoControl
     Private Sub ctrl_ScreenSwitchControl_ClickReturn() Handles ctrl_ScreenSwitchControl.ClickReturn
         ' Reference mode cancels without asking for confirmation.
         If Me.currentMode <> PageMode.Reference Then
-            Dim sar(0) As String
-            sar(0) = "利用者選択画面"
-            If MessageBoxViewer.ShowDialog("C031", sar) = Windows.Forms.DialogResult.No Then
+            Dim args(0) As String
+            args(0) = "利用者選択画面"
+            If MessageBoxViewer.ShowDialog("C031", args) = Windows.Forms.DialogResult.No Then
                 Return
             End If
         End If
