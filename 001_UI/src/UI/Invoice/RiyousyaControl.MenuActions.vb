@@ -69,12 +69,12 @@ Partial Public Class RiyousyaControl
 
             ' Column 11 holds the row's CreationUser object; the cast fails if it holds anything
             ' else.
-            Dim designation As CreationUser = DirectCast(spr_List.Rows(selectedRowNumber).Cells(11).Value, CreationUser)
+            Dim creationUser As CreationUser = DirectCast(spr_List.Rows(selectedRowNumber).Cells(11).Value, CreationUser)
 
             Dim index As Integer = CInt(icmb_Youshiki.SelectedIndex)
             Dim styleNo As String = CStr(icmb_Youshiki.SubItems(index))
             Dim serviceYmm As String = Util.DateUtil.ToDominicalMonth(idt_Date.JapaneseDate)
-            Dim targetUser As Ledger.MUser.TO.User = designation.GetUser()
+            Dim targetUser As Ledger.MUser.TO.User = creationUser.GetUser()
             Dim invoiceCtl As New Controller.Invoice.InvoiceController
             Dim infoList As IList = invoiceCtl.GetCreationInfoList(targetUser, styleNo, serviceYmm)
 
@@ -91,13 +91,13 @@ Partial Public Class RiyousyaControl
 
             ' Editability is judged on the newest entry even when a blank one is passed on.
             ' Failure raises WK0103, which the catch below shows.
-            If Not editableCheck(latestInfo, designation, styleNo, serviceYmm) Then
+            If Not editableCheck(latestInfo, creationUser, styleNo, serviceYmm) Then
                 Throw New InvalidDataException("WK0103")
             End If
 
             ' The user is looked up again by insured and insurance number instead of reusing
             ' targetUser.
-            observable.NotifyMode(PageMode.Open, selectedInfo, invoiceCtl.GetUser(designation.GetInsuredNo(), designation.GetInsuranceNo()))
+            observable.NotifyMode(PageMode.Open, selectedInfo, invoiceCtl.GetUser(creationUser.GetInsuredNo(), creationUser.GetInsuranceNo()))
 
         Catch e As InvalidDataException
             Dim businessCode As String = e.GetCode()
@@ -131,9 +131,9 @@ Partial Public Class RiyousyaControl
             Dim serviceYmm As String = idt_Date.DominicalDate
             Dim styleNo As String = CStr(icmb_Youshiki.SubItems(CInt(icmb_Youshiki.SelectedIndex)))
 
-            Dim designation As CreationUser = DirectCast(spr_List.Rows(spr_List.SelectedRows(0).Index).Cells(11).Value, CreationUser)
+            Dim creationUser As CreationUser = DirectCast(spr_List.Rows(spr_List.SelectedRows(0).Index).Cells(11).Value, CreationUser)
 
-            Dim targetUser As Ledger.MUser.TO.User = invoiceCtl.GetUser(designation.GetInsuredNo(), designation.GetInsuranceNo())
+            Dim targetUser As Ledger.MUser.TO.User = invoiceCtl.GetUser(creationUser.GetInsuredNo(), creationUser.GetInsuranceNo())
             invoiceCtl.DeleteStyle(serviceYmm, styleNo, targetUser)
             ' Style "27" is recorded at most once in the parent's deletedKihon. The parent must be
             ' a ScreenControl or the cast fails.
@@ -201,7 +201,7 @@ Partial Public Class RiyousyaControl
         selectedRowNumber = spr_List.SelectedRows(0).Index
         SetSheetViewAddSelection(spr_List, selectedRowNumber)
 
-        Dim designation As CreationUser = DirectCast(spr_List.Rows(selectedRowNumber).Cells(11).Value, CreationUser)
+        Dim creationUser As CreationUser = DirectCast(spr_List.Rows(selectedRowNumber).Cells(11).Value, CreationUser)
 
 
         'Update 【2014/4/16】QP@30153①'帳票再作成後参照選択時とそうでない時の印刷ダイアログ表示'
@@ -218,7 +218,7 @@ Partial Public Class RiyousyaControl
             index = CInt(icmb_Youshiki.SelectedIndex)
             Dim styleNo As String = CStr(icmb_Youshiki.SubItems(index))
             Dim serviceYmm As String = Util.DateUtil.ToDominicalMonth(idt_Date.JapaneseDate)
-            Dim targetUser As Ledger.MUser.TO.User = designation.GetUser()
+            Dim targetUser As Ledger.MUser.TO.User = creationUser.GetUser()
             infoList = invoiceCtl.GetCreationInfoList(targetUser, styleNo, serviceYmm)
             Dim selectedInfo As New CreationInfo
             'infoには作成情報が連続した複数件存在した場合は最新1件目が入ります。以降は過去に作成された帳票です。
@@ -226,7 +226,7 @@ Partial Public Class RiyousyaControl
             If latestInfo.GetClaimYmm().Equals("999999") Then
                 selectedInfo = latestInfo
             End If
-            observable.NotifyMode(PageMode.Reference, selectedInfo, invoiceCtl.GetUser(designation.GetInsuredNo(), designation.GetInsuranceNo()))
+            observable.NotifyMode(PageMode.Reference, selectedInfo, invoiceCtl.GetUser(creationUser.GetInsuredNo(), creationUser.GetInsuranceNo()))
 
 
             '10列目のみ「○」がある場合
@@ -234,7 +234,7 @@ Partial Public Class RiyousyaControl
 
             ' Only column 10 is marked, so PrintForm in reference mode (SetMode True) lets the
             ' user choose the form. Closing it without a choice does nothing.
-            frm.SetCreationUser(designation)
+            frm.SetCreationUser(creationUser)
             index = CInt(icmb_Youshiki.SelectedIndex)
             frm.SetStyleNo(CStr(icmb_Youshiki.SubItems(index)))
             frm.SetServiceYmm(Me.idt_Date.DominicalDate)
@@ -244,7 +244,7 @@ Partial Public Class RiyousyaControl
 
             If frm.GetCreationInfo() IsNot Nothing Then
                 Dim info As CreationInfo = frm.GetCreationInfo()
-                observable.NotifyMode(PageMode.Reference, info, invoiceCtl.GetUser(designation.GetInsuredNo(), designation.GetInsuranceNo()))
+                observable.NotifyMode(PageMode.Reference, info, invoiceCtl.GetUser(creationUser.GetInsuredNo(), creationUser.GetInsuranceNo()))
 
             End If
 
@@ -255,7 +255,7 @@ Partial Public Class RiyousyaControl
 
             ' Both columns are marked, so the same dialog is used. Any other combination of the
             ' two columns does nothing.
-            frm.SetCreationUser(designation)
+            frm.SetCreationUser(creationUser)
             'Sprの様式番号をコンボボックスのインデックスで取得し、様式番号をセット        '
             index = CInt(icmb_Youshiki.SelectedIndex)
             frm.SetStyleNo(CStr(icmb_Youshiki.SubItems(index)))
@@ -266,7 +266,7 @@ Partial Public Class RiyousyaControl
 
             If frm.GetCreationInfo() IsNot Nothing Then
                 Dim info As CreationInfo = frm.GetCreationInfo()
-                observable.NotifyMode(PageMode.Reference, info, invoiceCtl.GetUser(designation.GetInsuredNo(), designation.GetInsuranceNo()))
+                observable.NotifyMode(PageMode.Reference, info, invoiceCtl.GetUser(creationUser.GetInsuredNo(), creationUser.GetInsuranceNo()))
 
             End If
         End If
@@ -281,8 +281,8 @@ Partial Public Class RiyousyaControl
         Dim frm As New PrintForm
         ' False opens PrintForm for printing, as opposed to the reference mode set in DoReference.
         frm.SetMode(False)
-        Dim designation As CreationUser = DirectCast(spr_List.Rows(selectedRowNumber).Cells(11).Value, CreationUser)
-        frm.SetCreationUser(designation)
+        Dim creationUser As CreationUser = DirectCast(spr_List.Rows(selectedRowNumber).Cells(11).Value, CreationUser)
+        frm.SetCreationUser(creationUser)
         'Sprの様式番号をコンボボックスのインデックスで取得し、様式番号をセット        '
         Dim index As Integer = CInt(icmb_Youshiki.SelectedIndex)
         frm.SetStyleNo(CStr(icmb_Youshiki.SubItems(index)))
