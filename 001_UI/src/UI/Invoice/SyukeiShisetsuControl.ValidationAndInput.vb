@@ -263,7 +263,7 @@ Partial Public Class SyukeiShisetsuControl
 
         '保険利用者負担金額算出処理
         '金額計算
-        Dim covered As Integer = CDbl(Me.lbl_UnitPrice.Text) * 100
+        Dim Syoryu As Integer = CDbl(Me.lbl_UnitPrice.Text) * 100
         ' Blank fields enter through IIf as Nothing, and CLng(Nothing) is 0, so an empty amount
         ' counts as zero. The unit price is first scaled to hundredths as an Integer (the
         ' conversion rounds) so the product with the unit total is taken in whole numbers and
@@ -274,7 +274,7 @@ Partial Public Class SyukeiShisetsuControl
         ' trading-volume amount that follows uses the same subtractions but multiplies
         ' tradingVolumeUnitPrice by the label value directly, without the ×100 scaling.
         Me.inm_InsuranceUserWeightedAmount.Text =
-            CDec(Math.Floor((covered * CLng(Me.lbl_totalUnitage.Text)) / 100) -
+            CDec(Math.Floor((Syoryu * CLng(Me.lbl_totalUnitage.Text)) / 100) -
             CLng(IIf(Me.inm_InsuranceAmountClaimed.Text = "", Nothing, Me.inm_InsuranceAmountClaimed.Value)) -
             CLng(IIf(Me.inm_PublicExpenseAmountClaimed1.Text = "", Nothing, Me.inm_PublicExpenseAmountClaimed1.Value)) -
             CLng(IIf(Me.inm_PublicExpenseAmountClaimed2.Text = "", Nothing, Me.inm_PublicExpenseAmountClaimed2.Value)) -
