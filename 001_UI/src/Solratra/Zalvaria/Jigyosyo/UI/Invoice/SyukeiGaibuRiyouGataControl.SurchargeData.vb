@@ -552,9 +552,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
 
             Dim i As Integer = icmb_Code.SelectedIndex
             Dim syoguksn As DetailInfo = detailInfoList(i)
-            ' audit receives a copy of the stored row values, and these copies are passed to the
+            ' sumsyoguksn receives a copy of the stored row values, and these copies are passed to the
             ' check.
-            Dim audit As New DetailInfo
+            Dim sumsyoguksn As New DetailInfo
             Dim propertySyogukasanTani As Long = 0
 
             Try
@@ -567,33 +567,33 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
                 If Not IsNothing(syoguksn) Then
                     propertySyogukasanTani = propertySyogukasanTani + syoguksn.GetServiceUnitage
                 End If
-                audit.SetServiceUnitage(propertySyogukasanTani)
+                sumsyoguksn.SetServiceUnitage(propertySyogukasanTani)
 
                 propertySyogukasanTani = 0
                 If Not IsNothing(syoguksn) Then
                     propertySyogukasanTani = propertySyogukasanTani + syoguksn.GetPublicExpenseServiceUnitage(1)
                 End If
-                audit.SetPublicExpenseServiceUnitage(propertySyogukasanTani, 1)
+                sumsyoguksn.SetPublicExpenseServiceUnitage(propertySyogukasanTani, 1)
 
                 propertySyogukasanTani = 0
                 If Not IsNothing(syoguksn) Then
                     propertySyogukasanTani = propertySyogukasanTani + syoguksn.GetPublicExpenseServiceUnitage(2)
                 End If
-                audit.SetPublicExpenseServiceUnitage(propertySyogukasanTani, 2)
+                sumsyoguksn.SetPublicExpenseServiceUnitage(propertySyogukasanTani, 2)
 
                 propertySyogukasanTani = 0
                 If Not IsNothing(syoguksn) Then
                     propertySyogukasanTani = propertySyogukasanTani + syoguksn.GetPublicExpenseServiceUnitage(3)
                 End If
-                audit.SetPublicExpenseServiceUnitage(propertySyogukasanTani, 3)
+                sumsyoguksn.SetPublicExpenseServiceUnitage(propertySyogukasanTani, 3)
 
                 Dim currentBasicInfo As BasicInfo = styleInvoice.GetBasicInfo
                 styleInvoice.CheckPublicExpenseCombination( _
                     currentBasicInfo, _
-                    audit.GetServiceUnitage(), _
-                    audit.GetPublicExpenseServiceUnitage(1), _
-                    audit.GetPublicExpenseServiceUnitage(2), _
-                    audit.GetPublicExpenseServiceUnitage(3), _
+                    sumsyoguksn.GetServiceUnitage(), _
+                    sumsyoguksn.GetPublicExpenseServiceUnitage(1), _
+                    sumsyoguksn.GetPublicExpenseServiceUnitage(2), _
+                    sumsyoguksn.GetPublicExpenseServiceUnitage(3), _
                     4)
 
                 ' Success clears the pink on the public fields only. The insurance field keeps its
