@@ -425,7 +425,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             '事業所支給＠は日付によって交付票、緊急画面の遷移が異なる 2008/04/22
             Dim basic As BasicInfo = Me.StyleInvoice.GetBasicInfo()
             ' The current value is kept here so it can be written back at the end of the method.
-            Dim sek999 As Long = Me.inm_IKeikakuTani.Value
+            Dim keikakuTani As Long = Me.inm_IKeikakuTani.Value
 
             '施術年月が2008年５月以降
             If DateUtil.ToDate("20080501") <= DateUtil.ToDate(basic.GetServiceYmm() & "01") Then
@@ -601,7 +601,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.UI.Invoice
             End If
             ' This puts back the value read before the dialogs and refresh ran. The Return
             ' statements on cancel or on no selection leave the method without reaching this line.
-            Me.inm_IKeikakuTani.Value = sek999
+            Me.inm_IKeikakuTani.Value = keikakuTani
         End Sub
 
         '----------------------------------------------------------------------
