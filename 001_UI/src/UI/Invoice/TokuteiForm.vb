@@ -39,7 +39,7 @@ Partial Public Class TokuteiForm
 
     'サービスマスタ登録（特定診療） 参照用
     Private sansyouFormMode As UI.TOK.SpecificMasterControl
-    Private promotion As CommonInfo
+    Private commonInfo As CommonInfo
 #End Region
 
 #Region "コンストラクタ"
@@ -1323,12 +1323,12 @@ Partial Public Class TokuteiForm
         Me.sansyouFormMode = New UI.TOK.SpecificMasterControl
 
         ' 画面表示用情報
-        Me.promotion = New CommonInfo
+        Me.commonInfo = New CommonInfo
         ' 参照モード
-        Me.promotion.IsReference = True
+        Me.commonInfo.IsReference = True
 
         '参照（自分がモーダレスなので、表示先フォームはこのフォームを指定する）
-        Me.sansyouFormMode.Show(Nothing, Me.promotion, Me)
+        Me.sansyouFormMode.Show(Nothing, Me.commonInfo, Me)
 
     End Sub
 
