@@ -69,7 +69,7 @@ INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ)
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A005', '4', 'その他', 4);
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A005', '5', '地域密着', 5);
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A005', '6', '総合事業', 6);
--- A001 作成媒体: the codes SenderFileMergeForm.vb:421-434 / SenderPrepareControl.3.vb:703-716
+-- A001 作成媒体: the codes SenderFileMergeForm.vb:421-434 / SenderPrepareControl.ListsAndFiles.vb:703-716
 -- (CommonConst MEDIUM_TYPE_PHONE "1", MEDIUM_TYPE_FD "4") write, named as in its combo box.
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A001', '1', '伝送（ＩＳＤＮ）', 1);
 INSERT INTO T0COD01 (DB_COD1XX_KBN, DB_COD1XX_COD, DB_COD1NAMXX_KNJ, DB_IDX_SEQ) VALUES ('A001', '4', 'ＦＤ', 2);
@@ -102,7 +102,7 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '16', '16', 7);
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '17', '17', 8);
 INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ) VALUES ('B002', '20', '20', 9);
--- B003 申立理由 (SaishinsaControl icmb_RequestReason, a required entry: SaishinsaControl.3.vb:480;
+-- B003 申立理由 (SaishinsaControl icmb_RequestReason, a required entry: SaishinsaControl.RegistrationAndEvents.vb:480;
 -- CodeNameMaster.GetMotionResons reads the Code2 list B003 unfiltered, CodeNameMaster.vb:568-576).
 -- No code names a reason code (it is only written after the target code into the request record,
 -- ReexaminationRequest.vb:153, and its name printed on the report, ReexaminationReportWrite.vb:135-141):
@@ -113,10 +113,10 @@ INSERT INTO T0COD02 (DB_COD2XX_KBN, DB_COD2XX_COD, DB_COD2NAMXX_KNJ, DB_IDX_SEQ)
 -- T0CTR01: service kinds (national service kind codes), read whole by ServiceKindMasterDAO
 -- (017 ServiceKindMasterDAO.vb:147-201). DB_SVSSYUKBN_COD 1 = 介護, 2 = 予防, 3 = 地域, 4 = 総合
 -- (ServiceKindMasterDAO.vb:158-168, OfficeServiceInfoControl.vb:839-853).
--- Rows: the kinds of the first seed, and the kinds the code names that it lacked: 34 (MeisaiControl.10.vb:147),
--- 53 (SyukeiShisetsuControl.8.vb:487, CodeNameMaster A037-A039), 54 (StyleFacilitiesInvoice.vb:229),
+-- Rows: the kinds of the first seed, and the kinds the code names that it lacked: 34 (MeisaiControl.ShisetsuInsurance.vb:147),
+-- 53 (SyukeiShisetsuControl.SurchargeCombos.vb:487, CodeNameMaster A037-A039), 54 (StyleFacilitiesInvoice.vb:229),
 -- 73/75/77 (care-support kinds with 43/46: OfficeServiceList.vb:274, OfficeServiceInfoControl.vb:559-582,
--- type 3 there), 76 (OfficeServiceInfoControl.vb:635, SyukeiHoumonTsuusyoControl.4.vb:52),
+-- type 3 there), 76 (OfficeServiceInfoControl.vb:635, SyukeiHoumonTsuusyoControl.Validation.vb:52),
 -- A1-AE (総合事業: ServiceKindInfo.vb:25-58, type 4 = FindSOServiceKinds) and AF (介護予防ケアマネジメント,
 -- style 7-3: BenefitMenuForm.vb:48-53, StyleInvoiceSevenSO.vb:262-266).
 -- Not known (national master data the code does not state): calculation/days patterns, search
@@ -186,11 +186,11 @@ INSERT INTO T0CTR01 (DB_SVSSYU_COD, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_SVSSYUKBN_C
 -- its style without a Nothing check (OfficeServiceList.vb:117-122, InvoiceDataValidator.vb:506).
 -- From the code: 43 -> style 12 様式第七, 46 -> style 24 様式第七の二 (OfficeServiceList.vb of the other
 -- version, 361-401), AF -> style 28 様式第七の三 (BenefitMenuForm.vb:48, StyleInvoiceSevenSO.vb:262-266),
--- A1-AE (総合事業) -> style 27 様式第二の三 (styles 27/28 are the 総合事業 ones: EnterpriseServiceDAO.2.vb:533-540,
+-- A1-AE (総合事業) -> style 27 様式第二の三 (styles 27/28 are the 総合事業 ones: EnterpriseServiceDAO.FindersAndSql.vb:533-540,
 -- CreationInfoDAO.vb:470, InvoiceController.vb:35), 11 -> style 03 様式第二 (the tests' invoices).
 -- The other kinds follow the groups of the style classes (StyleInvoiceFactory.vb: 03/14 visits and
 -- day care, 04/15/05/16/06/17/22/23/25 short stays, 07/18/19 and 08/09/10 residences, the kinds of
--- SyukeiHoumonTsuusyoControl.4.vb:45-56 on 03/14, 21/24 and 51/54 the 特養 ones of
+-- SyukeiHoumonTsuusyoControl.Validation.vb:45-56 on 03/14, 21/24 and 51/54 the 特養 ones of
 -- StyleShortTermInvoice.vb:170 and StyleFacilitiesInvoice.vb:229), care kinds on the first style of
 -- a group and prevention kinds on its second.
 UPDATE T0CTR01 SET DB_KKNJHOSKB_BAN = '03' WHERE DB_SVSSYU_COD IN ('11', '12', '13', '14', '15', '16', '17', '31', '71', '72', '73', '76', '77', '78');
@@ -234,8 +234,8 @@ UPDATE T0CTR01 SET DB_KJNSVSTNI_FLG = '1' WHERE DB_SVSSYU_COD IN ('43', '46');
 -- and only for such a kind may an office service be marked 社福軽減あり (003 OfficeServiceInfoControl.vb:
 -- 739-747), which the invoice screens then read per office service. Set for the kinds the code names as
 -- reduction kinds: 11, 15, 21, 51 (JoseihiControl.vb:317, the kinds of 2005); 15, 65, 72, 73, 74, 75,
--- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.3.vb:457, which also name 68, 69 and 79:
--- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.6.vb:389-390) and 51, 54 (SyukeiShisetsuControl.4.vb:
+-- 77 (RiyousyaFutangakuForm.vb:503 and SyukeiHoumonTsuusyoControl.ControlStates.vb:457, which also name 68, 69 and 79:
+-- no rows here); 21, 24 (SyukeiTankiNyuusyoControl.ControlStates.vb:389-390) and 51, 54 (SyukeiShisetsuControl.ControlStates.vb:
 -- 460-461, RiyousyaControl.vb:257-263, styles 04/15/08).
 UPDATE T0CTR01 SET DB_RED_FLG = '1' WHERE DB_SVSSYU_COD IN ('11', '15', '21', '24', '51', '54', '65', '72', '73', '74', '75', '77');
 
@@ -344,7 +344,7 @@ INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_
 
 -- T0TNK01: unit price by service kind and area class (ServiceUnitPriceMasterDAO.FindByServiceMonth,
 -- same month test and scale; ServiceUnitPriceMaster keys it kind & area class, and the invoices take
--- the price of the office service's area class: CalculationInvoiceSeven(2).GetUnitPrice, MeisaiControl.8.vb:
+-- the price of the office service's area class: CalculationInvoiceSeven(2).GetUnitPrice, MeisaiControl.ValidateAndStore.vb:
 -- 401-445). Each kind gets the row of its 人件費割合 in the 告示 above (70%: 訪問介護, 訪問入浴介護,
 -- 訪問看護, 居宅介護支援, 定期巡回・随時対応型訪問介護看護, 夜間対応型訪問介護 and their 予防 kinds, 介護予防支援;
 -- 55%: 訪問リハビリテーション, 通所リハビリテーション, 認知症対応型通所介護, 小規模多機能型居宅介護, 看護小規模多機能型
@@ -353,7 +353,7 @@ INSERT INTO T0TNK02 (DB_TIK_KBN, DB_JKHWI_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_
 -- 10円 in every class: 居宅療養管理指導, 福祉用具貸与 and their 予防 kinds). 介護予防ケアマネジメント (AF) takes the
 -- 70% prices of 介護予防支援, and the みなし kinds A1 / A5 the prices of 介護予防訪問介護 (61, 70%) / 介護予防通所介護
 -- (65, 45%), which they copy (those four kinds ended in 平成30年3月; their rows only keep an office service of
--- them priced). The other 総合事業 kinds (A2-AE) take the insurer's price from T0TNK02 (MeisaiControl.8.vb:401-424).
+-- them priced). The other 総合事業 kinds (A2-AE) take the insurer's price from T0TNK02 (MeisaiControl.ValidateAndStore.vb:401-424).
 INSERT INTO T0TNK01 (DB_SVSSYU_COD, DB_TIK_KBN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_TNI_TNK)
     SELECT K.DB_SVSSYU_COD, P.DB_TIK_KBN, P.DB_TKYSTA_YMM, P.DB_TKYEND_YMM, P.DB_TNI_TNK FROM T0CTR01 K, T0TNK02 P
     WHERE P.DB_JKHWI_KBN = '1' AND K.DB_SVSSYU_COD IN ('11', '12', '13', '43', '46', '61', '62', '63', '71', '76', 'A1', 'AF');
