@@ -123,6 +123,37 @@ Namespace InvoiceUI
             End Using
         End Sub
 
+        ''' <summary>
+        ''' A 様式第二の三 (27) invoice: MeisaiControl's 確定 of the insurer's 総合事業 service A1-1111,
+        ''' whose master allows the amount to be entered (DB_SOHTN_KBN 1), leaves 控除後総額 open for input.
+        ''' </summary>
+        <Fact>
+        Public Sub AnEnterpriseServiceThatAllowsTheAmountOpensItsField()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice()
+                Business.SavedDatabase.Execute("INSERT INTO T1MST05 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_SVSRYK_KNJ, DB_GSI_TNI, DB_SOHTN_KBN) " & _
+                                               "VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "131001", "A1", "1111", "20240401", "99991231", "訪問型サービス", 1000, "1")
+                OfficeLedger.GetInstance().GetLoginOffice().AddOfficeService(New OfficeService(ServiceType.EnterpriseService, "A1", Month), Office.buttonModule.Create)
+                Dim user As User = RegisteredUser("0000210901")
+                Dim open As Boolean = False
+                Dim messages As List(Of String) = OnScreen(
+                    Sub(screen)
+                        Dim info As New CreationInfo()
+                        info.SetServiceYmd(Month)
+                        info.SetStyleNo("27")
+                        screen.SetMode(PageMode.Creation, info, user)
+                        Dim creationTypes As GcComboBox = FindControl(Of GcComboBox)(CurrentPage(screen), "icmb_KSKSakuseiKubun")
+                        creationTypes.SelectedIndex = Enumerable.Range(0, creationTypes.Items.Count).First(Function(i) CType(creationTypes.Items(i).SubItems(1).Value, CodeName).GetCode() = "2")
+                        Click(CurrentPage(screen), "btn_Next")
+                        Dim page As Control = CurrentPage(screen)
+                        FindControl(Of GcMask)(page, "imsk_ServiceCode").Value = "A11111"
+                        Click(page, "btn_Decision")
+                        open = FindControl(Of GcNumber)(page, "inm_HihokensyaAllotment").Enabled
+                    End Sub, Function(shown) True)
+
+                Assert.True(open, String.Join(" / ", messages))
+            End Using
+        End Sub
+
         ''' <summary>PrintForm lists the user's invoice, GetStyle opens it, the pages change it and save it again.</summary>
         <Fact>
         Public Sub OpensAShortStayInvoiceAndSavesAChange()

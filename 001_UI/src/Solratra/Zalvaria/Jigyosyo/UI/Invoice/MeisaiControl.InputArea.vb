@@ -316,10 +316,12 @@ Partial Public Class MeisaiControl
                 Throw New InvalidDataException("W071", strMsgParams)
             End If
 
-            ' Type "2" keeps the allotment disabled, and any other value leaves its state
-            ' unchanged.
+            ' Type "1" opens the allotment for input, type "2" keeps it disabled, and any other
+            ' value leaves it disabled from the reset above.
             If enterpriseSvc.GetSogoRateGakuType() = "1" Then
                 '入力可
+                inm_HihokensyaAllotment.Enabled = True
+                inm_HihokensyaAllotment.BackColor = Color.White
             ElseIf enterpriseSvc.GetSogoRateGakuType() = "2" Then
                 '入力不可時
                 inm_HihokensyaAllotment.Enabled = False
