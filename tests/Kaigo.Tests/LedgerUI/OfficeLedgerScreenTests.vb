@@ -220,6 +220,27 @@ Namespace LedgerUI
             End Using
         End Sub
 
+        ''' <summary>
+        ''' OfficeLedgerAddressForm opened with no address (as after ClearAddress): 確定 of an address
+        ''' typed in hands it back through the ByRef argument.
+        ''' </summary>
+        <Fact>
+        Public Sub TheAddressDialogOpenedWithoutAnAddressHandsBackTheOneEntered()
+            Foundation.UseApplicationDirectory()
+            Using owner As New Form(), form As New OfficeLedgerAddressForm()
+                owner.Show()
+                Dim address As OfficeAddress = Nothing
+                Dim shown As List(Of String) = Answering(
+                    Sub() form.ShowDialog(owner, address), form,
+                    Sub()
+                        FindControl(Of GrapeCity.Win.Editors.GcTextBox)(form, "ied_Shozaichi1").Text = "千代田区霞が関"
+                        FindControl(Of Button)(form, "btn_Kakutei").PerformClick()
+                    End Sub)
+                Assert.Empty(shown)
+                Assert.Equal("千代田区霞が関", address.GetAddress1())
+            End Using
+        End Sub
+
 #Region "Steps of the screens"
 
         ''' <summary>

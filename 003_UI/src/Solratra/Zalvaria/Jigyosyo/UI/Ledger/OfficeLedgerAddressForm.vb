@@ -19,7 +19,7 @@ Public Class OfficeLedgerAddressForm
                                          ByRef address As OfficeAddress) As DialogResult
 
         ' The confirm button writes into this same object through its setters, so the caller sees
-        ' the edits without reassigning the ByRef argument.
+        ' the edits without reassigning the ByRef argument (unless no address is given, below).
         Me.address = address
 
         ' When no address is given, the fields keep whatever they held before.
@@ -57,6 +57,11 @@ Public Class OfficeLedgerAddressForm
                 ied_Bangou6.Text = String.Empty
             End If
 
+        Else
+            ' No address given: a new one for the confirm button to fill goes back through the
+            ' ByRef argument.
+            address = New OfficeAddress()
+            Me.address = address
         End If
 
         '--- フォーカス設定
