@@ -59,6 +59,10 @@ Public Class OfficeLedgerAddressForm
                 ied_Bangou5.Text = String.Empty
                 ied_Bangou6.Text = String.Empty
             End If
+        Else
+            ' No address given: a new one for 確定 to fill goes back through the ByRef argument.
+            address = New OfficeAddress()
+            Me.address = address
         End If
         ' Focus starts on the postal code each time the dialog opens.
         Me.ActiveControl = Me.ims_YubinNo
