@@ -83,7 +83,7 @@ Namespace Print
                     spe_consultation_list = New ArrayList
 
                     '請求書の特定項目情報が0件だった場合、次のループへ移行
-                    If option_style_invoice.GetSpecificConsultationList.Count = 0 Then
+                    If option_style_invoice.GetSpecificConsultationList Is Nothing OrElse option_style_invoice.GetSpecificConsultationList.Count = 0 Then
                         ' An invoice without specific items writes no page and takes no page
                         ' number.
                         Continue For
@@ -141,9 +141,9 @@ Namespace Print
                         ' for lack of an identification number.
                         iDetail_Count += 1
                     Next
-                Catch ex As Exception
-                    ' Any exception ends the whole method here, before writer.Write. Nothing from
-                    ' this call is written, including invoices already processed.
+                Catch ex As InvalidCastException When Not TypeOf styleInvoice Is Business.Invoice.OptionStyleInvoice
+                    ' An invoice of a style without this sheet ends the whole method here, before
+                    ' writer.Write, so nothing is written. Any other error is passed on to the caller.
                     Return
                 End Try
             Next

@@ -90,6 +90,28 @@ Namespace Print
         End Sub
 
         ''' <summary>
+        ''' The specific-consultation sheet of a style-06 invoice whose consultation names a medical care
+        ''' that the master lacks: the master's error reaches the caller, as the recuperation sheets' errors do.
+        ''' </summary>
+        <Fact>
+        Public Sub SpecificSheetPassesOnAMissingMedicalCare()
+            Using saved As New Business.SavedDatabase(), login As New LoginOffice("1300000138")
+                Dim style As OptionStyleInvoice = CType(StyleInvoiceFactory.GetBasicInfoInvoice(Month, 1, "06", NewUser("0000130009", "特定 九郎")), OptionStyleInvoice)
+                Dim total As New TotalInfo()
+                total.SetServiceKindCode("23")
+                style.UpdateTotalInfo(total)
+                Dim consultation As New SpecificConsultation()
+                consultation.SetWoundName("肺炎")
+                consultation.SetIdentificationNo("99")
+                style.AddConsultation(consultation)
+
+                Dim ex As Exception = Assert.Throws(Of Solratra.Zalvaria.Jigyosyo.Business.BusinessException)( _
+                    Sub() Call New SpecificReportPrint().Print(1, New ArrayList From {style}))
+                Assert.Equal("該当する特定診療費が見つかりません。", ex.Message)
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' The invoice list of an untransmitted claim (InvoiceListPrintForm over the claim's
         ''' SenderInvoiceInfo) holds each invoice's user and totals.
         ''' </summary>

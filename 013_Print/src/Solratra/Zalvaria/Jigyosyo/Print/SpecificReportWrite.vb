@@ -72,9 +72,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
 #Region "    パブリックメソッド      "
 
         ''' <summary>
-        ''' If any invoice has an empty consultation list, the method exits before Write. An
-        ''' exception does the same. In both cases no file is written for any invoice, including
-        ''' invoices already processed.
+        ''' If any invoice has no or an empty consultation list, or is of a style without this
+        ''' sheet, the method exits before Write, and no file is written for any invoice, including
+        ''' invoices already processed. Any other exception is passed on to the caller.
         ''' </summary>
         Public Sub CreateCsv(ByVal iSumPage As Integer, ByVal styleInvoices As IList)
 
@@ -104,7 +104,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                     optionStyleInvoice = CType(styleInvoice, OptionStyleInvoice)
                     infoBasic = New ArrayList
 
-                    If optionStyleInvoice.GetSpecificConsultationList.Count = 0 Then
+                    If optionStyleInvoice.GetSpecificConsultationList Is Nothing OrElse optionStyleInvoice.GetSpecificConsultationList.Count = 0 Then
                         Exit Sub
                     Else
                         infoBasic = optionStyleInvoice.GetSpecificConsultationList
@@ -177,7 +177,7 @@ Namespace Solratra.Zalvaria.Jigyosyo.Print
                         iDetailRow = iDetailRow + 1
                     Next
 
-                Catch ex As Exception
+                Catch ex As InvalidCastException When Not TypeOf styleInvoice Is OptionStyleInvoice
                     Return
                 End Try
             Next
