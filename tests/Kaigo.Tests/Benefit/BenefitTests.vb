@@ -166,6 +166,11 @@ Namespace Benefit
                 Dim opened As IStyleInvoiceSevenSO = StyleInvoiceSevenSOFactory.GetBasicInfoInvoiceSevenSO(result, first)
                 Assert.Single(opened.GetDetailInfoList())
                 Assert.Equal(3978L, opened.GetTotalInfo("AF").GetInsuranceAmountClaimed())
+                ' a public expense on the form that no total claims: BSN025, as on the other invoices
+                Dim basic As BasicInfo = opened.GetBasicInfo()
+                basic.AddBasicPublicExpense(New BasicPublicExpense("12", "12131015", "1234567", 100, 0))
+                opened.SetBasicInfo(basic)
+                Assert.Throws(Of InvoiceException)(Sub() opened.CheckUsePublicExpense())
 
                 opened.DeleteStyle(result, first)
 

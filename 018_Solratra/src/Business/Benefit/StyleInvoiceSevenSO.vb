@@ -543,14 +543,19 @@ Namespace Business.Benefit
                         Exit Sub
                     End If
                     '合計リスト内に公費利用がある場合、ループを抜ける
+                    Dim used As Boolean = False
                     For Each total As TotalInfo In totalList
                         If (total.GetPublicExpenseUnitPrice(i) > 0) _
                             OrElse (total.GetPublicExpenseTradingVolumeUnitPrice(i) > 0) _
                             OrElse (total.GetPublicExpenseAmountClaimed(i) > 0) _
                             OrElse (total.GetPublicExpenseTradingVolumeAmountClaimed(i) > 0) Then
+                            used = True
                             Exit For
                         End If
                     Next
+                    If Not used Then
+                        Throw New InvoiceException(Util.Resource.UIMessageResource.GetInstance().GetUIMessage("WKB072", New String() {i.ToString()}).GetMessage, New Exception)
+                    End If
                 Next
             Catch ex As InvoiceException
                 Throw ex

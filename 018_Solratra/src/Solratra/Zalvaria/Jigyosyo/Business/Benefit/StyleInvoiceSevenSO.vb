@@ -530,6 +530,9 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Benefit
                         End If
                     Next
 
+                    If Not flag Then
+                        Throw New InvoiceException(ErrorMessageResource.GetInstance().GetMessage("BSN025", New String() {i.ToString()}), New Exception)
+                    End If
                 Next
             Catch e As InvoiceException
                 Throw e
