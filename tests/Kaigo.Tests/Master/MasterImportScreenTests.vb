@@ -28,7 +28,8 @@ Namespace Master
         ''' leave the unit-master registration, and the special medical entries are found through
         ''' the registration screen's controller. The KM file writes ⅰ of 居宅介護支援ⅰ１ as FA 40 (the
         ''' IBM-extension rows of code page 932, read with the provider that MenuManager.Main
-        ''' registers); the name reaches T1MST01 and T1MST04. Delete (C047) removes both masters again.
+        ''' registers); the name reaches T1MST01 and T1MST04. The severe-care system (重度者体制) of 15 1111
+        ''' is stored apart from its unit-care system. Delete (C047) removes both masters again.
         ''' </summary>
         <Fact>
         Public Sub ImportsTheKMAndTMFilesAndRemovesThem()
@@ -57,6 +58,7 @@ Namespace Master
                 Assert.Equal("感染対策指導管理", DirectCast(cares(0), MedicalCare).GetServiceName())
                 Assert.Equal("居宅介護支援ⅰ１", ServiceMaster.GetInstance().GetCareService("43", "1111", "202406", False).GetServiceName())
                 Assert.Equal("居宅介護支援ⅰ１", ServiceMaster.GetInstance().GetCareService("43", "1111", "202406", False, True).GetServiceName())
+                Assert.Equal("1", Business.SavedDatabase.Scalar("SELECT DB_JYUTAI_KBN FROM T1MST01 WHERE DB_SVSSYU_COD = '15' AND DB_SVSKMK_COD = '1111'"))
 
                 importController.RemoveMaster()
 

@@ -148,7 +148,7 @@ Partial Public Class CareServiceMasterDAO
         'ユニットケア体制
         command.Parameters.Add(New OleDbParameter("DB_UNITCARE_KBN", DBUtil.ToObj(calcCon.GetUnitCareSystem)))
         '重度化体制区分
-        command.Parameters.Add(New OleDbParameter("DB_JYUTAI_KBN", DBUtil.ToObj(calcCon.GetUnitCareSystem)))
+        command.Parameters.Add(New OleDbParameter("DB_JYUTAI_KBN", DBUtil.ToObj(calcCon.GetSeriousSystem)))
         '準ユニットケア体制
         command.Parameters.Add(New OleDbParameter("DB_JUNUNTCARE_KBN", DBUtil.ToObj(calcCon.GetSemiUnitCareSystem)))
         '安全管理体制
