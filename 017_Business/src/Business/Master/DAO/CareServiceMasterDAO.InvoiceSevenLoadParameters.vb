@@ -108,7 +108,7 @@ Namespace Business.Master.DAO
             command.Parameters.Add(New OleDbParameter("DB_ONCALL_KBN", DBUtil.ToObj(calcConst.GetNightCareSystem())))
             command.Parameters.Add(New OleDbParameter("DB_TTJGSKYT_KBN", DBUtil.ToObj(calcConst.GetSpecialOfficeSupport())))
             command.Parameters.Add(New OleDbParameter("DB_UNITCARE_KBN", DBUtil.ToObj(calcConst.GetUnitCareSystem())))
-            command.Parameters.Add(New OleDbParameter("DB_JYUTAI_KBN", DBUtil.ToObj(calcConst.GetUnitCareSystem())))
+            command.Parameters.Add(New OleDbParameter("DB_JYUTAI_KBN", DBUtil.ToObj(calcConst.GetSeriousSystem())))
             command.Parameters.Add(New OleDbParameter("DB_JUNUNTCARE_KBN", DBUtil.ToObj(calcConst.GetSemiUnitCareSystem())))
             command.Parameters.Add(New OleDbParameter("DB_ANZNKNR_KBN", DBUtil.ToObj(calcConst.GetSafetySystem())))
             command.Parameters.Add(New OleDbParameter("DB_BODYKH_KBN", DBUtil.ToObj(calcConst.GetPhysicalConstraint())))
