@@ -67,7 +67,7 @@ Namespace Business.Master.DAO
 
             '事業所での入力パラメータ
             command.Parameters.Add(New OleDbParameter("DB_SJGSARAKSN_KBN", DBUtil.ToObj(careService.GetSearchConfiguration.GetOfficedivision)))
-            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(careService.GetSearchConfiguration.GetOfficedivision)))
+            command.Parameters.Add(New OleDbParameter("DB_SJGSSCLKSN_KBN", DBUtil.ToObj(careService.GetSearchConfiguration.GetScaledivision)))
             command.Parameters.Add(New OleDbParameter("DB_MAMGSVSKSN_KBN", DBUtil.ToObj(careService.GetSearchConfiguration.GetAreaivision)))
 
             command.Parameters.Add(New OleDbParameter("DB_SYOGUKSN_KBN", DBUtil.ToObj(careService.GetSearchConfiguration.GetSyoguksn)))
