@@ -55,9 +55,7 @@ Namespace Business.Master.DAO
             ' input holds.
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_MSTSBT_KBN", "5"))
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_SJGSARAKSN_KBN", ToObj(searchCondition.GetOfficedivision())))
-            ' This value comes from the same getter as the parameter above, so both columns always
-            ' receive the same value.
-            command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_SJGSSCLKSN_KBN", ToObj(searchCondition.GetOfficedivision())))
+            command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_SJGSSCLKSN_KBN", ToObj(searchCondition.GetScaledivision())))
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_MAMGSVSKSN_KBN", ToObj(searchCondition.GetAreaivision())))
             command.Parameters.Add(New System.Data.OleDb.OleDbParameter("DB_SYOGUKSN_KBN", ToObj(searchCondition.GetSyoguksn())))
             ' When the special-treatment code is empty, the unit count is sent as DBNull instead
