@@ -73,6 +73,22 @@ Namespace Master
             End Using
         End Sub
 
+        ''' <summary>A clone of an entry has search, control and constraint settings of its own.</summary>
+        <Fact>
+        Public Sub ACloneOfAnEntryKeepsItsOwnSettings()
+            Dim service As New CareService()
+            service.GetCalcConstraint().SetSeriousSystem("1")
+            Dim copy As CareService = DirectCast(service.Clone(), CareService)
+
+            copy.GetSearchConfiguration().SetFacilityType("2")
+            copy.GetControlConfiguration().SetServiceDayType("1")
+            copy.GetCalcConstraint().SetSeriousSystem("0")
+
+            Assert.Equal("", service.GetSearchConfiguration().GetFacilityType())
+            Assert.Equal("", service.GetControlConfiguration().GetServiceDayType())
+            Assert.Equal("1", service.GetCalcConstraint().GetSeriousSystem())
+        End Sub
+
         ''' <summary>
         ''' Hand-entered entries of a kind are listed for a month among the loaded ones, in code
         ''' order (ServiceMaster.GetCareServiceMaster, as the invoices' service search reads it).

@@ -3,7 +3,8 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
     ''' <summary>
     ''' Calculation constraints for a care service, held as one string code per system.
     ''' CareService.GetCalcConstraint creates an instance on first use, so callers normally reach it
-    ''' through that method. This class has no Clone or ToString of its own.
+    ''' through that method. This class has no ToString of its own; Clone copies it for
+    ''' CareService.Clone.
     ''' </summary>
     Public Class CalcConstraint
 
@@ -196,6 +197,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         Public Sub SetSmallHomeSystem(ByVal smallHomeSystem As String)
             Me.smallHomeSystem = smallHomeSystem
         End Sub
+
+        Public Function Clone() As Object
+            Return MemberwiseClone()
+        End Function
 
     End Class
 

@@ -87,10 +87,13 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
         ''' 参照型のプロパティはClone()を呼ぶことでコピー
         ''' </remarks>
         Public Function Clone() As Object Implements ICloneable.Clone
-            ' MemberwiseClone copies field references, so the copy shares the search and control
-            ' objects, and any constraint already created, with the original. A change made
-            ' through one shows in the other.
-            Clone = MemberwiseClone()
+            ' MemberwiseClone copies field references, so the search and control objects, and any
+            ' constraint already created, are copied in turn for the copy to have its own.
+            Dim copy As CareService = DirectCast(MemberwiseClone(), CareService)
+            copy.searchConfig = DirectCast(searchConfig.Clone(), ServiceSearchConfiguration)
+            copy.controlConfig = DirectCast(controlConfig.Clone(), ServiceControlConfiguration)
+            If constraint IsNot Nothing Then copy.constraint = DirectCast(constraint.Clone(), CalcConstraint)
+            Clone = copy
         End Function
 
         ''' <summary>

@@ -48,8 +48,7 @@ Public Class ServiceControlConfiguration
     ''' </summary>
     Public Sub New()
         ' Every field is text and starts as an empty string, not Nothing, so a fresh instance can
-        ' be printed or compared without null checks. This class has no Clone, so a copy has to be
-        ' built through the setters.
+        ' be printed or compared without null checks.
         Me.serviceDayType = String.Empty
         Me.supplyLimitType = String.Empty
         Me.emergencyCalcType = String.Empty
@@ -396,6 +395,10 @@ Public Class ServiceControlConfiguration
         builder.Append("大規模事業所減算算定区分　：" + Me.bigOfficeCalcType + ControlChars.NewLine)
 
         Return builder.ToString()
+    End Function
+
+    Public Function Clone() As Object
+        Return MemberwiseClone()
     End Function
 
 End Class

@@ -1277,6 +1277,10 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Master.TO
             Me.syoguksn = syoguksn
         End Sub
 
+        Public Function Clone() As Object
+            Return MemberwiseClone()
+        End Function
+
         ''' <summary>文字列化</summary>
         Public Overrides Function ToString() As String
             ' The output covers the first eleven criteria only; office division, scale division,
