@@ -31,6 +31,7 @@ Namespace Converter
             New Object() {"TB2200", "1370000099", "43", "200604", "999999", "0", 0, 0, 0, 0, 0, 0},
             New Object() {"TB2300", "131001", "200004", "999999", "千代田区"},
             New Object() {"TB2310", "131001", "11", 90},
+            New Object() {"TB2310", "131001", "78", 90},
             New Object() {"TB2410", "0000012345", "00131001", "ｶｲｺﾞ ｲﾁﾛｳ", "介護 一郎", "1945-01-01 00:00:00", "1", "1000001", "千代田区千代田1-1", "", "03", "1111", "2222", "", "", "", "0"},
             New Object() {"TB2420", "0000012345", "00131001", "2024-04-01 00:00:00", "2025-03-31 00:00:00", "21"},
             New Object() {"TB2430 (DB_HHS_BAN, DB_PWI_BAN, DB_HBT_BAN, DB_TKYSTA_YMM, DB_TKYEND_YMM, DB_KYF_PER, DB_STDFTN_GAK)", "0000012345", "00131001", "00", "202404", "999999", 90, 0}}
@@ -68,6 +69,7 @@ Namespace Converter
                     Dim insurance As Insurance = insurances.GetInsurance("131001", "202404")
                     Assert.Equal("千代田区", insurance.GetInsuranceName())
                     Assert.Equal(90S, insurance.GetInsuranceService("11").GetBaseServiceExpenseRate())
+                    Assert.Equal(90S, insurance.GetInsuranceService("78").GetBaseServiceExpenseRate())
 
                     ' users with their insurance and care state
                     Dim users As UserLedger = UserLedger.GetInstance()

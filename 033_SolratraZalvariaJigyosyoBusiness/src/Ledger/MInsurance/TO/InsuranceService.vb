@@ -191,8 +191,7 @@ Namespace Ledger.MInsurance.TO
         Public Shared Function CanUseServiceKindCode(ByVal serviceKindCode As String) As Boolean
 
             ' Matching is exact and case-sensitive, and a Nothing argument throws
-            ' NullReferenceException. Codes 27, 28, 76, 77 and 78 have constants but are not
-            ' listed, so they return False here.
+            ' NullReferenceException.
             If serviceKindCode.Equals(ServiceKindCode11) _
                 OrElse serviceKindCode.Equals(ServiceKindCode12) _
                 OrElse serviceKindCode.Equals(ServiceKindCode13) _
@@ -219,6 +218,11 @@ Namespace Ledger.MInsurance.TO
                 OrElse serviceKindCode.Equals(ServiceKindCode26) _
                 OrElse serviceKindCode.Equals(ServiceKindCode38) _
                 OrElse serviceKindCode.Equals(ServiceKindCode39) _
+                OrElse serviceKindCode.Equals(ServiceKindCode27) _
+                OrElse serviceKindCode.Equals(ServiceKindCode28) _
+                OrElse serviceKindCode.Equals(ServiceKindCode76) _
+                OrElse serviceKindCode.Equals(ServiceKindCode77) _
+                OrElse serviceKindCode.Equals(ServiceKindCode78) _
             Then
                 Return True
             End If

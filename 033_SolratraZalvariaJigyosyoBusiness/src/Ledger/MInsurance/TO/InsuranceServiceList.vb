@@ -21,8 +21,7 @@ Namespace Ledger.MInsurance.TO
         End Sub
         ''' <summary>
         ''' Builds one entry per code. Codes 43, 46, 61 and 65 get Nothing instead of the map, so
-        ''' all their amounts are 0 whatever the map holds. Codes 27, 28 and 78 are included, though
-        ''' CanUseServiceKindCode returns False for them.
+        ''' all their amounts are 0 whatever the map holds.
         ''' </summary>
         Public Sub New(ByVal limitBase As InsurancePayLimitMap)
 
