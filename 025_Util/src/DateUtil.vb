@@ -399,7 +399,7 @@ Public Class DateUtil
     Public Shared Function ToDate(ByVal yyyymmdd As String) As DateTime
         Dim date1 As DateTime
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then
-            date1 = New DateTime(0, 0, 0)
+            date1 = DateTime.MinValue
         Else
             date1 = New DateTime(Integer.Parse(yyyymmdd.Substring(0, 4)), Integer.Parse(yyyymmdd.Substring(4, 2)),
                                          Integer.Parse(yyyymmdd.Substring(6)))

@@ -51,6 +51,11 @@ Namespace Foundation
         End Sub
 
         <Fact>
+        Public Sub AnEmptyDateBecomesTheZeroDate()
+            Assert.Equal(DateTime.MinValue, DateUtil.ToDate(""))
+        End Sub
+
+        <Fact>
         Public Sub ADateOutsideEveryEraGetsTheUnknownEraMark()
             ' The table starts with Meiji on 1868-09-08; an earlier date has no era.
             Assert.Equal("？？99年01月", DateUtil.ToJapaneseMonth("186801"))
