@@ -248,8 +248,8 @@ Public Class DateUtil
     ''' <returns>和暦年月日(ggyy年mm月dd日のフォーマット)</returns>
     Public Shared Function ToJapaneseDate(ByVal yyyymmdd As String) As String
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then Return ""
-        ' "99999999" maps to 99年12月31日 of the last era. That value is set only once an earlier
-        ' call has loaded the era table.
+        ' "99999999" maps to 99年12月31日 of the last era, which the era table gives.
+        ReadCalendarInfo()
         Return If(yyyymmdd.Equals("99999999"), maxJapaneseDate, japaneseCalendarFormat(New DateTime(Integer.Parse(yyyymmdd.Substring(0, 4)), Integer.Parse(yyyymmdd.Substring(4, 2)), Integer.Parse(yyyymmdd.Substring(6))), "gyy年MM月dd日"))
     End Function
 
@@ -271,6 +271,7 @@ Public Class DateUtil
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then Return ""
         ' Both sentinel lengths map to the maximum month. Lengths other than 8 and 6 give "".
         If yyyymmdd.Equals("99999999") OrElse yyyymmdd.Equals("999999") Then
+            ReadCalendarInfo()
             Return maxJapaneseMonth
         ElseIf yyyymmdd.Length() = 8 Then
             Return japaneseCalendarFormat(New DateTime(Integer.Parse(yyyymmdd.Substring(0, 4)), Integer.Parse(yyyymmdd.Substring(4, 2)), Integer.Parse(yyyymmdd.Substring(6))), "gyy年MM月")
@@ -307,6 +308,7 @@ Public Class DateUtil
         If yymmdd Is Nothing OrElse yymmdd.Equals("") Then Return ""
         ' The maximum date maps back to the "99999999" sentinel. Any other value must parse with a
         ' two-digit month and day.
+        ReadCalendarInfo()
         Return If(yymmdd.Equals(maxJapaneseDate), "99999999", JapaneseCalendarParse(yymmdd, "ggyy年MM月dd日").ToString("yyyyMMdd"))
     End Function
 
@@ -318,6 +320,7 @@ Public Class DateUtil
     ''' <returns>西暦年月日(yyyyMMddのフォーマット)</returns>
     Public Shared Function ToDominicalDate(ByVal yymm As String, ByVal isStartMonth As Boolean) As String
         If yymm Is Nothing OrElse yymm.Equals("") Then Return ""
+        ReadCalendarInfo()
         If yymm.Equals(maxJapaneseMonth) Then Return "99999999"
         ' The maximum month maps to the sentinel. Otherwise the month gets day 01 or its last day
         ' appended and is parsed again.
@@ -372,6 +375,7 @@ Public Class DateUtil
     ''' <returns>西暦年月(yyyymmのフォーマット)</returns>
     Public Shared Function ToDominicalMonth(ByVal yymm As String) As String
         If yymm Is Nothing OrElse yymm.Equals("") Then Return ""
+        ReadCalendarInfo()
         Return If(yymm.Equals(maxJapaneseMonth), "999999", JapaneseCalendarParse(yymm, "ggyy年MM月").ToString("yyyyMM"))
     End Function
 
@@ -424,9 +428,12 @@ Public Class DateUtil
     ''' <param name="month">月(yyyyMMのフォーマット)</param>
     ''' <returns>前の月(yyyyMMのフォーマット)</returns>
     Public Shared Function GetPreMonth(ByVal month As String) As String
-        ' The sentinel maps to the maximum month rather than to the month before it. That value
-        ' needs the era table already loaded.
-        If month = "999999" Then Return maxDominicalMonth
+        ' The sentinel maps to the maximum month rather than to the month before it, which the
+        ' era table gives.
+        If month = "999999" Then
+            ReadCalendarInfo()
+            Return maxDominicalMonth
+        End If
         Dim date1 As DateTime = ToDate(month & "01")
         Return date1.AddMonths(-1).ToString("yyyyMM")
     End Function
@@ -474,6 +481,7 @@ Public Class DateUtil
         ' The result is yyyyMMddHHmmss with a zero time, so "202004" gives 20200401000000.
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then Return 0
         If yyyymmdd.Equals("99999999") OrElse yyyymmdd.Equals("999999") Then
+            ReadCalendarInfo()
             Return CLng(maxDominicalDate & "000000")
         ElseIf yyyymmdd.Length() = 8 Then
             Return CLng(yyyymmdd & "000000")
@@ -490,6 +498,7 @@ Public Class DateUtil
     Public Shared Function ToNumberDate(ByVal yyyymmdd As String, ByVal isStartMonth As Boolean) As Long
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then Return 0
         If yyyymmdd.Equals("99999999") OrElse yyyymmdd.Equals("999999") Then
+            ReadCalendarInfo()
             Return CLng(maxDominicalDate & "000000")
         ElseIf yyyymmdd.Length() = 8 Then
             Return CLng(yyyymmdd & "000000")
@@ -533,6 +542,7 @@ Public Class DateUtil
     Public Shared Function ToJapaneseFiscalYear(ByVal yyyymm As String) As String
         If yyyymm Is Nothing OrElse yyyymm.Equals("") Then Return ""
         ' Only the eight-character sentinel is matched here.
+        ReadCalendarInfo()
         If yyyymm.Equals("99999999") Then Return maxJapaneseEra & "99年度"
         Dim y As String
         Dim m As String = yyyymm.Substring(4, 2)
@@ -555,6 +565,7 @@ Public Class DateUtil
     ''' <returns>英字元号の和暦年月(eyy.mmのフォーマット)</returns>
     Public Shared Function ToJapaneseAlphabeticalMonth(ByVal yyyymm As String, Optional zeroTrim As Boolean = True) As String
         If yyyymm Is Nothing OrElse yyyymm.Equals("") Then Return ""
+        ReadCalendarInfo()
         If yyyymm.Equals("999999") Then Return maxJapaneseE & "99.12"
         Dim dt As DateTime = New DateTime(Integer.Parse(yyyymm.Substring(0, 4)), Integer.Parse(yyyymm.Substring(4)), 1)
 
@@ -587,6 +598,7 @@ Public Class DateUtil
     Public Shared Function ToImportJapaneseMonthSupport(ByVal yyyymmdd As String) As String
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then Return ""
         If yyyymmdd.Equals("99999999") OrElse yyyymmdd.Equals("999999") Then
+            ReadCalendarInfo()
             Return maxJapaneseMonth
         ElseIf yyyymmdd.Length() = 8 Then
             Return japaneseCalendarFormat(New DateTime(Integer.Parse(yyyymmdd.Substring(0, 4)), Integer.Parse(yyyymmdd.Substring(4, 2)), Integer.Parse(yyyymmdd.Substring(6))), "gggg年M月")
@@ -603,6 +615,7 @@ Public Class DateUtil
     Public Shared Function ToImportJapaneseMonth(ByVal yyyymmdd As String) As String
         If yyyymmdd Is Nothing OrElse yyyymmdd.Equals("") Then Return ""
         If yyyymmdd.Equals("99999999") OrElse yyyymmdd.Equals("999999") Then
+            ReadCalendarInfo()
             Return maxJapaneseMonth
         ElseIf yyyymmdd.Length() = 8 Then
             Return japaneseCalendarFormat(New DateTime(Integer.Parse(yyyymmdd.Substring(0, 4)), Integer.Parse(yyyymmdd.Substring(4, 2)), Integer.Parse(yyyymmdd.Substring(6))), "gyy年M月")

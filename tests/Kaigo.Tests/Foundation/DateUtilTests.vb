@@ -51,6 +51,13 @@ Namespace Foundation
         End Sub
 
         <Fact>
+        Public Sub TheUnknownEndDateIsTheLastEraAlsoAsTheFirstCall()
+            ' At the program's start no call has read the era table yet: a fresh domain shows it.
+            Assert.Equal("令和99年12月31日", FirstCallInAFreshDomain(AddressOf FirstUnknownDate))
+            Assert.Equal("令和99年12月", FirstCallInAFreshDomain(AddressOf FirstUnknownMonth))
+        End Sub
+
+        <Fact>
         Public Sub AnEmptyDateBecomesTheZeroDate()
             Assert.Equal(DateTime.MinValue, DateUtil.ToDate(""))
         End Sub
@@ -59,6 +66,24 @@ Namespace Foundation
         Public Sub ADateOutsideEveryEraGetsTheUnknownEraMark()
             ' The table starts with Meiji on 1868-09-08; an earlier date has no era.
             Assert.Equal("？？99年01月", DateUtil.ToJapaneseMonth("186801"))
+        End Sub
+
+        Private Shared Function FirstCallInAFreshDomain(ByVal firstCall As CrossAppDomainDelegate) As String
+            Dim domain As AppDomain = AppDomain.CreateDomain("FirstCall", Nothing, AppDomain.CurrentDomain.SetupInformation)
+            Try
+                domain.DoCallBack(firstCall)
+                Return CStr(domain.GetData("result"))
+            Finally
+                AppDomain.Unload(domain)
+            End Try
+        End Function
+
+        Private Shared Sub FirstUnknownDate()
+            AppDomain.CurrentDomain.SetData("result", DateUtil.ToJapaneseDate("99999999"))
+        End Sub
+
+        Private Shared Sub FirstUnknownMonth()
+            AppDomain.CurrentDomain.SetData("result", DateUtil.ToJapaneseMonth("999999"))
         End Sub
 
     End Class
