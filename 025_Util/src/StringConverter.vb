@@ -409,9 +409,10 @@ Public Class StringConverter
         Else
             ' start is 1-based. In Shift_JIS a full-width character takes two bytes and an
             ' ASCII character one, so "あいう" is 6 bytes. A cut at 4 bytes gives "あい". A cut at
-            ' 3 bytes leaves half a character to decode. If start - 1 + byteSize runs past the
-            ' end of the bytes, GetString throws.
-            Return enc.GetString(allBytes, start - 1, byteSize)
+            ' 3 bytes would leave half a character: the decoder, not flushed, keeps that byte
+            ' back, so "あ" comes back.
+            Dim chars(byteSize - 1) As Char
+            Return New String(chars, 0, enc.GetDecoder().GetChars(allBytes, start - 1, byteSize, chars, 0, False))
         End If
     End Function
 

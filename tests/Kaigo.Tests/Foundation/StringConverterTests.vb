@@ -28,6 +28,8 @@ Namespace Foundation
             Assert.Equal("介護太", StringConverter.LeftB("介護太郎", 6))
             Assert.Equal("ｶｲｺﾞ ﾀﾛｳ", StringConverter.LeftB("ｶｲｺﾞ ﾀﾛｳ", 46))
             Assert.Equal("AB介", StringConverter.LeftB("AB介護", 4))
+            ' A cut inside a full-width letter leaves that letter out, not half of it.
+            Assert.Equal("AB介", StringConverter.LeftB("AB介護", 5))
         End Sub
 
         <Fact>
