@@ -83,11 +83,11 @@ Public Class MDBUpdateFile
 
             For Each childElement As XmlNode In updateFileList.ChildNodes
                 Dim targetAppVersion As String = childElement("target-app-version").InnerText
-                ' Versions are compared as strings, not numbers. An entry applies only when
-                ' the installed version equals update-app-version and sorts at or above
-                ' target-app-version, so "1.10" sorts before "1.9".
+                ' An entry applies only when the installed version equals update-app-version
+                ' and is at or above target-app-version, compared part by part as numbers, so
+                ' "1.10" is above "1.9".
                 If currentAppVersion.CompareTo(newVersion) = 0 AndAlso _
-                    currentAppVersion.CompareTo(targetAppVersion) >= 0 Then
+                    CompareVersionText(currentAppVersion, targetAppVersion) >= 0 Then
                     Dim filename As String = childElement("file-name").InnerText
                     Dim targetFile As New MDBUpdateTargetTableListFile(targetAppVersion)
                     targetFile.ReadFile(filename)

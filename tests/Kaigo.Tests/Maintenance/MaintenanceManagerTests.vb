@@ -138,6 +138,35 @@ Namespace Maintenance
             End Using
         End Sub
 
+        ''' <summary>Version 1.10.0 is later than an update's target 1.9.0, though it sorts before it as text.</summary>
+        <Fact>
+        Public Sub CanUpdateMDBComparesVersionsByTheirNumbers()
+            Dim info As ApplicationInfo = ApplicationInfo.GetInstance()
+            Dim updateDir As String = info.GetUpdateDirectory()
+            Dim version As String = info.GetZalvariaVersion()
+            Dim copied As New List(Of String)
+            Dim hadSqlDir As Boolean = Directory.Exists(updateDir & "SQL")
+            Try
+                For Each source As String In Directory.GetFiles(TestDataDirectory(), "*", SearchOption.AllDirectories)
+                    Dim target As String = updateDir & source.Substring(TestDataDirectory().Length + 1).Replace("/"c, "\"c)
+                    Directory.CreateDirectory(Path.GetDirectoryName(target))
+                    File.WriteAllText(target, File.ReadAllText(source).Replace("<update-app-version>1.0.0<", "<update-app-version>1.10.0<").Replace("<target-app-version>1.0.0<", "<target-app-version>1.9.0<"))
+                    copied.Add(target)
+                Next
+                info.SetZalvariaVersion("1.10.0")
+
+                Assert.True(MaintenanceManager.GetInstance().CanUpdateMDB())
+            Finally
+                info.SetZalvariaVersion(version)
+                For Each target As String In copied
+                    File.Delete(target)
+                Next
+                If Not hadSqlDir AndAlso Directory.Exists(updateDir & "SQL") Then
+                    Directory.Delete(updateDir & "SQL")
+                End If
+            End Try
+        End Sub
+
         <Fact>
         Public Sub TimeLimitCheckDeletesAnExpiredTrialAndPromotesTheTrialMaster()
             Using saved As New SavedDatabase()
