@@ -429,7 +429,10 @@ Public Class JapaneseCalendarInfo
                         jcInfoData1.SetEraEndYear(eraEndYear)
                         jcInfoData1.SetEraEndMonth(eraData.GetEndDate.Substring(4, 2))
                         jcInfoData1.SetEraEndDay(eraData.GetEndDate.Substring(6, 2))
-                        calendarList.Add(eraData.GetDateId & ":" & eraData.GetEraName, jcInfoData1)
+                        ' The era with ID 3 or ID 5 is already in the list from the step above.
+                        If Not calendarList.ContainsKey(eraData.GetDateId & ":" & eraData.GetEraName) Then
+                            calendarList.Add(eraData.GetDateId & ":" & eraData.GetEraName, jcInfoData1)
+                        End If
 
                         If today.ToString("yyyyMMdd").CompareTo(eraData.GetEndDate) > 0 Then
                             isCreateFirstEra = True

@@ -25,6 +25,24 @@ Namespace Foundation
             Assert.Equal(2019, JapaneseCalendarInfo.GetChristianEraByJapaneseEra("令和01"))
         End Sub
 
+        <Fact>
+        Public Sub TheShowaStartListTakesATargetDateInShowaOrReiwa()
+            Assert.Equal(0, JapaneseCalendarInfo.CreateCalendarInfo())
+            Dim saved As String = JapaneseCalendarInfo.TargetDate
+            Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+            Try
+                ' The program's culture (MenuManager.Main), whose dates start yyyy/MM/dd.
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+                ' The list always holds Showa and Reiwa; a target date in either is not added twice.
+                JapaneseCalendarInfo.TargetDate = "19800101"
+                Dim list = JapaneseCalendarInfo.GetJapaneseCalendarList(JapaneseCalendarInfo.JapaneseCalendarGetType.TypeOfSyowaStartEra, Nothing)
+                Assert.Equal({"3:昭和", "5:令和"}, list.Keys.ToArray())
+            Finally
+                JapaneseCalendarInfo.TargetDate = saved
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+            End Try
+        End Sub
+
     End Class
 
 End Namespace
