@@ -816,13 +816,13 @@ Public Class JapaneseCalendarInfo
     ''' <returns>チェック後データ</returns>
     ''' <remarks></remarks>
     Public Shared Function ChkEraDateDay(eraDate As String) As String
-        ' Input is name, year, month and day in eight characters; a blank name, year or month
-        ' returns it unchanged. The day is first clamped to the month's length, then to the era's
-        ' first or last day.
+        ' Input is name, year, month and day in eight characters; a blank name, year, month or
+        ' day returns it unchanged. The day is first clamped to the month's length, then to the
+        ' era's first or last day.
         Dim retData As String = eraDate
 
         Dim eraId As String = eraDate.Substring(0, 2)
-        If eraId.Equals("  ") Or eraDate.Substring(2, 2).Equals("  ") Or eraDate.Substring(4, 2).Equals("  ") Then
+        If eraId.Equals("  ") Or eraDate.Substring(2, 2).Equals("  ") Or eraDate.Substring(4, 2).Equals("  ") Or eraDate.Substring(6, 2).Equals("  ") Then
             Return retData
         End If
 

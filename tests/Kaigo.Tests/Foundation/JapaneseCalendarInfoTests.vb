@@ -43,6 +43,12 @@ Namespace Foundation
             End Try
         End Sub
 
+        <Fact>
+        Public Sub AnEraDateWithTheDayStillBlankComesBackUnchanged()
+            Assert.Equal(0, JapaneseCalendarInfo.CreateCalendarInfo())
+            Assert.Equal("平成0504  ", JapaneseCalendarInfo.ChkEraDate("平成0504  "))
+        End Sub
+
     End Class
 
 End Namespace
