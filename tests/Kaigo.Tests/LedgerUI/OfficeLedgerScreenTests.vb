@@ -174,6 +174,33 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
+        ''' A stored 介護福祉施設サービス (51) with its three shin amounts keeps them when the office, read
+        ''' back (GetOffice), is saved again (ModifyOffice deletes and reinserts its services).
+        ''' </summary>
+        <Fact>
+        Public Sub SavingAnOfficeAgainKeepsItsServicesShinAmounts()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim office As Office = NewOffice("1310000307", "新段階ケアセンター")
+                Dim service As New OfficeService(ServiceType.Kaigo, "51", Month)
+                service.SetEndMonth("999999")
+                service.SetAreaType("1")
+                Dim cost As New OfficeServiceFoodResidentBaseCost()
+                cost.SetHiyou_shin1(300)
+                cost.SetHiyou_shin2(390)
+                cost.SetHiyou_shin3(650)
+                service.SetFoodResidentCost(cost)
+                office.AddOfficeService(service, Office.buttonModule.Update)
+                Dim controller As New OfficeLedgerController()
+                controller.RegistOffice(office)
+
+                controller.ModifyOffice(controller.GetOffice("1310000307"))
+
+                Assert.Equal("300|390|650", CStr(SavedDatabase.Scalar("SELECT DB_Shin1 & '|' & DB_Shin2 & '|' & DB_Shin3 FROM T2JGY02 WHERE DB_JGS_BAN = ? AND DB_SVSSYU_COD = ?", "1310000307", "51")))
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' In CareManagerForm a manager with a commitment office is moved up (btn_Up) and put back
         ''' (btn_Down); a manager added after it is the office's own, with no commitment office.
         ''' </summary>

@@ -1211,7 +1211,12 @@ Namespace Solratra.Zalvaria.Jigyosyo.Business.Ledger.MOffice.DAO
             officeServiceCost.SetUnitSemiPrivateRoomCost(CType(dataReader("DB_RESKJNHIY_GAK"), Short))
             officeServiceCost.SetPrivateRoomCost(CType(dataReader("DB_REPKJNHIY_GAK"), Short))
             officeServiceCost.SetLargeRoomCost(CType(dataReader("DB_REMKJNHIY_GAK"), Short))
-            ' The costs are attached after all five are read, so a cast failure above leaves no
+            ' The three Shin columns are read back as well, since UpdateOffice deletes and
+            ' reinserts every service from these objects. A NULL Shin column reads as 0.
+            officeServiceCost.SetHiyou_shin1(DBUtil.ToShort(dataReader("DB_Shin1")))
+            officeServiceCost.SetHiyou_shin2(DBUtil.ToShort(dataReader("DB_Shin2")))
+            officeServiceCost.SetHiyou_shin3(DBUtil.ToShort(dataReader("DB_Shin3")))
+            ' The costs are attached after all of them are read, so a cast failure above leaves no
             ' half-built service in the result list.
             serviceItem.SetFoodResidentCost(officeServiceCost)
 
