@@ -117,6 +117,32 @@ Namespace LedgerUI
         End Sub
 
         ''' <summary>
+        ''' A stored 負担限度額 row (サービス情報 tab) with its 新１ to 新３ limits keeps them when the user,
+        ''' read back (GetUser), is saved again (ModifyUser deletes and reinserts the rows).
+        ''' </summary>
+        <Fact>
+        Public Sub SavingAUserAgainKeepsTheShinLimitsOfItsCostRow()
+            Foundation.UseApplicationDirectory()
+            Using New SavedDatabase()
+                Dim user As User = NewUser("0000030401", "00131001", "負担 一郎", "要介護３")
+                Dim cost As New UserFoodResidenceCost()
+                cost.SetStartMonth(Month)
+                cost.SetEndMonth("202503")
+                cost.SetShin1LimitCost(New UserLimitCost(True, 300))
+                cost.SetShin2LimitCost(New UserLimitCost(True, 390))
+                cost.SetShin3LimitCost(New UserLimitCost(False, 650))
+                user.AddUserFoodResidenceCost(cost)
+                Dim controller As New UserLedgerController()
+                controller.RegistUser(user)
+
+                Dim found As User = controller.GetUser("0000030401", "00131001")
+                controller.ModifyUser(found)
+
+                Assert.Equal("300|390|650|1|1|0", CStr(SavedDatabase.Scalar("SELECT DB_RES1FTNLMT_GAK & '|' & DB_RES2FTNLMT_GAK & '|' & DB_RES3FTNLMT_GAK & '|' & DB_RES1AUT_FLG & '|' & DB_RES2AUT_FLG & '|' & DB_RES3AUT_FLG FROM T2RYS06 WHERE DB_SEQ_BAN = ?", found.GetSeqNo())))
+            End Using
+        End Sub
+
+        ''' <summary>
         ''' サービス情報 tab: opening a user with only 様式第二 after one with only the 給付管理票 keeps
         ''' the second user's support office (UserServiceInfoControl.SetUserService).
         ''' </summary>

@@ -2271,6 +2271,17 @@ Public Class UserLedgerDAO
         foodResidenceCost.SetLargeRoomLimitCost(New UserLimitCost( _
             DBUtil.ToStr(dataReader("DB_REMAUT_FLG")).Equals("1"), _
             CShort(dataReader("DB_REMFTNLMT_GAK"))))
+        ' The Shin1 to Shin3 limits are read back as well, since UpdateUser deletes and reinserts
+        ' the rows from these objects. A NULL Shin amount reads as 0.
+        foodResidenceCost.SetShin1LimitCost(New UserLimitCost( _
+            DBUtil.ToStr(dataReader("DB_RES1AUT_FLG")).Equals("1"), _
+            DBUtil.ToShort(dataReader("DB_RES1FTNLMT_GAK"))))
+        foodResidenceCost.SetShin2LimitCost(New UserLimitCost( _
+            DBUtil.ToStr(dataReader("DB_RES2AUT_FLG")).Equals("1"), _
+            DBUtil.ToShort(dataReader("DB_RES2FTNLMT_GAK"))))
+        foodResidenceCost.SetShin3LimitCost(New UserLimitCost( _
+            DBUtil.ToStr(dataReader("DB_RES3AUT_FLG")).Equals("1"), _
+            DBUtil.ToShort(dataReader("DB_RES3FTNLMT_GAK"))))
         Return foodResidenceCost
 
     End Function
