@@ -429,7 +429,10 @@ Public Class JapaneseCalendarInfo
                         jcInfoData1.SetEraEndYear(eraEndYear)
                         jcInfoData1.SetEraEndMonth(eraData.GetEndDate.Substring(4, 2))
                         jcInfoData1.SetEraEndDay(eraData.GetEndDate.Substring(6, 2))
-                        calendarList.Add(eraData.GetDateId & ":" & eraData.GetEraName, jcInfoData1)
+                        ' The era with ID 3 or ID 5 is already in the list from the step above.
+                        If Not calendarList.ContainsKey(eraData.GetDateId & ":" & eraData.GetEraName) Then
+                            calendarList.Add(eraData.GetDateId & ":" & eraData.GetEraName, jcInfoData1)
+                        End If
 
                         If today.ToString("yyyyMMdd").CompareTo(eraData.GetEndDate) > 0 Then
                             isCreateFirstEra = True
@@ -813,13 +816,13 @@ Public Class JapaneseCalendarInfo
     ''' <returns>チェック後データ</returns>
     ''' <remarks></remarks>
     Public Shared Function ChkEraDateDay(eraDate As String) As String
-        ' Input is name, year, month and day in eight characters; a blank name, year or month
-        ' returns it unchanged. The day is first clamped to the month's length, then to the era's
-        ' first or last day.
+        ' Input is name, year, month and day in eight characters; a blank name, year, month or
+        ' day returns it unchanged. The day is first clamped to the month's length, then to the
+        ' era's first or last day.
         Dim retData As String = eraDate
 
         Dim eraId As String = eraDate.Substring(0, 2)
-        If eraId.Equals("  ") Or eraDate.Substring(2, 2).Equals("  ") Or eraDate.Substring(4, 2).Equals("  ") Then
+        If eraId.Equals("  ") Or eraDate.Substring(2, 2).Equals("  ") Or eraDate.Substring(4, 2).Equals("  ") Or eraDate.Substring(6, 2).Equals("  ") Then
             Return retData
         End If
 
