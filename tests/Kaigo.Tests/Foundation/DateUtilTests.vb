@@ -55,6 +55,7 @@ Namespace Foundation
             ' At the program's start no call has read the era table yet: a fresh domain shows it.
             Assert.Equal("令和99年12月31日", FirstCallInAFreshDomain(AddressOf FirstUnknownDate))
             Assert.Equal("令和99年12月", FirstCallInAFreshDomain(AddressOf FirstUnknownMonth))
+            Assert.Equal("21171231000000", FirstCallInAFreshDomain(AddressOf FirstUnknownNumberDate))
         End Sub
 
         <Fact>
@@ -84,6 +85,10 @@ Namespace Foundation
 
         Private Shared Sub FirstUnknownMonth()
             AppDomain.CurrentDomain.SetData("result", DateUtil.ToJapaneseMonth("999999"))
+        End Sub
+
+        Private Shared Sub FirstUnknownNumberDate()
+            AppDomain.CurrentDomain.SetData("result", CStr(DateUtil.ToNumberDate("99999999")))
         End Sub
 
     End Class
